@@ -1,0 +1,5 @@
+Partial Class ReportStatistics
+    Partial Public Class vwStatsDataTable
+
+    End Class
+End Class
