@@ -81,6 +81,12 @@ Public Class clsAnimation
     Public Class LocationTween
         Inherits AnimationBase
 
+        Public Sub New(ByVal cControl As Control, ByVal ptLocationFrom As Point, ByVal ptLocationTo As Point, ByVal sngAnimationLength As Single)
+            MyBase.New(cControl, sngAnimationLength)
+            Me.LocationFrom = ptLocationFrom
+            Me.LocationTo = ptLocationTo
+        End Sub
+
         Friend LocationFrom As Point
         Friend LocationTo As Point
 
@@ -93,6 +99,12 @@ Public Class clsAnimation
 
     Public Class LocationEase
         Inherits AnimationBase
+
+        Public Sub New(ByVal cControl As Control, ByVal ptLocationFrom As Point, ByVal ptLocationTo As Point, ByVal sngAnimationLength As Single)
+            MyBase.New(cControl, sngAnimationLength)
+            Me.LocationFrom = ptLocationFrom
+            Me.LocationTo = ptLocationTo
+        End Sub
 
         Friend LocationFrom As Point
         Friend LocationTo As Point
@@ -107,6 +119,12 @@ Public Class clsAnimation
     Public Class SizeTween
         Inherits AnimationBase
 
+        Public Sub New(ByVal cControl As Control, ByVal szSizeFrom As Size, ByVal szSizeTo As Size, ByVal sngAnimationLength As Single)
+            MyBase.New(cControl, sngAnimationLength)
+            Me.SizeFrom = szSizeFrom
+            Me.SizeTo = szSizeTo
+        End Sub
+
         Friend SizeFrom As Size
         Friend SizeTo As Size
 
@@ -119,6 +137,12 @@ Public Class clsAnimation
 
     Public Class SizeEase
         Inherits AnimationBase
+
+        Public Sub New(ByVal cControl As Control, ByVal szSizeFrom As Size, ByVal szSizeTo As Size, ByVal sngAnimationLength As Single)
+            MyBase.New(cControl, sngAnimationLength)
+            Me.SizeFrom = szSizeFrom
+            Me.SizeTo = szSizeTo
+        End Sub
 
         Friend SizeFrom As Size
         Friend SizeTo As Size

@@ -12,7 +12,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' meet the filter criteria.</returns>
     ''' <remarks>The LIKE and = operators are used in the WHERE clause depending
     ''' on the parameter value type passed in.</remarks>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         Dim dsReturn As DataSet
         Dim alstWhere As New List(Of String)
@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Exact match on EndPoint, with a connection opened and closed here. All matching rows come
     ''' back in the DataSet. When nothing matches, the DataSet holds no rows.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
             ByVal strEndPoint As String) As DataSet
 
         Dim dsReturn As DataSet
@@ -143,7 +143,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <returns>DataSet filled with rows from the ScreenHide table that
     ''' meet the filter criteria.</returns>
     ''' <remarks>The = operator is used on the WHERE clause.</remarks>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
             ByVal strOrderBy As String, _
             ByVal strEndPoint As String _
             ) As DataSet
@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <returns>DataSet filled with rows from the ScreenHide table that
     ''' meet the filter criteria.</returns>
     ''' <remarks>The = operator is used on the WHERE clause.</remarks>
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
             ByVal strEndPoint As String) As DataSet
 
         ' Same query as GetDataSet(strEndPoint). It returns every matching row in a DataSet, not a
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <returns>DataSet filled with rows from the ScreenHide table that
     ''' meet the filter criteria.</returns>
     ''' <remarks>The = operator is used on the WHERE clause.</remarks>
-    Friend Overloads Shared Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
+    Friend Shared Function GetRecord(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         ' Filters with = only and opens its own connection. With no parameters, every row is
         ' returned.
         Dim dsReturn As DataSet
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' meet the filter criteria.</returns>
     ''' <remarks>The LIKE and = operators are used in the WHERE clause depending
     ''' on the parameter value type passed in.</remarks>
-    Friend Overloads Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
+    Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As DataSet
         ' Same WHERE building as GetDataSetLikeSort, but unsorted, and rows come back in whatever
         ' order the server returns them.
         Dim dsReturn As DataSet
@@ -355,7 +355,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <param name="scConnection">Existing and open SqlConnection.</param>
     ''' <returns>clsDrScreenHide or Nothing if the table has no rows.</returns>
     ''' <remarks>No WHERE clause is used in the query.</remarks>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlClient.SqlConnection _
             ) As clsDbScreenHide.clsDrScreenHide
 
@@ -408,7 +408,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <param name="aspParams">Array of param names and strings.</param>
     ''' <returns>clsDrScreenHide based on the filter parameters.</returns>
     ''' <remarks>The = operator is used on the WHERE clause.</remarks>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter _
             ) As clsDbScreenHide.clsDrScreenHide
@@ -476,7 +476,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <returns>clsDrScreenHide based on the filter parameters.</returns>
     ''' <remarks>The LIKE and = operators are used in the WHERE clause depending
     ''' on the parameter value type passed in.</remarks>
-    Friend Overloads Shared Function GetDataRowLike( _
+    Friend Shared Function GetDataRowLike( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter _
             ) As clsDbScreenHide.clsDrScreenHide
@@ -542,7 +542,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' a matching EndPoint.</param>
     ''' <returns>clsDrScreenHide or Nothing based on the filter parameters.</returns>
     ''' <remarks>The = operator is used on the WHERE clause.</remarks>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal strEndPoint As String) _
             As clsDbScreenHide.clsDrScreenHide
@@ -592,7 +592,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <returns>clsDtScreenHide filled with all rows from the ScreenHide table.
     ''' If no rows are returned, the DataTable will have no rows.</returns>
     ''' <remarks>No WHERE, ORDER BY, etc. clauses used in the query.</remarks>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlClient.SqlConnection _
             ) As clsDbScreenHide.clsDtScreenHide
 
@@ -633,7 +633,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <param name="strOrderBy">ORDER BY field(s) and sort direction.</param>
     ''' <returns>clsDtScreenHide filled with all rows from the ScreenHide table.
     ''' If no rows are returned, the DataTable will have no rows.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection _
         ) As clsDbScreenHide.clsDtScreenHide
@@ -683,7 +683,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <returns>clsDtScreenHide filled with rows from the ScreenHide table that
     ''' meet the filter criteria.</returns>
     ''' <remarks>The = operator is used on the WHERE clause.</remarks>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As SqlClient.SqlParameter _
             ) As clsDbScreenHide.clsDtScreenHide

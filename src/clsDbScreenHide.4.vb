@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Fill opens the connection if it is closed and closes it again afterwards. It leaves an
     ''' already open connection open, so callers may pass either state.
     ''' </summary>
-    Friend Shared Shadows Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtScreenHide
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtScreenHide
         Try
             ' Build a list of the WHERE clauses that will be used
             ' to filter results
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Filters like the exact-match overloads, except that string values are pattern matches. There
     ''' is no ORDER BY, so row order is whatever the server returns.
     ''' </summary>
-    Friend Shared Shadows Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtScreenHide
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtScreenHide
         Try
             ' Build a list of the WHERE clauses that will be used
             ' to filter results
@@ -178,7 +178,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Combines the pattern filtering of GetDataTableLike with a checked ORDER BY placed after the
     ''' WHERE clause, as SQL requires.
     ''' </summary>
-    Friend Shared Shadows Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtScreenHide
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtScreenHide
         Try
             ' Build a list of the WHERE clauses that will be used
             ' to filter results
@@ -246,7 +246,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
 
     End Function
 
-    Friend Shared Shadows Function GetDataTable(ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As clsDtScreenHide
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As clsDtScreenHide
         Try
             ' Create a SQL Command to retrieve the specific records
 
@@ -292,7 +292,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' The ORDER BY is checked while the SQL string is built, before any command exists, so a
     ''' rejected clause throws without touching the connection.
     ''' </summary>
-    Friend Shared Shadows Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As clsDtScreenHide
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As clsDtScreenHide
         Try
             ' Create a SQL Command to retrieve the specific records
 
@@ -336,7 +336,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Returns an untyped DataSet whose single table is named "ScreenHide", unlike the typed table
     ''' returned by the GetDataTable methods. Callers reach the rows through that table name.
     ''' </summary>
-    Friend Shared Shadows Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
         Try
             ' Create a SQL Command to retrieve all records 
 
@@ -375,7 +375,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Returns every row, sorted; the sort text goes through CheckOrderBy like every other sorting
     ''' method here.
     ''' </summary>
-    Friend Shared Shadows Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
         Try
             ' Create a SQL Command to retrieve all records 
 
@@ -414,7 +414,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' A call with only a connection binds to the overload without filters. A String second
     ''' argument binds to the end point overload, because a String is not a SqlParameter.
     ''' </summary>
-    Friend Shared Shadows Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Try
             ' Build a list of the WHERE clauses that will be used
             ' to filter results
@@ -476,7 +476,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Same filtering as the exact-match GetDataSet, with a checked ORDER BY appended after the
     ''' WHERE clause.
     ''' </summary>
-    Friend Shared Shadows Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Try
             ' Build a list of the WHERE clauses that will be used
             ' to filter results
@@ -543,7 +543,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' String values become LIKE patterns and other values equality tests, as in GetDataTableLike;
     ''' the rows come back unsorted.
     ''' </summary>
-    Friend Shared Shadows Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Try
             ' Build a list of the WHERE clauses that will be used
             ' to filter results
@@ -608,7 +608,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' <summary>
     ''' Pattern filtering as in GetDataSetLike, sorted by a clause that must pass CheckOrderBy.
     ''' </summary>
-    Friend Shared Shadows Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As DataSet
         Try
             ' Build a list of the WHERE clauses that will be used
             ' to filter results
@@ -678,7 +678,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Same rows as GetDataTable with an end point, returned in a plain DataSet under the table
     ''' name "ScreenHide".
     ''' </summary>
-    Friend Shared Shadows Function GetDataSet(ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As DataSet
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As DataSet
         Try
             ' Create a SQL Command to retrieve the specific records
 
@@ -718,7 +718,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
 
     End Function
 
-    Friend Shared Shadows Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As DataSet
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As DataSet
         Try
             ' Create a SQL Command to retrieve the specific records
 
@@ -762,7 +762,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
     ''' Runs the same query as GetDataSet with an end point and differs only in the method name in
     ''' its error message. No match gives a data set with no rows.
     ''' </summary>
-    Friend Shared Shadows Function GetRecord(ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As DataSet
+    Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal strEndPoint As String) As DataSet
         Try
             ' Create a SQL Command to retrieve the specific records
 

@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 	' GetDataSetSort
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-	Friend Overloads Shared Function GetDataSetSort( _
+	Friend Shared Function GetDataSetSort( _
 	 ByVal strOrderBy As String, _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As System.Data.DataSet
@@ -146,7 +146,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 	' GetDataSet Overload
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-	Friend Overloads Shared Function GetDataSet( _
+	Friend Shared Function GetDataSet( _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal guidItemID As System.Guid) As System.Data.DataSet
 
@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 	' GetDataSetSort Overload
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-	Friend Overloads Shared Function GetDataSetSort( _
+	Friend Shared Function GetDataSetSort( _
 	 ByVal strOrderBy As String, _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal guidItemID As System.Guid) As System.Data.DataSet
@@ -210,7 +210,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 	' GetRecord Overload
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-	Friend Overloads Shared Function GetRecord( _
+	Friend Shared Function GetRecord( _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal guidItemID As System.Guid) As System.Data.DataSet
 
@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''' Builds an exact-match filter from parameter names as in GetDataSetSort; with no parameters
 	''' every row is returned.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord( _
+	Friend Shared Function GetRecord( _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As System.Data.DataSet
 
@@ -278,7 +278,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''' This is the pattern-match counterpart of GetRecord and follows the same LIKE rule as
 	''' GetDataSetLike.
 	''' </summary>
-	Friend Overloads Shared Function GetRecordLike( _
+	Friend Shared Function GetRecordLike( _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As System.Data.DataSet
 
@@ -317,7 +317,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 	' GetDataRow
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-	Friend Overloads Shared Function GetDataRow( _
+	Friend Shared Function GetDataRow( _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal stTransaction As System.Data.SqlClient.SqlTransaction) As clsDrScreenHideItems
 
@@ -360,7 +360,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''' Returns only the first row matching the exact filters, or Nothing, read inside
 	''' stTransaction.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow( _
+	Friend Shared Function GetDataRow( _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
 	 ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDrScreenHideItems
@@ -402,7 +402,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''' Returns the first row matching the pattern filters, or Nothing; LIKE is chosen per value as
 	''' in GetDataSetLike.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRowLike( _
+	Friend Shared Function GetDataRowLike( _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
 	 ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDrScreenHideItems
@@ -447,7 +447,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
 	''' <summary>
 	''' Returns the first row whose ItemID equals guidItemID, or Nothing, read inside stTransaction.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow( _
+	Friend Shared Function GetDataRow( _
 	 ByVal scConnection As System.Data.SqlClient.SqlConnection, _
 	 ByVal stTransaction As System.Data.SqlClient.SqlTransaction, _
 	 ByVal guidItemID As System.Guid) As clsDrScreenHideItems

@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="stTransaction">The SQL transaction to run under.</param>
     ''' <returns>Typed data table of table data.</returns>
     ''' <remarks>No WHERE clause is applied.</remarks>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) As clsDtScreenHideItems
 
@@ -70,7 +70,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="stTransaction">The SQL transaction to run under.</param>
     ''' <returns>Typed data table of table data.</returns>
     ''' <remarks>No WHERE clause is applied.</remarks>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) As clsDtScreenHideItems
@@ -123,7 +123,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="aspParams">A variable number of SqlParameters, each defining
     '''   a WHERE clause item.</param>
     ''' <returns>Typed data table of table data.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As clsDtScreenHideItems
@@ -211,7 +211,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="aspParams">A variable number of SqlParameters, each defining
     '''   a WHERE clause item.</param>
     ''' <returns>Typed data table of table data.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="aspParams">A variable number of SqlParameters, each defining
     '''   a WHERE clause item.</param>
     ''' <returns>Typed data table of table data.</returns>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As clsDtScreenHideItems
@@ -491,7 +491,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="stTransaction">The SQL transaction to run under.</param>
     ''' <param name="guidItemID">The Primary Key value.</param>
     ''' <returns>A populated, filled data table.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal guidItemID As System.Guid) As clsDtScreenHideItems
@@ -548,7 +548,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="stTransaction">The SQL transaction to run under.</param>
     ''' <param name="guidItemID">The Primary Key value.</param>
     ''' <returns>A populated, filled data table.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
@@ -610,7 +610,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="stTransaction">The SQL transaction to run under.</param>
     ''' <returns>Populated dataset of table data.</returns>
     ''' <remarks>No WHERE clause is applied.</remarks>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) As DataSet
 
@@ -663,7 +663,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="stTransaction">The SQL transaction to run under.</param>
     ''' <returns>Populated dataset of table data.</returns>
     ''' <remarks>No WHERE clause is applied.</remarks>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction) As DataSet
@@ -716,7 +716,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="aspParams">A variable number of SqlParameters, each defining
     '''   a WHERE clause item.</param>
     ''' <returns>Populated dataset of table data.</returns>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As DataSet
@@ -802,7 +802,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="aspParams">A variable number of SqlParameters, each defining
     '''   a WHERE clause item.</param>
     ''' <returns>Populated dataset of table data.</returns>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
       ByVal strOrderBy As String, _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
@@ -889,7 +889,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <param name="aspParams">A variable number of SqlParameters, each defining
     '''   a WHERE clause item.</param>
     ''' <returns>Populated dataset of table data.</returns>
-    Friend Overloads Shared Function GetDataSetLike( _
+    Friend Shared Function GetDataSetLike( _
       ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction, _
       ByVal ParamArray aspParams() As SqlParameter) As DataSet

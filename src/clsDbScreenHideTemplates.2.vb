@@ -4,19 +4,6 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class clsDbScreenHideTemplates
 
 	'------------------------------------------------------------------------------------------------------------------------------------------------------
-	Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-
-		' ORDER BY cannot take a parameter, so the sort text is pasted into the SQL. This check
-		' limits it to word characters, whitespace, square brackets, commas and dots.
-		' "[TemplateSortOrder] DESC, [TemplateName]" passes. Text with a quote, semicolon, dash or
-		' parenthesis throws, and so do an empty string and Nothing. Callers run this inside their
-		' own Try, so the caller receives this exception wrapped in its own ApplicationException.
-		If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]+$") Then Throw _
-			New System.ApplicationException("Invalid sort expression: " & strOrderBy)
-		Return strOrderBy
-
-	End Function
-	'------------------------------------------------------------------------------------------------------------------------------------------------------
 	Friend Shared Function GetDataRow(ByVal guidTemplateID As System.Guid) As clsDrScreenHideTemplates
 
 		Dim drData As clsDrScreenHideTemplates = Nothing

@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	'* Public singular data retrieval methods
 	'**************************************************************************************************
 
-	Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection,
+	Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection,
 													ByVal ParamArray aspParams() As SqlParameter) As clsDrWebUser
 
 		' Returns the first row that satisfies every parameter, or Nothing when none do. With no
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	'**************************************************************************************************
 
 	'Retrieve whole table
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtWebUser
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtWebUser
 
 		' Returns every account without a filter. When WebUser has no rows, the result is an empty
 		' table, not Nothing.
@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	''' WebUser columns, for example "[WebUserName], [WebUserActive] DESC". An empty string leaves a
 	''' bare ORDER BY and the query fails.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String,
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String,
 													  ByVal scConnection As SqlConnection) As clsDtWebUser
 
 		Dim	dtReturn As clsDtWebUser
@@ -204,7 +204,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	End Function
 
 	'Retrieve filtered table
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection,
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection,
 												  ByVal ParamArray aspParams() As SqlParameter) As clsDtWebUser
 
 		' Exact-match filter: unlike the Like methods, string values are also compared with "=".
@@ -256,7 +256,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	''' Same as the filtered GetDataTable, with strOrderBy appended under the same ORDER BY rules as
 	''' GetDataTableSort.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String,
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String,
 													  ByVal scConnection As SqlConnection,
 													  ByVal ParamArray aspParams() As SqlParameter) As clsDtWebUser
 
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	End Function
 
 	'Retrieve filtered table with LIKE clause
-	Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection,
+	Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection,
 													  ByVal ParamArray aspParams() As SqlParameter) As clsDtWebUser
 
 		' Pattern filter: string values use LIKE and all other values use "=". With no parameters,
@@ -356,7 +356,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	''' Combines the LIKE filter with ordering. strOrderBy follows the same rules as in
 	''' GetDataTableSort.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String,
+	Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String,
 														  ByVal scConnection As SqlConnection,
 														  ByVal ParamArray aspParams() As SqlParameter) As clsDtWebUser
 
@@ -407,7 +407,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	End Function
 
 	'Retrieve single-row table
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection,
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection,
 												  ByVal guidWebUserID As Guid) As clsDtWebUser
 
 		' Returns a table holding at most one row. An unknown ID gives an empty table rather than
@@ -449,7 +449,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	''' The key filter yields at most one row, but strOrderBy must still be valid SQL or the whole
 	''' query fails.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String,
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String,
 													  ByVal scConnection As SqlConnection,
 													  ByVal guidWebUserID As Guid) As clsDtWebUser
 
@@ -492,7 +492,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	'**************************************************************************************************
 
 	'Retrieve whole table
-	Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
 
 		' The rows go into a DataSet table named "WebUser", and callers reach them through
 		' Tables("WebUser").
@@ -530,7 +530,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	''' Ordered version of GetDataSet. strOrderBy is inserted into the SQL text as is, under the
 	''' same rules as GetDataTableSort.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String,
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String,
 													ByVal scConnection As SqlConnection) As DataSet
 
 		Dim	dsReturn As DataSet
@@ -564,7 +564,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 	End Function
 
 	'Retrieve filtered table
-	Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection,
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection,
 												ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
 		' Exact-match filter into a data set. It follows the same parameter-name and AND rules as

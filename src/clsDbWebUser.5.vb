@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 
 #Region "Methods: Public Shared Retrieve"
 		''' <summary> Method to get a DataSet from table "WebUser".</summary>
-		Friend Overloads Shared Function GetDataSetSort( _
+		Friend Shared Function GetDataSetSort( _
 				ByVal strOrderBy As String, _
 				ByVal scConnection As SqlConnection, _
 				ByVal ParamArray aspParams() As SqlParameter) As DataSet
@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 			End Try
 		End Function
 		''' <summary> Method to get a DataSet from table "WebUser" using SQL 'LIKE" with wildcards for string parameter values</summary>
-		Friend Overloads Shared Function GetDataSetLike( _
+		Friend Shared Function GetDataSetLike( _
 				ByVal scConnection As SqlConnection, _
 				ByVal ParamArray aspParams() As SqlParameter) As DataSet
 			' Works like GetDataSetSort but uses LIKE for string values and adds no ORDER BY.
@@ -134,7 +134,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 			End Try
 		End Function
 		''' <summary> Method to get a DataSet from table "WebUser" using SQL 'LIKE" with wildcards for string parameter values</summary>
-		Friend Overloads Shared Function GetDataSetLikeSort( _
+		Friend Shared Function GetDataSetLikeSort( _
 				ByVal strOrderBy As String, _
 				ByVal scConnection As SqlConnection, _
 				ByVal ParamArray aspParams() As SqlParameter) As DataSet
@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 			End Try
 		End Function
 		''' <summary> Method to get a DataSet from table "WebUser".</summary>
-		Friend Overloads Shared Function GetDataSet( _
+		Friend Shared Function GetDataSet( _
 				ByVal scConnection As SqlConnection, _
 				ByVal guidWebUserID As Guid) As DataSet
 			' Looks up by WebUserID. AddWithValue infers the uniqueidentifier type from the Guid.
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 			End Try
 		End Function
 		''' <summary> Method to get a DataSet from table "WebUser".</summary>
-		Friend Overloads Shared Function GetDataSetSort( _
+		Friend Shared Function GetDataSetSort( _
 				ByVal strOrderBy As String, _
 				ByVal scConnection As SqlConnection, _
 				ByVal guidWebUserID As Guid) As DataSet
@@ -256,7 +256,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 			End Try
 		End Function
 		''' <summary> Method to get a single record row form table "WebUser".</summary>
-		Friend Overloads Shared Function GetRecord( _
+		Friend Shared Function GetRecord( _
 				ByVal scConnection As SqlConnection, _
 				ByVal guidWebUserID As Guid) As DataSet
 			' Runs the same key lookup as GetDataSet. The caller checks the row count of the
@@ -287,7 +287,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 			End Try
 		End Function
 		''' <summary> Method to get a record in table "WebUser" and return the DataSet.</summary>
-		Friend Overloads Shared Function GetRecord( _
+		Friend Shared Function GetRecord( _
 				ByVal scConnection As SqlConnection, _
 				ByVal ParamArray aspParams() As SqlParameter) As DataSet
 			' Uses exact "=" matches joined with AND, the same as GetDataSet but without a sort.
@@ -330,7 +330,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 			End Try
 		End Function
 		''' <summary> Method to get a record in table "WebUser" using SQL 'LIKE" with wildcards for string parameter values.</summary>
-		Friend Overloads Shared Function GetRecordLike( _
+		Friend Shared Function GetRecordLike( _
 				ByVal scConnection As SqlConnection, _
 				ByVal ParamArray aspParams() As SqlParameter) As DataSet
 			' Every String value is matched with LIKE, so a single pattern such as "%" on a text
@@ -380,7 +380,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 		End Function
 		''' <summary> Method to get a single data row form table "WebUser".</summary>
 		''' <returns>clsDtWebUser.clsDrWebUser</returns>
-		Friend Overloads Shared Function GetDataRow( _
+		Friend Shared Function GetDataRow( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction) As clsDbWebUser.clsDrWebUser
 			' Starts as Nothing so that an empty table gives the caller Nothing instead of a row.
@@ -414,7 +414,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 		End Function
 		''' <summary> Method to get a single record from table "WebUser".</summary>
 		''' <returns>clsDtWebUser.clsDrWebUser</returns>
-		Friend Overloads Shared Function GetDataRow( _
+		Friend Shared Function GetDataRow( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
 				ByVal ParamArray aspParams() As SqlParameter) As clsDbWebUser.clsDrWebUser
@@ -463,7 +463,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 		End Function
 		''' <summary> Method to get a single record from table "WebUser" using SQL 'LIKE" with wildcards for string parameter values.</summary>
 		''' <returns>clsDtWebUser.clsDrWebUser</returns>
-		Friend Overloads Shared Function GetDataRowLike( _
+		Friend Shared Function GetDataRowLike( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
 				ByVal ParamArray aspParams() As SqlParameter) As clsDbWebUser.clsDrWebUser
@@ -518,7 +518,7 @@ Partial Friend NotInheritable Class clsDbWebUser
 		' GetDataRow by the primary key
 		''' <summary> Method to get a single record from table "WebUser".</summary>
 		''' <returns>clsDtWebUser.clsDrWebUser</returns>
-		Friend Overloads Shared Function GetDataRow( _
+		Friend Shared Function GetDataRow( _
 				ByVal scConnection As SqlConnection, _
 				ByVal stTransaction As SqlTransaction, _
 				ByVal guidWebUserID As Guid) As clsDbWebUser.clsDrWebUser

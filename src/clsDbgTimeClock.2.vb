@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </summary>
    ''' <returns>The requested records as a data table.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDtMethod(System.String)"]/*' />
-   Friend Overloads Shared Function GetDataTable() As clsDbgTimeClock.clsDtgTimeClock
+   Friend Shared Function GetDataTable() As clsDbgTimeClock.clsDtgTimeClock
 
       ' Takes no filter and no sort, so every row of gTimeClock comes back in whatever order the
       ' server returns them.
@@ -102,7 +102,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data table.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDtSortMethod(System.String)"]/*' />
-   Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) _
+   Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) _
          As clsDbgTimeClock.clsDtgTimeClock
 
       ' CheckOrderBy runs while the query text is built, before the Try, so a rejected sort clause
@@ -185,7 +185,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data table.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDtMWPMethod(System.Data.SqlClient.SqlParameter[])"]/*' />
-   Friend Overloads Shared Function GetDataTable( _
+   Friend Shared Function GetDataTable( _
          ByVal ParamArray aspParams() As SqlParameter) _
          As clsDbgTimeClock.clsDtgTimeClock
 
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data table.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDtMWPSortMethod(System.String,System.Data.SqlClient.SqlParameter[])"]/*' />
-   Friend Overloads Shared Function GetDataTableSort( _
+   Friend Shared Function GetDataTableSort( _
          ByVal strOrderBy As String, _
          ByVal ParamArray aspParams() As SqlParameter) _
          As clsDbgTimeClock.clsDtgTimeClock
@@ -410,7 +410,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data table.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDtMLPMethod(System.Data.SqlClient.SqlParameter[])"]/*' />
-   Friend Overloads Shared Function GetDataTableLike( _
+   Friend Shared Function GetDataTableLike( _
          ByVal ParamArray aspParams() As SqlParameter) _
          As clsDbgTimeClock.clsDtgTimeClock
 
@@ -525,7 +525,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data table.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDtMLPSortMethod(System.String,System.Data.SqlClient.SqlParameter[])"]/*' />
-   Friend Overloads Shared Function GetDataTableLikeSort( _
+   Friend Shared Function GetDataTableLikeSort( _
          ByVal strOrderBy As String, _
          ByVal ParamArray aspParams() As SqlParameter) _
          As clsDbgTimeClock.clsDtgTimeClock
@@ -629,7 +629,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </summary>
    ''' <returns>The requested records as a data set.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDsMethod(System.String)"]/*' />
-   Friend Overloads Shared Function GetDataSet() As DataSet
+   Friend Shared Function GetDataSet() As DataSet
 
       ' Returns a plain DataSet rather than the typed table, with no filter and no sort.
       Dim strQuery As String
@@ -706,7 +706,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data set.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDsSortMethod(System.String)"]/*' />
-   Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
+   Friend Shared Function GetDataSetSort(ByVal strOrderBy As String) As DataSet
 
       ' CheckOrderBy runs before the Try here, so its rejection reaches the caller unwrapped.
       Dim strQuery As String
@@ -784,7 +784,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data set.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDsMWPMethod(System.Data.SqlClient.SqlParameter[])"]/*' />
-   Friend Overloads Shared Function GetDataSet( _
+   Friend Shared Function GetDataSet( _
          ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
       ' This is the exact-match filter of GetDataTable, returned in a DataSet table named
@@ -889,7 +889,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data set.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDsMWPSortMethod(System.String,System.Data.SqlClient.SqlParameter[])"]/*' />
-   Friend Overloads Shared Function GetDataSetSort( _
+   Friend Shared Function GetDataSetSort( _
          ByVal strOrderBy As String, _
          ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
@@ -990,7 +990,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
    ''' </param>
    ''' <returns>The requested records as a data set.</returns>
    ''' <include file='xmldoc.xml' path='doc/function[@name="Common_CodeWrite.DbgGetDsMLPMethod(System.Data.SqlClient.SqlParameter[])"]/*' />
-   Friend Overloads Shared Function GetDataSetLike( _
+   Friend Shared Function GetDataSetLike( _
          ByVal ParamArray aspParams() As SqlParameter) As DataSet
 
       ' This is the LIKE filter of GetDataTableLike, returned in a DataSet table named

@@ -350,18 +350,4 @@ Partial Friend NotInheritable Class clsDbgTimeClock
             Throw New System.ApplicationException("clsDbgTimeClock.GetDataSet: Error retrieving data from table ""gTimeClock"": " & ex.Message, ex)
         End Try
     End Function
-    ' Only column names, brackets, commas, dots, spaces and sort directions may form an ORDER BY clause.
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As System.String) As System.String
-        ' A Nothing sort string is passed through as is. The query then ends in "ORDER BY " with
-        ' nothing after it, fails at the server and surfaces as ApplicationException. An empty
-        ' string matches the pattern and ends the same way.
-        If strOrderBy Is Nothing Then Return strOrderBy
-        ' "[TimeClockQuarter] DESC, TimeClockTotal" passes, because it holds only word characters,
-        ' spaces, brackets and a comma. Anything containing a semicolon, quote, parenthesis or
-        ' hyphen is rejected before it reaches the query.
-        If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\]\.,]*$") Then
-            Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
-        End If
-        Return strOrderBy
-    End Function
 End Class

@@ -549,6 +549,68 @@ Partial Friend NotInheritable Class clsDbgTimeClock
 
   End Sub
 
+  ''' <summary>
+  ''' Reads the clock record that SetTimeclockData writes, together with the database's current
+  ''' time, on its own connection taken from g_strConnectionString. A client runs a running clock
+  ''' forward by the gap between dtCurrentTimestamp and dtUpdateTimestamp; both come from the
+  ''' server clock, so the client's own clock need not agree with it.
+  ''' </summary>
+  Friend Shared Sub GetTimeclockData(ByRef dtUpdateTimestamp As Date, _
+                                     ByRef dtCurrentTimestamp As Date, _
+                                     ByRef tsTotal As TimeSpan, _
+                                     ByRef tsTimeout As TimeSpan, _
+                                     ByRef tsQuarter As TimeSpan, _
+                                     ByRef gsState As GameState, _
+                                     ByRef blnConnected As Boolean, _
+                                     ByRef strSource As String)
+    Try
+
+      ' ******************************************************************************
+      ' Local variables
+      ' ******************************************************************************
+      Dim strSQL As String
+      Dim dtData As New DataTable("gTimeClock")
+      Dim drData As DataRow
+
+      ' ******************************************************************************
+      ' Execute query
+      ' ******************************************************************************
+      strSQL = "SELECT [TimeClockUpdateTimestamp], [TimeClockTotal], [TimeClockTimeout], [TimeClockQuarter], [TimeClockState], [TimeClockConnected], [TimeClockSource], CURRENT_TIMESTAMP AS [TimeClockCurrentTimestamp] FROM [gTimeClock]"
+      Using scConnection As New SqlConnection(g_strConnectionString)
+        scConnection.Open()
+        Using scCommand As New SqlCommand(strSQL, scConnection)
+          scCommand.CommandTimeout = 1
+          Using sdaAdapter As New SqlDataAdapter(scCommand)
+            sdaAdapter.Fill(dtData)
+          End Using
+        End Using
+        scConnection.Close()
+      End Using
+
+      ' ******************************************************************************
+      ' Return results
+      ' ******************************************************************************
+      ' Before the server first writes the clock the table is empty; Rows(0) then throws, which
+      ' reaches the caller as an ApplicationException with no output set.
+      drData = dtData.Rows(0)
+      dtUpdateTimestamp = CDate(drData("TimeClockUpdateTimestamp"))
+      dtCurrentTimestamp = CDate(drData("TimeClockCurrentTimestamp"))
+      ' The times are stored as whole milliseconds, as SetTimeclockData writes them.
+      tsTotal = TimeSpan.FromMilliseconds(CLng(drData("TimeClockTotal")))
+      tsTimeout = TimeSpan.FromMilliseconds(CLng(drData("TimeClockTimeout")))
+      tsQuarter = TimeSpan.FromMilliseconds(CLng(drData("TimeClockQuarter")))
+      gsState = clsTimeclockInterface.DecodeState(CStr(drData("TimeClockState")))
+      blnConnected = CBool(drData("TimeClockConnected"))
+      strSource = CStr(drData("TimeClockSource"))
+
+    Catch eThread As System.Threading.ThreadAbortException
+      Throw
+    Catch eSQL As Exception
+      Throw New ApplicationException("clsDbgTimeClock.GetTimeclockData: Error retrieving data from table ""gTimeClock"": " & eSQL.Message, eSQL)
+    End Try
+
+  End Sub
+
   Partial Friend Class clsDtgTimeClock
     Inherits TypedTableBase(Of clsDrgTimeClock)
 

@@ -3,7 +3,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
         Inherits Global.System.Data.TypedTableBase(Of clsDrgTimeClock)
 
 
-        Public Overloads Function AddgTimeClockRow(ByVal TimeClockUpdateTimestamp As Date, ByVal TimeClockTotal As Int64, ByVal TimeClockTimeout As Int64, ByVal TimeClockQuarter As Int64, ByVal TimeClockState As String, ByVal TimeClockConnected As Boolean, ByVal TimeClockSource As String) As clsDrgTimeClock
+        Public Function AddgTimeClockRow(ByVal TimeClockUpdateTimestamp As Date, ByVal TimeClockTotal As Int64, ByVal TimeClockTimeout As Int64, ByVal TimeClockQuarter As Int64, ByVal TimeClockState As String, ByVal TimeClockConnected As Boolean, ByVal TimeClockSource As String) As clsDrgTimeClock
             Dim a_gTimeClockRow As clsDrgTimeClock = CType(Me.NewRow, clsDrgTimeClock)
             ' Values must stay in the same order the columns are added in InitClass: index 0 is
             ' the timestamp, 1 total, 2 timeout, 3 quarter, 4 state, 5 connected, 6 source.

@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="guidMatchupID">(Guid) Criteria for field MatchupID.</param>
     ''' <returns>(DataRow) Resulting DataRow containing the values from the row found from the 
     ''' DB, or Nothing if not found.</returns>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
         ByVal scConnection As SqlConnection _
         , ByVal guidMatchupID As System.Guid _
     ) As clsDbmMatchup.clsDrmMatchup
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <summary>GetDataTable - Creates a new a DataTable with data retrieved from the DB following all macro rules.</summary>
     ''' <param name="scConnection">(SqlConnection) SQL Connection object.</param>
     ''' <returns>(DataTable) Resulting DataTable containing the rows found from the DB.</returns>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDbmMatchup.clsDtmMatchup
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDbmMatchup.clsDtmMatchup
 
         Try
             ' Create SELECT statement: SELECT [MatchupID], [MatchupPosition], [MatchupTag] FROM [mMatchup]
@@ -205,7 +205,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="strOrderBy">(String) ORDER BY sql statement.</param>
     ''' <param name="scConnection">(SqlConnection) SQL Connection object.</param>
     ''' <returns>(DataTable) Resulting DataTable containing the rows found from the DB.</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDbmMatchup.clsDtmMatchup
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDbmMatchup.clsDtmMatchup
 
         ' CheckOrderBy runs while the statement string is built, before any command exists. So an
         ' empty, Nothing or malformed sort fails without touching the database, wrapped by the
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="aspParams">(SqlParameter[]) Parameters collection.</param>
     ''' <returns>(DataTable) Resulting DataTable containing the rows found from the 
     ''' DB matching the criteria.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
         ByVal scConnection As SqlConnection _
         , ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDbmMatchup.clsDtmMatchup
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="aspParams">(SqlParameter[]) Parameters collection.</param>
     ''' <returns>(DataTable) Resulting DataTable containing the rows found from the 
     ''' DB matching the criteria.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String _
         , ByVal scConnection As SqlConnection _
         , ByVal ParamArray aspParams() As SqlParameter _
@@ -401,7 +401,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="aspParams">(SqlParameter[]) Parameters collection.</param>
     ''' <returns>(DataTable) Resulting DataTable containing the rows found from the 
     ''' DB matching the criteria.</returns>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
         ByVal scConnection As SqlConnection _
         , ByVal ParamArray aspParams() As SqlParameter _
     ) As clsDbmMatchup.clsDtmMatchup
@@ -485,7 +485,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="aspParams">(SqlParameter[]) Parameters collection.</param>
     ''' <returns>(DataTable) Resulting DataTable containing the rows found from the 
     ''' DB matching the criteria.</returns>
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
         ByVal strOrderBy As String _
         , ByVal scConnection As SqlConnection _
         , ByVal ParamArray aspParams() As SqlParameter _
@@ -567,7 +567,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="scConnection">(SqlConnection) SQL Connection object.</param>
     ''' <param name="guidMatchupID">(Guid) Criteria for field MatchupID.</param>
     ''' <returns>(DataTable) Resulting DataTable containing the rows found from the DB.</returns>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
         ByVal scConnection As SqlConnection _
         , ByVal guidMatchupID As System.Guid _
     ) As clsDbmMatchup.clsDtmMatchup
@@ -613,7 +613,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="scConnection">(SqlConnection) SQL Connection object.</param>
     ''' <param name="guidMatchupID">(Guid) Criteria for field MatchupID.</param>
     ''' <returns>(DataTable) Resulting DataTable containing the rows found from the DB.</returns>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String _
         , ByVal scConnection As SqlConnection _
         , ByVal guidMatchupID As System.Guid _
@@ -658,7 +658,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="scConnection">(SqlConnection) SQL Connection object.</param>
     ''' <returns>(DataSet) Resulting DataSet containing the rows found from the DB.
     ''' The returned DataSet contains a table named "mMatchup" in its first item containing the data.</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As DataSet
 
         Try
             ' Create SELECT statement: SELECT [MatchupID], [MatchupPosition], [MatchupTag] FROM [mMatchup]
@@ -699,7 +699,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <param name="scConnection">(SqlConnection) SQL Connection object.</param>
     ''' <returns>(DataSet) Resulting DataSet containing the rows found from the DB.
     ''' The returned DataSet contains a table named "mMatchup" in its first item containing the data.</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As DataSet
 
         ' The sort is checked while the statement is built, so a bad sort fails before any command
         ' is created or the connection is used.
@@ -745,7 +745,7 @@ Partial Friend NotInheritable Class clsDbmMatchup
     ''' <returns>(DataSet) Resulting DataSet containing the rows found from the DB matching the 
     ''' criteria. The returned DataSet contains a table named "mMatchup" in 
     ''' its first item containing the data.</returns>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
         ByVal scConnection As SqlConnection _
         , ByVal ParamArray aspParams() As SqlParameter _
     ) As DataSet

@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class clsDbpClubs
     Try
 
       ' This check runs inside Try, so a rejected sort order reaches the caller as an
-      ' ApplicationException wrapping the ArgumentException.
+      ' ApplicationException wrapping the one CheckOrderBy throws.
       CheckOrderBy(strOrderBy)
 
       Dim strSQL As String = "" & _
@@ -584,19 +584,6 @@ Partial Friend NotInheritable Class clsDbpClubs
 #End Region
 
 #Region "Private Shared Methods"
-
-  ''' <summary>
-  ''' The sort order is pasted into the SQL text rather than passed as a parameter, so every caller
-  ''' runs it through this check first. Only letters, digits, underscores, whitespace, dots,
-  ''' brackets and commas are allowed. "[ClubName] DESC, ClubLocation" passes, while Nothing, an
-  ''' empty string, or text with a semicolon, quote or dash throws ArgumentException.
-  ''' </summary>
-  Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-    'Sort order may hold only column names, brackets, dots, commas and spaces
-    If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\s\.\[\],]+$") Then
-      Throw New System.ArgumentException("Invalid sort order: " & strOrderBy)
-    End If
-  End Sub
 
 #End Region
 

@@ -7,21 +7,6 @@ Partial Friend NotInheritable Class clsDbpConfigurations
 
 #Region " Select "
 
-    ''' <summary>
-    ''' The ORDER BY text cannot be passed as a parameter, so it is checked before it is spliced in.
-    ''' Only letters, digits, underscores, brackets, whitespace, commas and dots are allowed.
-    ''' "[pConfigurationKey] DESC, pConfigurationValue" passes, but anything with quotes,
-    ''' semicolons, hyphens or parentheses throws. Nothing skips the check and is returned
-    ''' unchanged, and an empty string also matches.
-    ''' </summary>
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        If strOrderBy IsNot Nothing AndAlso _
-                Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") _
-                Then Throw New ApplicationException( _
-                          "Invalid ORDER BY clause: " & strOrderBy)
-        Return strOrderBy
-    End Function
-
     Friend Shared Function GetDataTableLikeSort( _
                   ByVal strOrderBy As String, _
                   ByVal scConnection As SqlConnection, _

@@ -1,18 +1,6 @@
 Partial Friend NotInheritable Class clsDbpGameDay
 
   ''' <summary>
-  ''' Sort text is spliced into the SQL as is, so only letters, digits, underscores, square
-  ''' brackets, spaces, commas and dots are allowed. For example, "[GameDayDate] DESC, GameDayID"
-  ''' passes, but anything with a quote, semicolon or parenthesis fails. Nothing and the empty
-  ''' string are also rejected, because the pattern needs at least one character.
-  ''' </summary>
-  Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-    If strOrderBy Is Nothing OrElse Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
-      Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-    End If
-  End Sub
-
-  ''' <summary>
   ''' Returns the first row matching every name/value pair joined with AND, or Nothing when no row
   ''' matches.
   ''' </summary>

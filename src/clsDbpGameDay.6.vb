@@ -101,7 +101,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' Provider. The provider does not support OLE transactions.</remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataTable(
+	Friend Shared Function GetDataTable(
 			 ByVal scConnection As SqlClient.SqlConnection _
 			,ByVal stTransaction As SqlClient.SqlTransaction _
 			) As clsDtpGameDay
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' Provider. The provider does not support OLE transactions.</remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataTableSort( _
+	Friend Shared Function GetDataTableSort( _
 			 ByVal strOrderBy As String _
 			,ByVal scConnection As SqlClient.SqlConnection _
 			,ByVal stTransaction As SqlClient.SqlTransaction _
@@ -241,7 +241,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' </remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataTable( _
+	Friend Shared Function GetDataTable( _
 					 ByVal scConnection As SqlClient.SqlConnection _
 					,ByVal stTransaction As SqlClient.SqlTransaction _
 					, ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -332,7 +332,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' </remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataTableSort( _
+	Friend Shared Function GetDataTableSort( _
 					 ByVal strOrderBy As String _
 					,ByVal scConnection As SqlClient.SqlConnection _
 					,ByVal stTransaction As SqlClient.SqlTransaction _
@@ -425,7 +425,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' </remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataTableLike( _
+	Friend Shared Function GetDataTableLike( _
 					 ByVal scConnection As SqlClient.SqlConnection _
 					,ByVal stTransaction As SqlClient.SqlTransaction _
 					, ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' </remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataTableLikeSort( _
+	Friend Shared Function GetDataTableLikeSort( _
 					 ByVal strOrderBy As String _
 					,ByVal scConnection As SqlClient.SqlConnection _
 					,ByVal stTransaction As SqlClient.SqlTransaction _
@@ -621,7 +621,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' Provider. The provider does not support OLE transactions.</remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataTable(
+	Friend Shared Function GetDataTable(
 			 ByVal scConnection As SqlClient.SqlConnection _
 			,ByVal stTransaction As SqlClient.SqlTransaction _
 			, ByVal guidGameDayID As Guid _
@@ -695,7 +695,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' Provider. The provider does not support OLE transactions.</remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataTableSort( _
+	Friend Shared Function GetDataTableSort( _
 			 ByVal strOrderBy As String _
 			,ByVal scConnection As SqlClient.SqlConnection _
 			,ByVal stTransaction As SqlClient.SqlTransaction _
@@ -778,7 +778,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' Provider. The provider does not support OLE transactions.</remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSet( _
+	Friend Shared Function GetDataSet( _
 			 ByVal scConnection As SqlClient.SqlConnection _
 			,ByVal stTransaction As SqlClient.SqlTransaction _
 			) As DataSet
@@ -847,7 +847,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' Provider. The provider does not support OLE transactions.</remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSetSort( _
+	Friend Shared Function GetDataSetSort( _
 			 ByVal strOrderBy As String _
 			,ByVal scConnection As SqlClient.SqlConnection _
 			,ByVal stTransaction As SqlClient.SqlTransaction _
@@ -920,7 +920,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' </remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSet( _
+	Friend Shared Function GetDataSet( _
 					 ByVal scConnection As SqlClient.SqlConnection _
 					,ByVal stTransaction As SqlClient.SqlTransaction _
 					, ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -1011,7 +1011,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 	''' </remarks>
 	''' <exception cref="ApplicationException">A database error occurred.</exception>
 	''' --------------------------------------------------------------------------------
-	Friend Overloads Shared Function GetDataSetSort( _
+	Friend Shared Function GetDataSetSort( _
 					 ByVal strOrderBy As String _
 					,ByVal scConnection As SqlClient.SqlConnection _
 					,ByVal stTransaction As SqlClient.SqlTransaction _

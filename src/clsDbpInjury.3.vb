@@ -618,23 +618,4 @@ Partial Friend NotInheritable Class clsDbpInjury
 
 #End Region 'Retrieve Methods
 
-    'Allows only column names, optionally qualified, each with an optional ASC or DESC
-    Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
-        ' The pattern accepts one or more comma-separated terms. Each term is a column name made
-        ' of word characters, optionally in square brackets and optionally preceded by a qualifier
-        ' and a dot, then an optional ASC or DESC in any letter case. For example, "PlayerID DESC,
-        ' [pInjury].[InjuryDateStart]" passes. Any text holding a semicolon, quote, parenthesis or
-        ' dash fails.
-        Const strPattern As String = "^\s*(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?(\s*,\s*(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?)*\s*$"
-        ' Nothing, an empty string and a blank string all fail, because the pattern needs at least
-        ' one word character. The callers wrap the ArgumentException raised here in their own
-        ' ApplicationException.
-        If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, strPattern, System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
-            Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-        End If
-        ' The text is returned unchanged, so surrounding spaces and letter case reach the SQL
-        ' exactly as given.
-        Return strOrderBy
-    End Function
-
 End Class

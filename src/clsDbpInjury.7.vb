@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDbpInjury
 
   ''' <summary>Returns data from the table, filtered by the given parameters.</summary>
   ''' <returns>A DataSet.</returns>
-  Friend Overloads Shared Function GetDataSet( _
+  Friend Shared Function GetDataSet( _
                     ByVal scConnection As SqlConnection, _
                     ByVal stTransaction As SqlTransaction, _
                     ByVal ParamArray aspParams() As SqlParameter _
@@ -89,7 +89,7 @@ Partial Friend NotInheritable Class clsDbpInjury
 
   ''' <summary>Returns data from the table, filtered by the given parameters and sorted.</summary>
   ''' <returns>A DataSet.</returns>
-  Friend Overloads Shared Function GetDataSetSort( _
+  Friend Shared Function GetDataSetSort( _
                     ByVal strOrderBy As String, _
                     ByVal scConnection As SqlConnection, _
                     ByVal stTransaction As SqlTransaction, _
@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class clsDbpInjury
 
   ''' <summary>Returns data from the table, filtered by the given parameters (strings with LIKE).</summary>
   ''' <returns>A DataSet.</returns>
-  Friend Overloads Shared Function GetDataSetLike( _
+  Friend Shared Function GetDataSetLike( _
                     ByVal scConnection As SqlConnection, _
                     ByVal stTransaction As SqlTransaction, _
                     ByVal ParamArray aspParams() As SqlParameter _
@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class clsDbpInjury
 
   ''' <summary>Returns data from the table, filtered by the given parameters (strings with LIKE) and sorted.</summary>
   ''' <returns>A DataSet.</returns>
-  Friend Overloads Shared Function GetDataSetLikeSort( _
+  Friend Shared Function GetDataSetLikeSort( _
                     ByVal strOrderBy As String, _
                     ByVal scConnection As SqlConnection, _
                     ByVal stTransaction As SqlTransaction, _
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class clsDbpInjury
   ''' <param name="guidInjuryID">The ID of the record to get.</param>
   ''' <returns>A DataSet.</returns>
   ''' <remarks>The SqlTransaction argument may be Nothing if no transaction is desired.</remarks>
-  Friend Overloads Shared Function GetDataSet( _
+  Friend Shared Function GetDataSet( _
                   ByVal scConnection As SqlConnection, _
                   ByVal stTransaction As SqlTransaction, _
                   ByVal guidInjuryID As Guid) As DataSet
@@ -371,7 +371,7 @@ Partial Friend NotInheritable Class clsDbpInjury
   ''' <param name="guidInjuryID">The ID of the record to get.</param>
   ''' <returns>A DataSet.</returns>
   ''' <remarks>The SqlTransaction argument may be Nothing if no transaction is desired.</remarks>
-  Friend Overloads Shared Function GetRecord( _
+  Friend Shared Function GetRecord( _
                   ByVal scConnection As SqlConnection, _
                   ByVal stTransaction As SqlTransaction, _
                   ByVal guidInjuryID As Guid) As DataSet
@@ -418,7 +418,7 @@ Partial Friend NotInheritable Class clsDbpInjury
   ''' <param name="aspParams">An Array of SqlParameter objects.</param>
   ''' <returns>A DataSet.</returns>
   ''' <remarks>The SqlTransaction argument may be nothing if no transaction is desired.</remarks>
-  Friend Overloads Shared Function GetRecord( _
+  Friend Shared Function GetRecord( _
                           ByVal scConnection As SqlConnection, _
                           ByVal stTransaction As SqlTransaction, _
                           ByVal ParamArray aspParams() As SqlParameter _
@@ -485,7 +485,7 @@ Partial Friend NotInheritable Class clsDbpInjury
 
   ''' <summary>Returns data from the table, filtered by the given parameters (strings with LIKE).</summary>
   ''' <returns>A DataSet.</returns>
-  Friend Overloads Shared Function GetRecordLike( _
+  Friend Shared Function GetRecordLike( _
                     ByVal scConnection As SqlConnection, _
                     ByVal stTransaction As SqlTransaction, _
                     ByVal ParamArray aspParams() As SqlParameter _

@@ -5,7 +5,7 @@ Imports System.Data.SqlClient
 Partial Friend NotInheritable Class clsDbpPlayCall
 
 #Region "Get Data Row Methods"
-Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrpPlayCall
+Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrpPlayCall
 
     Dim drpFound As clsDrpPlayCall = Nothing
 
@@ -88,7 +88,7 @@ End Function
 ''' <summary>
 ''' Looks up a single play call by key. Returns Nothing when the identifier has no row.
 ''' </summary>
-Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidPlayCallID As Guid) As clsDrpPlayCall
+Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal guidPlayCallID As Guid) As clsDrpPlayCall
 
     Dim drpFound As clsDrpPlayCall = Nothing
 
@@ -144,7 +144,7 @@ End Function
 ''' <summary>
 ''' Returns every row. The table is not disposed here, so the caller owns it.
 ''' </summary>
-Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtpPlayCall
+Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection) As clsDtpPlayCall
 
     Try
 
@@ -185,7 +185,7 @@ End Function
 ''' such as "[PlayCallDescription] DESC". An empty string leaves a bare ORDER BY, and the server
 ''' error comes back wrapped.
 ''' </summary>
-Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtpPlayCall
+Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtpPlayCall
 
     Try
 
@@ -225,7 +225,7 @@ End Function
 ''' Exact-match filter. Every value, strings included, is compared with "=", unlike the Like
 ''' variants.
 ''' </summary>
-Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtpPlayCall
+Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtpPlayCall
 
     Try
 
@@ -281,7 +281,7 @@ End Function
 ''' <summary>
 ''' Exact-match filter with sorting. With no parameters it sorts the whole table.
 ''' </summary>
-Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtpPlayCall
+Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtpPlayCall
 
     Try
 
@@ -338,7 +338,7 @@ End Function
 ''' Pattern filter. String values use LIKE and all other values use "=", exactly as GetDataRowLike
 ''' does, but every matching row is returned.
 ''' </summary>
-Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtpPlayCall
+Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtpPlayCall
 
     Try
 
@@ -396,7 +396,7 @@ End Function
 ''' <summary>
 ''' Pattern filter with sorting. strOrderBy is inserted unchanged after the filters.
 ''' </summary>
-Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtpPlayCall
+Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtpPlayCall
 
     Try
 
@@ -456,7 +456,7 @@ End Function
 ''' Same key lookup as GetDataRow, but it returns a table holding zero or one row instead of a
 ''' single row.
 ''' </summary>
-Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidPlayCallID As Guid) As clsDtpPlayCall
+Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidPlayCallID As Guid) As clsDtpPlayCall
 
     Try
 
@@ -498,7 +498,7 @@ End Function
 ''' <summary>
 ''' Filtering on the key gives at most one row, so the sort only matters if the key is not unique.
 ''' </summary>
-Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidPlayCallID As Guid) As clsDtpPlayCall
+Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidPlayCallID As Guid) As clsDtpPlayCall
 
     Try
 

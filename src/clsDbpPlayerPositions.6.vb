@@ -686,18 +686,6 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
     End Function
 
-    ' Allows only column names, brackets, dots, commas and spaces (e.g. "[PlayerPositionTitle] DESC")
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' A null sort makes Regex.IsMatch throw ArgumentNullException, and an empty string fails
-        ' the '+' in the pattern. Both end up as the wrapped ApplicationException in the callers.
-        ' Semicolons, quotes and parentheses are rejected: "[PlayerPositionTitle] DESC,
-        ' [PlayerPositionID]" passes, "LEN(PlayerPositionTitle)" does not.
-        If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]+$") Then
-            Throw New ApplicationException( _
-                "Invalid sort expression. Sort: " & strOrderBy)
-        End If
-    End Sub
-
 #End Region
 
 End Class

@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
 	''' <summary>
 	''' Inserts a record into the "pPlayers" table.
 	''' </summary>
-	Friend Overloads Shared Sub Insert(ByVal scConnection As SqlConnection, _
+	Friend Shared Sub Insert(ByVal scConnection As SqlConnection, _
 	ByVal stTransaction As SqlTransaction, _
 	ByVal guidPlayerID As Guid, _
 	ByVal strPlayerFullName As String, _
@@ -533,7 +533,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
 	''' <summary>
 	''' Returns a clsDrpPlayers object filled with the data taken from the "pPlayers" table.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow() As clsDbpPlayers.clsDrpPlayers
+	Friend Shared Function GetDataRow() As clsDbpPlayers.clsDrpPlayers
 
 		' Stays Nothing when the table has no rows, and that is what the caller gets back.
 		Dim drPlayers As clsDbpPlayers.clsDrpPlayers = Nothing

@@ -8,7 +8,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' parameter equals that parameter's value. All conditions are joined with AND. With no
     ''' parameters, the whole table comes back.
     ''' </summary>
-    Friend Shared Overloads Function GetRecord( _
+    Friend Shared Function GetRecord( _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams As SqlParameter() _
             ) As DataSet
@@ -58,7 +58,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' Same as GetRecord, except that string-valued parameters are matched with LIKE instead of
     ''' equality.
     ''' </summary>
-    Friend Shared Overloads Function GetRecordLike( _
+    Friend Shared Function GetRecordLike( _
             ByVal scConnection As SqlConnection, _
             ByVal ParamArray aspParams As SqlParameter() _
             ) As DataSet
@@ -100,7 +100,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' Reads pPlayers with no filter and no ORDER BY and returns the first row filled. Returns
     ''' Nothing when the table is empty.
     ''' </summary>
-    Friend Shared Overloads Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction _
             ) As clsDrpPlayers
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' Returns the first row whose named columns equal the parameter values, using the same
     ''' name-to-column rule as GetRecord. Returns Nothing when no row matches.
     ''' </summary>
-    Friend Shared Overloads Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter() _
@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' Single-row form of GetRecordLike, run inside the given transaction. String values match with
     ''' LIKE, all others with "=".
     ''' </summary>
-    Friend Shared Overloads Function GetDataRowLike( _
+    Friend Shared Function GetDataRowLike( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter() _
@@ -218,7 +218,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' <summary>
     ''' Looks up one player by PlayerID. Returns Nothing when no row has that identifier.
     ''' </summary>
-    Friend Shared Overloads Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal guidPlayerID As Guid _
@@ -250,7 +250,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' <summary>
     ''' Returns the whole pPlayers table as a typed table, in whatever order the server returns it.
     ''' </summary>
-    Friend Shared Overloads Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction _
             ) As clsDtpPlayers
@@ -277,7 +277,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' "[PlayerFullName] ASC, [PlayerGuernseyNum]". An empty string leaves a bare ORDER BY, which
     ''' fails and is wrapped in an ApplicationException.
     ''' </summary>
-    Friend Shared Overloads Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction _
@@ -302,7 +302,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' Returns all rows whose named columns equal the parameter values. Returns an empty table when
     ''' nothing matches.
     ''' </summary>
-    Friend Shared Overloads Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _
             ByVal ParamArray aspParams As SqlParameter() _
@@ -338,7 +338,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' Filtered and sorted form combining GetDataTable's equality rule with GetDataTableSort's
     ''' verbatim ORDER BY text.
     ''' </summary>
-    Friend Shared Overloads Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
             ByVal strOrderBy As String, _
             ByVal scConnection As SqlConnection, _
             ByVal stTransaction As SqlTransaction, _

@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 	''' Returns one row filtered by the given parameters, or Nothing when none match. Conditions are
 	''' joined with AND.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrtTimeOnGround
+	Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrtTimeOnGround
 	Dim drtResult As clsDrtTimeOnGround = Nothing
 	Dim lstFields As List(Of String)
 	Dim strSQL As String
@@ -122,7 +122,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 	''' <summary>
 	''' Returns the row with this primary key, or Nothing when it does not exist.
 	''' </summary>
-	Friend Overloads Shared Function GetDataRow(ByVal guidTimeOnGroundID As System.Guid) As clsDrtTimeOnGround
+	Friend Shared Function GetDataRow(ByVal guidTimeOnGroundID As System.Guid) As clsDrtTimeOnGround
 	Dim drtResult As clsDrtTimeOnGround = Nothing
 	Dim strSQL As String
 
@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 	''' <summary>
 	''' Returns every row in tTimeOnGround, unfiltered and in no set order.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTable() As clsDttTimeOnGround
+	Friend Shared Function GetDataTable() As clsDttTimeOnGround
 	Dim dttResult As clsDttTimeOnGround
 	Dim strSQL As String
 
@@ -244,7 +244,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 	''' Returns every row sorted by strOrderBy. The expression is written into the SQL text, so it
 	''' must name columns of tTimeOnGround.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDttTimeOnGround
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDttTimeOnGround
 	Dim dttResult As clsDttTimeOnGround
 	Dim strSQL As String
 
@@ -304,7 +304,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 	''' <summary>
 	''' Returns all rows matching every parameter exactly. No parameters returns the whole table.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDttTimeOnGround
+	Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDttTimeOnGround
 	Dim dttResult As clsDttTimeOnGround
 	Dim lstFields As List(Of String)
 	Dim strSQL As String
@@ -376,7 +376,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 	''' Filters by exact match on each parameter, as GetDataTable does, and then sorts by
 	''' strOrderBy.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
 				ByVal ParamArray aspParams() As SqlParameter) As clsDttTimeOnGround
 	Dim dttResult As clsDttTimeOnGround
 	Dim lstFields As List(Of String)
@@ -455,7 +455,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 	''' Returns all rows matching every parameter. String values are pattern matched and other types
 	''' must be equal.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDttTimeOnGround
+	Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDttTimeOnGround
 	Dim dttResult As clsDttTimeOnGround
 	Dim lstFields As List(Of String)
 	Dim strSQL As String

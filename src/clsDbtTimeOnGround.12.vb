@@ -9,21 +9,6 @@ Imports System.Threading
 Partial Friend NotInheritable Class clsDbtTimeOnGround
 
 	''' <summary>
-	''' Accepts a sort list of column names, square brackets, commas, dots and ASC or DESC words.
-	''' Any other character, such as a quote, semicolon or hyphen, throws before a query is built.
-	''' For example, "[PlayerID] DESC, [GameDayID]" passes and "PlayerID;" throws. Null or empty
-	''' text is returned unchanged.
-	''' </summary>
-	Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-
-		If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
-			Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-		End If
-		Return strOrderBy
-
-	End Function
-
-	''' <summary>
 	''' Builds one condition per parameter, taking the column name from the parameter name, and
 	''' sorts by strOrderBy. With no parameters there is no WHERE clause and every row is returned.
 	''' </summary>

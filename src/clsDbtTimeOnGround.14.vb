@@ -327,19 +327,4 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
         End Try
     End Function
 
-    ' Allows only column names, brackets, commas, dots and sort keywords in an ORDER BY list
-    Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' Nothing and "" are accepted without a check.
-        If String.IsNullOrEmpty(strOrderBy) Then Return
-        For Each c As Char In strOrderBy
-            ' The test is per character, not per name. "[PlayerID] DESC, ClubID" passes, while any
-            ' ';', quote, parenthesis or '-' rejects the whole string. Column names are not
-            ' verified here, so an unknown column fails only when the query runs.
-            ' Char.IsLetterOrDigit also accepts non-ASCII letters and digits.
-            If Not (Char.IsLetterOrDigit(c) OrElse Char.IsWhiteSpace(c) OrElse "[]_,.".IndexOf(c) >= 0) Then
-                Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
-            End If
-        Next
-    End Sub
-
 End Class

@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
     ''' only. An ID that matches no row updates nothing, and because the row count from
     ''' ExecuteNonQuery is ignored, no error is raised.
     ''' </summary>
-    Friend Overloads Shared Sub Update(ByVal guidTimeOnGroundID As System.Guid, _
+    Friend Shared Sub Update(ByVal guidTimeOnGroundID As System.Guid, _
                                        ByVal guidClubID As System.Guid, _
                                        ByVal guidPlayerID As System.Guid, _
                                        ByVal guidGameDayID As System.Guid, _
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
     ' e.g. clsDbtTimeOnGround.Update(SomeGuid, _
     '          New SqlDb.SqlParameter("@TimeOnGroundColumn1", strNewValue), _
     '          New SqlDb.SqlParameter("@TimeOnGroundColumn1", lngNewValue))
-    Friend Overloads Shared Sub Update(ByVal guidTimeOnGroundID As System.Guid, ByVal ParamArray aspParams As SqlDb.SqlParameter())
+    Friend Shared Sub Update(ByVal guidTimeOnGroundID As System.Guid, ByVal ParamArray aspParams As SqlDb.SqlParameter())
         ' The name is identical to the full-row overload's, so error messages read the same
         ' whichever overload is used.
         Const strProcedureName As String = "clsDbtTimeOnGround.Update"

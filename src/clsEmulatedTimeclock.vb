@@ -8,6 +8,17 @@ Partial Public Class clsEmulatedTimeclock
     Private m_tTimeclockThread As Threading.Thread
     Private m_swTimer As Stopwatch
 
+    ''' <summary>
+    ''' Starts Idle with a full quarter from Settings.QuarterTime and starts its 100 ms thread.
+    ''' </summary>
+    Public Sub New()
+        m_gsValueGameState = GameState.Idle
+        m_tsValueQuarterTime = Settings.QuarterTime
+        SetState(TimeSpan.Zero, TimeSpan.Zero, m_tsValueQuarterTime, GameState.Idle, True, "Internal")
+        m_tTimeclockThread = New Threading.Thread(AddressOf TimeclockThread)
+        m_tTimeclockThread.Start()
+    End Sub
+
     Protected Overrides Sub Destructor()
         ' Abort raises ThreadAbortException inside the loop, which exits. Join then waits at most
         ' 100 ms.
@@ -42,6 +53,42 @@ Partial Public Class clsEmulatedTimeclock
 
     Public Sub CommandAdjust(ByVal tsTime As TimeSpan)
         TimeUpdate(tsTime)
+    End Sub
+
+    ''' <summary>
+    ''' Quarter ended: back to Idle with total and timeout zero and a full quarter, reported on the
+    ''' next tick.
+    ''' </summary>
+    Public Sub CommandReset()
+        CommandUpdate(GameState.Idle, TimeSpan.Zero, TimeSpan.Zero, Settings.QuarterTime)
+    End Sub
+
+    ''' <summary>
+    ''' Running moves the total on and the quarter down, ending the quarter at zero; Timeout moves
+    ''' the total and the timeout. Idle and EndQuarter hold. The values are reported after the lock.
+    ''' </summary>
+    Private Sub TimeUpdate(ByVal tsTime As TimeSpan)
+        Dim tsTotal, tsTimeout, tsQuarter As TimeSpan
+        Dim gsState As GameState
+        SyncLock m_tTimeclockThread
+            Select Case m_gsValueGameState
+                Case GameState.Running
+                    m_tsValueTotalTime += tsTime
+                    m_tsValueQuarterTime -= tsTime
+                    If m_tsValueQuarterTime <= TimeSpan.Zero Then
+                        m_tsValueQuarterTime = TimeSpan.Zero
+                        m_gsValueGameState = GameState.EndQuarter
+                    End If
+                Case GameState.Timeout
+                    m_tsValueTotalTime += tsTime
+                    m_tsValueTimeoutTime += tsTime
+            End Select
+            tsTotal = m_tsValueTotalTime
+            tsTimeout = m_tsValueTimeoutTime
+            tsQuarter = m_tsValueQuarterTime
+            gsState = m_gsValueGameState
+        End SyncLock
+        OnTimeReceived(tsTotal, tsTimeout, tsQuarter, gsState)
     End Sub
 
     Private Sub TimeclockThread()

@@ -73,7 +73,7 @@ Public Class clsPlayerTimeOnGroundServer
             ' Switched onto the field: the part after the switch is field time and the rest is
             ' bench time.
             tsDeltaGround = tsTimeDifference
-            lngCurrentTime = (tsTimeDelta - tsTimeDifference).TotalMilliseconds
+            lngCurrentTime = tsTimeDifference.TotalMilliseconds
         ElseIf Not CBool(drRow.Item("TimeOnGroundCurrentlyOnBench")) And Not CBool(drRow.Item("TimeOnGroundCurrentlyOnBenchLast")) Then 'False and False
             'Ground->Ground
             tsDeltaBench = New TimeSpan(0, 0, 0)

@@ -83,7 +83,7 @@ Public Class clsRfidSM125
                             intChecksum = 0
 
                             For intIndex As Integer = 1 To intLength - 2
-                                intChecksum += m_bbBuffer.Item(intIndex)
+                                intChecksum += m_bbBuffer.Value(intIndex)
                             Next
 
                             ' The checksum is the low byte of the sum of bytes 1 to len+2. On a

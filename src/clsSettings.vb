@@ -8,9 +8,9 @@ Public Class clsSettings
 
 	'App Mode
 	Public ConnectionString As String
-	Public TimeclockPort As String
-	Public MatchupPort As String
-	Public RfidReaderPort As String
+	Public TimeclockPort As String = "Disabled"
+	Public MatchupPort As String = "Disabled"
+	Public RfidReaderPort As String = "Disabled"
 
 	'App Specific
 	Public ApplicationMode As ApplicationModeEnum
@@ -18,24 +18,27 @@ Public Class clsSettings
 
 	'Timeclock
 	<XmlIgnore()> Public QuarterTime As TimeSpan
-	Public ReadOnly Property QuarterTimeSeconds() As Long
+	Public Property QuarterTimeSeconds() As Long
 		Get
 			' Int truncates fractional seconds. For example, 20:30.9 gives 1230.
 			Return Int(QuarterTime.TotalSeconds)
 		End Get
+		Set(ByVal lngValue As Long)
+			QuarterTime = TimeSpan.FromSeconds(lngValue)
+		End Set
 	End Property
 
 	'Matchup Colors
-	Public MatchupColorsOppoBench As MatchupColors
-	Public MatchupColorsOppoField As MatchupColors
-	Public MatchupColorsOppoSub As MatchupColors
-	Public MatchupColorsHomeBench As MatchupColors
-	Public MatchupColorsHomeField As MatchupColors
-	Public MatchupColorsHomeSub As MatchupColors
+	Public MatchupColorsOppoBench As New MatchupColors
+	Public MatchupColorsOppoField As New MatchupColors
+	Public MatchupColorsOppoSub As New MatchupColors
+	Public MatchupColorsHomeBench As New MatchupColors
+	Public MatchupColorsHomeField As New MatchupColors
+	Public MatchupColorsHomeSub As New MatchupColors
 	Public MatchupBorderWidth As Integer
 
-	Public MatchupFontFamily As String
-	Public MatchupFontSize As Single
+	Public MatchupFontFamily As String = "Microsoft Sans Serif"
+	Public MatchupFontSize As Single = 8.25
 	''' <summary>
 	''' FontStyle is a flags enum, so combined styles serialize as space-separated names, such as
 	''' "Bold Italic".
@@ -43,8 +46,8 @@ Public Class clsSettings
 	Public MatchupFontStyle As FontStyle
 
 	Public RotationBenchColors As Boolean
-	Public RotationNoteFontFamily As String
-	Public RotationNoteFontSize As Single
+	Public RotationNoteFontFamily As String = "Microsoft Sans Serif"
+	Public RotationNoteFontSize As Single = 8.25
 	Public RotationNoteFontStyle As FontStyle
 
 	''' <summary>

@@ -971,6 +971,16 @@ Public Class frmConfigClubPlayer
 
     End Sub
 
+    ''' <summary>
+    ''' Selecting a player in the list loads it. Items are keyed by the PlayerID string.
+    ''' </summary>
+    Private Sub ebPlayerMenu_ActiveItemChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs)
+
+        'Load the selected player
+        If Not e.Item Is Nothing Then LoadPlayer(New Guid(e.Item.Key))
+
+    End Sub
+
 #End Region
 
 End Class

@@ -92,7 +92,8 @@ Public Class frmFullscreenParent
 
         Text = "GameDay " & Settings.ApplicationMode.ToString & " - Version " & Application.ProductVersion.ToString
         If m_frmDisplayedForm IsNot Nothing Then
-            m_frmDisplayedForm.MdiParent = Me
+            ' Mono refuses a form with an MDI parent inside a panel; a non-top-level form docks the same.
+            m_frmDisplayedForm.TopLevel = False
             m_frmDisplayedForm.Parent = pnlParent
             m_frmDisplayedForm.Dock = DockStyle.Fill
             m_frmDisplayedForm.Show()
@@ -130,9 +131,8 @@ Public Class frmFullscreenParent
     Private Sub frmParent_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If m_frmDisplayedForm IsNot Nothing Then
             RemoveHandler m_frmDisplayedForm.TextChanged, AddressOf ChildForm_TextChanged
-            m_frmDisplayedForm.Parent = Nothing
-            m_frmDisplayedForm.MdiParent = Nothing
             m_frmDisplayedForm.Close()
+            m_frmDisplayedForm.Parent = Nothing
             m_frmDisplayedForm.Dispose()
             m_frmDisplayedForm = Nothing
         End If

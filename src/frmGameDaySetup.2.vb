@@ -1,4 +1,4 @@
-Imports DBOManager
+Imports DBOManager = GameDay
 
 Partial Public Class frmGameDaySetup
     Inherits clsScreenSuperClass

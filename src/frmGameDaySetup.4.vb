@@ -10,7 +10,7 @@ Partial Public Class frmGameDaySetup
     ''' </summary>
     Private Sub butHomeTeamRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butHomeTeamRemove.Click
 
-        Dim guidIDs As ArrayList
+        Dim guidIDs As List(Of Guid)
         Dim GameDayPlayersRow As DataRow
 
         Try
@@ -60,7 +60,7 @@ Partial Public Class frmGameDaySetup
     ''' </summary>
     Private Sub butHomeTeamRemoveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butHomeTeamRemoveAll.Click
 
-        Dim guidIDs As ArrayList
+        Dim guidIDs As List(Of Guid)
         Dim GameDayPlayersRow As DataRow
 
         Try
@@ -106,7 +106,7 @@ Partial Public Class frmGameDaySetup
     ''' </summary>
     Private Sub cbOppositionTeam_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOppositionTeam.SelectedIndexChanged
 
-        Dim guidIDs As ArrayList
+        Dim guidIDs As List(Of Guid)
         Dim GameDayPlayersRow As DataRow
 
         ' Store the newly selected team ID
@@ -337,7 +337,7 @@ Partial Public Class frmGameDaySetup
     ''' </summary>
     Private Sub butOppositionTeamAddAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOppositionTeamAddAll.Click
 
-        Dim guidIDs As ArrayList
+        Dim guidIDs As List(Of Guid)
         Dim GameDayPlayersRow As DataRow
         ' These two are never assigned, so every minutes and slot argument of the time-on-ground
         ' insert is passed as Nothing.
@@ -386,7 +386,7 @@ Partial Public Class frmGameDaySetup
     ''' </summary>
     Private Sub butOppositionTeamAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOppositionTeamAdd.Click
 
-        Dim guidIDs As ArrayList
+        Dim guidIDs As List(Of Guid)
         Dim GameDayPlayersRow As DataRow
         Dim lngPlayerMins As Long?
         Dim intPlayerSlot As Integer?

@@ -18,7 +18,6 @@ Public Class frmMatchUps
 
     Public Sub New(ByVal intGuernsey As Integer, ByVal strName As String, ByVal guidID As Guid)
 
-      MyBase.New()
 
       ' *** Initialize structure fields.
       Me.intPlayerGuernsey = intGuernsey
@@ -181,7 +180,7 @@ Public Class frmMatchUps
 
       ' Home club players are added first, so a tag shared by both clubs keeps the home entry and
       ' is skipped for the opposition. Within one club, the first row with a tag wins.
-      For Each dtrPlayer In (From row As DataRow In dttClubPlayers.Rows Where Not row.IsNull("PlayerTag") AndAlso Not String.IsNullOrEmpty(CType(row.Item("PlayerTag"), String)) AndAlso lstPlayersToGet.Contains(CType(row.Item("PlayerID"), Guid)) Select row)
+      For Each dtrPlayer In (From row As DataRow In dttClubPlayers.Rows.Cast(Of DataRow)() Where Not row.IsNull("PlayerTag") AndAlso Not String.IsNullOrEmpty(CType(row.Item("PlayerTag"), String)) AndAlso lstPlayersToGet.Contains(CType(row.Item("PlayerID"), Guid)) Select row)
         If Not Me.m_dicPlayers.ContainsKey(CType(dtrPlayer("PlayerTag"), String)) Then
           playerEntry = New PlayerEntry(CType(dtrPlayer("PlayerGuernseyNum"), Integer), CType(dtrPlayer("PlayerAbbrName"), String), CType(dtrPlayer("PlayerID"), Guid))
           Me.m_dicPlayers.Add(CType(dtrPlayer("PlayerTag"), String), playerEntry)
@@ -189,7 +188,7 @@ Public Class frmMatchUps
         End If
       Next
 
-      For Each dtrPlayer In (From row As DataRow In dttOtherClubPlayers.Rows Where Not row.IsNull("PlayerTag") AndAlso Not String.IsNullOrEmpty(CType(row.Item("PlayerTag"), String)) AndAlso lstPlayersToGet.Contains(CType(row.Item("PlayerID"), Guid)) Select row)
+      For Each dtrPlayer In (From row As DataRow In dttOtherClubPlayers.Rows.Cast(Of DataRow)() Where Not row.IsNull("PlayerTag") AndAlso Not String.IsNullOrEmpty(CType(row.Item("PlayerTag"), String)) AndAlso lstPlayersToGet.Contains(CType(row.Item("PlayerID"), Guid)) Select row)
         If Not Me.m_dicPlayers.ContainsKey(CType(dtrPlayer("PlayerTag"), String)) Then
           playerEntry = New PlayerEntry(CType(dtrPlayer("PlayerGuernseyNum"), Integer), CType(dtrPlayer("PlayerAbbrName"), String), CType(dtrPlayer("PlayerID"), Guid))
           Me.m_dicPlayers.Add(CType(dtrPlayer("PlayerTag"), String), playerEntry)
@@ -207,7 +206,7 @@ Public Class frmMatchUps
 
     Me.m_dicAllPlayers.Clear()
 
-    For Each dtrPlayer In (From row As DataRow In dttClubPlayers.Rows Where Not row.IsNull("PlayerTag") AndAlso Not String.IsNullOrEmpty(CType(row.Item("PlayerTag"), String)) Select row)
+    For Each dtrPlayer In (From row As DataRow In dttClubPlayers.Rows.Cast(Of DataRow)() Where Not row.IsNull("PlayerTag") AndAlso Not String.IsNullOrEmpty(CType(row.Item("PlayerTag"), String)) Select row)
       If Not Me.m_dicAllPlayers.ContainsKey(CType(dtrPlayer("PlayerTag"), String)) Then
         playerEntry = New PlayerEntry(CType(dtrPlayer("PlayerGuernseyNum"), Integer), CType(dtrPlayer("PlayerAbbrName"), String), CType(dtrPlayer("PlayerID"), Guid))
         Me.m_dicAllPlayers.Add(CType(dtrPlayer("PlayerTag"), String), playerEntry)
@@ -249,22 +248,22 @@ Public Class frmMatchUps
         For intCount = 0 To modGlobals.g_mbiMatchup.PositionCount - 1
 
           'Get the players guernsey number.
-          If Not String.IsNullOrEmpty(modGlobals.g_mbiMatchup.Texts(intCount)) Then
-            If Me.m_dicPlayers.ContainsKey(modGlobals.g_mbiMatchup.Texts(intCount)) AndAlso Me.m_dicIsHomePlayer.ContainsKey(modGlobals.g_mbiMatchup.Texts(intCount)) Then
-              playerEntry = Me.m_dicPlayers.Item(modGlobals.g_mbiMatchup.Texts(intCount))
+          If Not String.IsNullOrEmpty(modGlobals.g_mbiMatchup.PositionValue(intCount)) Then
+            If Me.m_dicPlayers.ContainsKey(modGlobals.g_mbiMatchup.PositionValue(intCount)) AndAlso Me.m_dicIsHomePlayer.ContainsKey(modGlobals.g_mbiMatchup.PositionValue(intCount)) Then
+              playerEntry = Me.m_dicPlayers.Item(modGlobals.g_mbiMatchup.PositionValue(intCount))
               ' Every player placed on the grid must have a time-on-ground row. Otherwise the
               ' bench count or flash state lookup throws, the rest of this tick's positions are
               ' skipped, and the connection is shown as down.
-              Me.mufField(Me.m_amlLocations(intCount).LocationX, Me.m_amlLocations(intCount).LocationY) = New ucMatchupField.MatchUpPosition(playerEntry.intPlayerGuernsey, playerEntry.strPlayerName, dicPlayerBenchCount(playerEntry.guidPlayerID), Me.m_dicIsHomePlayer(modGlobals.g_mbiMatchup.Texts(intCount)), dicPlayerTimeFlashState(playerEntry.guidPlayerID), Me.GetCellColor(Me.m_dicIsHomePlayer(modGlobals.g_mbiMatchup.Texts(intCount)), Me.m_amlLocations(intCount).LocationX, Me.m_amlLocations(intCount).LocationY))
-            ElseIf Me.m_dicAllPlayers.ContainsKey(modGlobals.g_mbiMatchup.Texts(intCount)) Then
-              playerEntry = Me.m_dicAllPlayers.Item(modGlobals.g_mbiMatchup.Texts(intCount))
+              Me.mufField(Me.m_amlLocations(intCount).LocationX, Me.m_amlLocations(intCount).LocationY) = New ucMatchupField.MatchUpPosition(playerEntry.intPlayerGuernsey, playerEntry.strPlayerName, dicPlayerBenchCount(playerEntry.guidPlayerID), Me.m_dicIsHomePlayer(modGlobals.g_mbiMatchup.PositionValue(intCount)), dicPlayerTimeFlashState(playerEntry.guidPlayerID), Me.GetCellColor(Me.m_dicIsHomePlayer(modGlobals.g_mbiMatchup.PositionValue(intCount)), Me.m_amlLocations(intCount).LocationX, Me.m_amlLocations(intCount).LocationY))
+            ElseIf Me.m_dicAllPlayers.ContainsKey(modGlobals.g_mbiMatchup.PositionValue(intCount)) Then
+              playerEntry = Me.m_dicAllPlayers.Item(modGlobals.g_mbiMatchup.PositionValue(intCount))
               ' A tag from any club that is not on this game day's roster is still drawn, in fixed
               ' orange colours, as home with no flashing. It still needs a time-on-ground row for
               ' its bench count.
               Me.mufField(Me.m_amlLocations(intCount).LocationX, Me.m_amlLocations(intCount).LocationY) = New ucMatchupField.MatchUpPosition(playerEntry.intPlayerGuernsey, playerEntry.strPlayerName, dicPlayerBenchCount(playerEntry.guidPlayerID), True, 0, New modGlobals.MatchupColors(Color.Orange, Color.Black, Color.Orange, Color.White))
             Else
               ' Text that matches no known tag is shown as it stands.
-              Me.mufField(Me.m_amlLocations(intCount).LocationX, Me.m_amlLocations(intCount).LocationY) = New ucMatchupField.MatchUpPosition(modGlobals.g_mbiMatchup.Texts(intCount), New modGlobals.MatchupColors(Color.Orange, Color.Black, Color.Orange, Color.White))
+              Me.mufField(Me.m_amlLocations(intCount).LocationX, Me.m_amlLocations(intCount).LocationY) = New ucMatchupField.MatchUpPosition(modGlobals.g_mbiMatchup.PositionValue(intCount), New modGlobals.MatchupColors(Color.Orange, Color.Black, Color.Orange, Color.White))
             End If
           Else
             ' Empty text clears the cell, so a player moved off a position disappears on the next

@@ -1,6 +1,5 @@
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.Misc
-Imports CrystalDecisions
 Imports CrystalDecisions.CrystalReports
 Imports CrystalDecisions.ReportSource
 Imports CrystalDecisions.Shared
@@ -111,7 +110,7 @@ Partial Public Class frmRotations
         For x As Integer = 0 To m_arcColumns.Length - 1
             'For each column, we want to sort players by their order.
             Dim PlayerX = From p As clsPlayerRotations In m_lstPlayers _
-                        Where p.Col = x
+                        Where p.Column = x
 
             For y As Integer = 0 To m_arcColumns(x).arpPlayers.Length - 1
                 Dim PlayerY = From p As clsPlayerRotations In PlayerX _
@@ -327,7 +326,7 @@ Partial Public Class frmRotations
                     ' ordered by row and then column. For slots at (row 2, col 0) and (row 1, col
                     ' 3), the row 1, col 3 slot flashes.
                     For Each pPlayer As clsPlayerRotations In (From p1 As clsPlayerRotations In (From p2 As clsPlayerRotations In m_lstPlayers Where p2.PlayerID = newGuid) _
-                                                                         Where p1.Row >= 1 Order By p1.Row, p1.Col)
+                                                                         Where p1.Row >= 1 Order By p1.Row, p1.Column)
                         pPlayer.Flashing = True
                         Exit For
                     Next

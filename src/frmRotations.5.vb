@@ -1,5 +1,4 @@
 Imports System.Drawing.Printing
-Imports GameDay.clsEnum
 
 Partial Public Class frmRotations
     Inherits clsScreenSuperClass
@@ -34,7 +33,7 @@ Partial Public Class frmRotations
         SyncLock m_lstPlayers
             For i As Integer = 0 To m_arcColumns.Length - 1
                 If sender Is m_arcColumns(i).pnlBench Then
-                    If m_intDragDropSource = enumDragDropSource.enumRotationsPlayer Then
+                    If m_intDragDropSource = DragSource.Bench Then
                         r = GetPlayer(m_intDragDropRow, m_intDragDropColumn)
                         ' KeyState bit 8 is the Ctrl key. A Ctrl-drop adds a second record for the
                         ' same player and leaves the dragged one in place.
@@ -61,7 +60,7 @@ Partial Public Class frmRotations
         SyncLock m_lstPlayers
             For i As Integer = 0 To m_arcColumns.Length - 1
                 If sender Is m_arcColumns(i).pnlNext Then
-                    If m_intDragDropSource = enumDragDropSource.enumRotationsPlayer Then
+                    If m_intDragDropSource = DragSource.Bench Then
                         r = GetPlayer(m_intDragDropRow, m_intDragDropColumn)
                         If e.KeyState And 8 Then
                             DropNew(r.PlayerID, 1, i)
@@ -92,7 +91,7 @@ Partial Public Class frmRotations
                     ' BoundInsertRow later pulls rows past the end back.
                     intDestRow = CInt(Int(pntPoint.Y / (rpPos1_01.Height + 6)) + 2)
 
-                    If m_intDragDropSource = enumDragDropSource.enumRotationsPlayer Then
+                    If m_intDragDropSource = DragSource.Bench Then
                         If e.KeyState And 8 Then
                             DropNew(prPlayer.PlayerID, intDestRow, i)
                         Else

@@ -98,6 +98,14 @@ Partial Public Class frmRotations
     ''' time a drag starts and are never reset here.
     ''' </summary>
     Private m_intDragDropSource As Integer
+    ''' <summary>
+    ''' Where a drag began: a slot (Bench) or the squad list (BenchPlayers). Above zero means armed.
+    ''' </summary>
+    Private Enum DragSource
+        None = 0
+        Bench
+        BenchPlayers
+    End Enum
     Private m_guidDragDropPlayerID As Guid
     Private m_intDragDropRow As Integer
     Private m_intDragDropColumn As Integer

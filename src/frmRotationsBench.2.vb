@@ -18,7 +18,7 @@ Partial Public Class frmRotationsBench
         ' Add any initialization after the InitializeComponent() call.
         m_guidGameDayID = guidGameDayID
 
-        ' The array index is the DisplayColumn value matched during assignment.
+        ' The array index is the Column value matched during assignment.
         m_arcColumns = {New RotationColumn(lblNote1, rpBench1, rpNext1, rpPos1_01, rpPos1_02, rpPos1_03, rpPos1_04, rpPos1_05, rpPos1_06),
                         New RotationColumn(lblNote2, rpBench2, rpNext2, rpPos2_01, rpPos2_02, rpPos2_03, rpPos2_04, rpPos2_05, rpPos2_06),
                         New RotationColumn(lblNote3, rpBench3, rpNext3, rpPos3_01, rpPos3_02, rpPos3_03, rpPos3_04, rpPos3_05, rpPos3_06),
@@ -178,9 +178,9 @@ Partial Public Class frmRotationsBench
         Dim m_lstFilledGuids As New List(Of Guid)
 
         For intColumn As Integer = 0 To m_arcColumns.Length - 1
-            Dim lstByColumn = From m_Player In m_lstPlayers Where m_Player.DisplayColumn = intColumn
+            Dim lstByColumn = From m_Player In m_lstPlayers Where m_Player.Column = intColumn
             For intPos As Integer = 0 To m_arcColumns(intColumn).arpPlayers.Length - 1
-                Dim lstByPos = From m_Player In lstByColumn Where m_Player.DisplayPosition = intPos
+                Dim lstByPos = From m_Player In lstByColumn Where m_Player.Row = intPos
                 ' The query is deferred, so Count and First each re-scan m_lstPlayers; callers
                 ' hold the list lock. When several players share a slot only the first gets the
                 ' panel.

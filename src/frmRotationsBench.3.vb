@@ -141,7 +141,7 @@ Partial Public Class frmRotationsBench
         Public lblNote As Label
         Public arpPlayers() As ucRotationsBenchPlayer
 
-        Public Sub New(ByVal lblNote As Label, ByVal arpPlayers() As ucRotationsBenchPlayer)
+        Public Sub New(ByVal lblNote As Label, ByVal ParamArray arpPlayers() As ucRotationsBenchPlayer)
             Me.lblNote = lblNote
             Me.arpPlayers = arpPlayers
         End Sub

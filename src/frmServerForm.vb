@@ -392,7 +392,7 @@ Public Class frmServerForm
     End Sub
 
     'Handle timeclock display updates
-    Private Sub m_tsClockSwitch_Connect() Handles m_tsClockSwitch.Connect
+    Private Sub m_tsClockSwitch_Connect() Handles m_tsClockSwitch.Connect, m_tsClockSwitch.SourceChanged
         ' Clock events can come from another thread. BeginInvoke queues the refresh on the UI
         ' thread without blocking the clock.
         If Me.InvokeRequired Then
@@ -481,7 +481,7 @@ Public Class frmServerForm
                     butTimeclockRun.Enabled = True
                     butTimeclockTimeout.Enabled = True
                     butTimeclockReset.Enabled = False
-                Case GameState.Quarter
+                Case GameState.Running
                     butTimeclockRun.Enabled = False
                     butTimeclockTimeout.Enabled = True
                     butTimeclockReset.Enabled = True
@@ -780,6 +780,22 @@ Public Class frmServerForm
                 End Using
             End Using
         End SyncLock
+    End Sub
+    ''' <summary>
+    ''' Runs each second on the update task's thread: accrues the change of the server clock's total
+    ''' since the last tick, and requests End Quarter once the quarter is over.
+    ''' </summary>
+    Private Sub m_pttDatabaseUpdate_TimerExpire(ByVal sender As Object, ByVal e As EventArgs)
+        Dim tsTotal As TimeSpan = m_tsClockServer.Total
+        Dim gsState As GameState = m_tsClockServer.State
+        Dim blnRunning As Boolean = (gsState = GameState.Running Or gsState = GameState.Timeout)
+        ' A quarter that was ended stays ended until the clock runs again.
+        If blnRunning Then m_blnQuarterEnded = False
+        If Not m_blnQuarterEnded And (gsState = GameState.EndQuarter Or m_tsClockServer.Quarter = TimeSpan.Zero) Then m_blnRequestEndOfQuarter = True
+        ' After a failed update the next tick carries this second's change with its own.
+        TimeOnGroundUpdateTimers(tsTotal - m_tsToGLastTotalTime, blnRunning)
+        m_tsToGLastTotalTime = tsTotal
+        m_dLastDateTime = Now()
     End Sub
     Private Sub TimeOnGroundUpdateTimers(ByVal tsTimeDelta As TimeSpan, ByVal blnTimeClockRunning As Boolean)
         SyncLock m_objSyncObject

@@ -50,6 +50,13 @@ Public Class frmTiming
         End SyncLock
     End Sub
 
+    Private Sub butReset_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        SyncLock m_dicTimes
+            m_dicTimes.Clear()
+            m_swStopwatch.Restart()
+        End SyncLock
+    End Sub
+
     Sub StartTiming(ByVal strModule As String, ByVal strTimingPoint As String)
         Dim teEntry As TimingEntry
         SyncLock m_dicTimes

@@ -1,7 +1,7 @@
 Option Explicit On
 Option Strict On
 
-Imports System.Windows.Forms.VisualStyles
+Imports PushButtonState = System.Windows.Forms.VisualStyles.PushButtonState
 
 Imports GameDay.modGraphics
 

@@ -1,0 +1,123 @@
+''' <summary>
+''' Client mode on the SQL Server stand-in: frmParent opening each client screen, choosing the
+''' current play call, and the statistics report's data (modReports.BuildDataSet). Needs DISPLAY.
+''' </summary>
+Public Class ClientTests
+    Implements IClassFixture(Of SqlServerFixture), IDisposable
+
+    Private ReadOnly m_guidHomeClubID As Guid
+    Private ReadOnly m_guidGameDayID As Guid
+
+    ''' <summary>
+    ''' Each test gets a new current game day in quarter 2, home against an opposition club.
+    ''' </summary>
+    Public Sub New(ByVal fixture As SqlServerFixture)
+        modGlobals.Settings = New clsSettings With {.RfidReaderPort = "Disabled"}
+        g_tiTimeclock = New clsTimeclockClient
+        g_mbiMatchup = New clsMatchupBoardClient
+        m_guidHomeClubID = clsDbpClubs.Insert("Home " & Guid.NewGuid.ToString("N"), "Home", "Here", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+        Dim guidOppositionID As Guid = clsDbpClubs.Insert("Away " & Guid.NewGuid.ToString("N"), "Away", "There", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+        m_guidGameDayID = clsDbpGameDay.Insert(m_guidHomeClubID, guidOppositionID, Date.Today, 2, False)
+        clsDbpGameDay.SetCurrentGameDay(m_guidGameDayID)
+    End Sub
+
+    ''' <summary>
+    ''' ToolStripItemCollection.Find does not look into drop-downs under Mono.
+    ''' </summary>
+    Private Shared Function FindItem(ByVal tsicItems As ToolStripItemCollection, ByVal strName As String) As ToolStripMenuItem
+        For Each mnu As ToolStripMenuItem In tsicItems.OfType(Of ToolStripMenuItem)()
+            Dim mnuFound As ToolStripMenuItem = If(mnu.Name = strName, mnu, FindItem(mnu.DropDownItems, strName))
+            If mnuFound IsNot Nothing Then Return mnuFound
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        g_tiTimeclock.Dispose()
+        g_tiTimeclock = Nothing
+        g_mbiMatchup.Dispose()
+        g_mbiMatchup = Nothing
+    End Sub
+
+    <Theory>
+    <InlineData("mnuGameDaySetup", GetType(frmGameDaySetup))>
+    <InlineData("mnuRotationsSetupQ3", GetType(frmRotations))>
+    <InlineData("mnuRotationsInGame", GetType(frmRotations))>
+    <InlineData("mnuMatchUps", GetType(frmMatchUps))>
+    <InlineData("mnuPlayCalls", GetType(frmConfigPlayCall))>
+    <InlineData("mnuRotationLabels", GetType(frmConfigRotationLabels))>
+    Public Sub MenuEntry_OpensItsScreenDockedAndClosesItWithTheWindow(ByVal strMenuItem As String, ByVal typScreen As Type)
+        Dim frmScreen As clsScreenSuperClass
+        Using frm As New frmParent
+            frm.Show()
+            FindItem(frm.msMenu.Items, strMenuItem).PerformClick()
+            Application.DoEvents()
+            frmScreen = frm.pnlParent.Controls.OfType(Of clsScreenSuperClass)().Single()
+            Assert.IsType(typScreen, frmScreen)
+            Assert.True(frmScreen.Visible)
+            Assert.Equal(DockStyle.Fill, frmScreen.Dock)
+            Assert.Contains("[" & frmScreen.Text & "]", frm.Text)
+            frm.Close()
+        End Using
+        Assert.True(frmScreen.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub PlayCallMenu_OffersActiveCallsAndMakesTheChosenOneTheOnlyCurrent()
+        Dim strSuffix As String = Guid.NewGuid.ToString("N")
+        Dim guidWasCurrent As Guid = clsDbpPlayCall.Insert("Zone " & strSuffix, True, True)
+        Dim guidChosen As Guid = clsDbpPlayCall.Insert("Press " & strSuffix, True, False)
+        clsDbpPlayCall.Insert("Retired " & strSuffix, False, False)
+        Using frm As New frmParent
+            frm.Show()
+            frm.LoadPlayCallMenu()
+            Dim lstItems As List(Of ToolStripMenuItem) = frm.mnuPlayCall.DropDownItems.OfType(Of ToolStripMenuItem)().ToList()
+            Assert.DoesNotContain(lstItems, Function(mnu) mnu.Text = "Retired " & strSuffix)
+            Assert.True(lstItems.Single(Function(mnu) guidWasCurrent.Equals(mnu.Tag)).Checked)
+
+            lstItems.Single(Function(mnu) guidChosen.Equals(mnu.Tag)).PerformClick()
+            Assert.Equal("Press " & strSuffix, frm.lblGameMode.Text)
+            Assert.False(CBool(clsDbpPlayCall.GetDataRow(guidWasCurrent).Item("PlayCallIsCurrent")))
+            Assert.True(CBool(clsDbpPlayCall.GetDataRow(guidChosen).Item("PlayCallIsCurrent")))
+
+            frm.mnuPlayCallNone.PerformClick()
+            Assert.Equal("", frm.lblGameMode.Text)
+            Assert.False(CBool(clsDbpPlayCall.GetDataRow(guidChosen).Item("PlayCallIsCurrent")))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Quarter 2 running: a player with nothing stored for quarter 2 reports the running figures,
+    ''' one with stored figures reports stored plus running; positions give the sort order.
+    ''' </summary>
+    <Fact>
+    Public Sub StatisticsData_AddsTheRunningQuarterAndOrdersPositions()
+        clsDbgTimeClock.SetTimeclockData(TimeSpan.Zero, TimeSpan.Zero, TimeSpan.Zero, GameState.Running, True, "Internal")
+        clsDblTimeClockLog.Insert(m_guidGameDayID, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        AddPlayer(3, "utility", 600000)
+        AddPlayer(7, "Forward", Nothing)
+        AddPlayer(12, "defender", 300000)
+
+        Dim dtStats As DataTable = modReports.BuildDataSet().Tables("vwStats")
+
+        Assert.Equal({3, 7, 12}, dtStats.Rows.Cast(Of DataRow)().Select(Function(dr) CInt(dr("PlayerGuernseyNum"))).ToArray())
+        Assert.Equal({4, 3, 0}, dtStats.Rows.Cast(Of DataRow)().Select(Function(dr) CInt(dr("PlayerSortOrder"))).ToArray())
+        Assert.Equal({780000L, 180000L, 480000L}, dtStats.Rows.Cast(Of DataRow)().Select(Function(dr) CLng(dr("TimeOnGroundQuarter2TimeOnField"))).ToArray())
+        Assert.Equal({60000L, 60000L, 60000L}, dtStats.Rows.Cast(Of DataRow)().Select(Function(dr) CLng(dr("TimeOnGroundQuarter1TimeOnField"))).ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' A home player in the game day: 60 s stored for quarter 1, 180 s running in the current
+    ''' quarter, and lngQuarter2OnField stored for quarter 2 (Nothing: nothing stored yet).
+    ''' </summary>
+    Private Sub AddPlayer(ByVal intNumber As Integer, ByVal strPosition As String, ByVal lngQuarter2OnField As Long?)
+        Dim intQuarter2Count As Integer? = If(lngQuarter2OnField.HasValue, 0, New Integer?)
+        Dim guidPlayerID As Guid = clsDbpPlayers.Insert("Player " & intNumber, "P" & intNumber, m_guidHomeClubID, intNumber, True, "", Nothing, False, 0, 0, 0, 0, strPosition, Nothing, Nothing, False)
+        clsDbpGameDayPlayers.Insert(m_guidGameDayID, m_guidHomeClubID, guidPlayerID, "Player " & intNumber, intNumber)
+        clsDbtTimeOnGround.Insert(m_guidHomeClubID, guidPlayerID, m_guidGameDayID, Date.Now, Date.Now, 240000, 0, 180000, 0,
+                                  60000, 0, 0, 0, lngQuarter2OnField, If(lngQuarter2OnField.HasValue, 0L, New Long?), intQuarter2Count, intQuarter2Count,
+                                  Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
+                                  0, 0, False, 0, 0, 0, 0, False)
+    End Sub
+
+End Class

@@ -1,0 +1,230 @@
+Imports System.IO
+Imports System.Threading
+
+''' <summary>
+''' Server mode without a database: the emulated clock, the clock switcher, the time-on-ground split
+''' and the settings the clock rests on. The switcher and dialog tests need DISPLAY.
+''' </summary>
+Public Class ServerClockTests
+
+    Private Shared Sub WaitFor(ByVal fnDone As Func(Of Boolean), ByVal intTimeoutMs As Integer)
+        Dim swWait As Stopwatch = Stopwatch.StartNew()
+        Do While Not fnDone() AndAlso swWait.ElapsedMilliseconds < intTimeoutMs
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub EmulatedClock_RunTimeoutAdjustAndResetMoveTheTimes()
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20)}
+        Dim etClock As New clsEmulatedTimeclock
+        Try
+            etClock.CommandRun()
+            Thread.Sleep(300)
+            etClock.CommandTimeout()
+            Thread.Sleep(300)
+            etClock.CommandRun()
+            ' Running out the quarter ends it; EndQuarter then holds and Run does not restart it.
+            etClock.CommandAdjust(TimeSpan.FromMinutes(20))
+            etClock.CommandRun()
+            Thread.Sleep(250)
+            Assert.Equal(GameState.EndQuarter, etClock.State)
+            Assert.Equal(TimeSpan.Zero, etClock.Quarter)
+            Assert.True(etClock.Timeout > TimeSpan.Zero)
+            Assert.True(etClock.Total - etClock.Timeout > TimeSpan.FromMinutes(20))
+
+            etClock.CommandReset()
+            WaitFor(Function() etClock.State = GameState.Idle, 1000)
+            Assert.Equal(TimeSpan.Zero, etClock.Total)
+            Assert.Equal(TimeSpan.Zero, etClock.Timeout)
+            Assert.Equal(TimeSpan.FromMinutes(20), etClock.Quarter)
+        Finally
+            etClock.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Switcher_UsesEmulatedClockWhenStadiumMissingForcedOrLost()
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(15)}
+        Dim etClock As New clsEmulatedTimeclock
+        ' No such port: the stadium clock starts connected and receives nothing.
+        Dim stClock As New clsSerialTimeclock("/dev/gameday-no-such-port", 9600, IO.Ports.Parity.None, 8, IO.Ports.StopBits.One)
+        Dim tsMissing As New clsTimeclockSwitcher(Nothing, etClock)
+        Dim tsSwitch As New clsTimeclockSwitcher(stClock, etClock)
+        Try
+            Assert.True(tsMissing.UsingBackupSource)
+            Assert.Equal("Internal", tsMissing.Source)
+            Assert.Equal("Stadium", tsSwitch.Source)
+
+            tsSwitch.ForceUseBackup = True
+            Assert.Equal("Internal", tsSwitch.Source)
+            Assert.Equal(TimeSpan.FromMinutes(15), tsSwitch.Quarter)
+            tsSwitch.ForceUseBackup = False
+            Assert.Equal("Stadium", tsSwitch.Source)
+
+            ' After 500 ms without a packet the stadium clock disconnects and the switcher falls
+            ' back on its own; the local clock carries on from the stadium's 20:00.
+            WaitFor(Function() tsSwitch.UsingBackupSource, 3000)
+            Assert.False(tsSwitch.ForceUseBackup)
+            Assert.Equal("Internal", tsSwitch.Source)
+            Assert.True(tsSwitch.Connected)
+            WaitFor(Function() tsSwitch.Quarter = TimeSpan.FromMinutes(20), 1000)
+            Assert.Equal(TimeSpan.FromMinutes(20), tsSwitch.Quarter)
+        Finally
+            tsSwitch.Dispose()
+            tsMissing.Dispose()
+            etClock.Dispose()
+            stClock.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TimeOnGroundServer_BenchToGroundStartsStintAtTheSwitch()
+        ' The constructor only reads the player's thresholds from the database; zero thresholds
+        ' leave the health state alone.
+        Dim tgsPlayer As clsPlayerTimeOnGroundServer = DirectCast(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(clsPlayerTimeOnGroundServer)), clsPlayerTimeOnGroundServer)
+        Dim dtRows As New DataTable
+        dtRows.Columns.Add("TimeOnGroundCurrentTimestamp", GetType(Date))
+        dtRows.Columns.Add("TimeOnGroundBenchUpdateTimestamp", GetType(Date))
+        dtRows.Columns.Add("TimeOnGroundCurrentlyOnBench", GetType(Boolean))
+        dtRows.Columns.Add("TimeOnGroundCurrentlyOnBenchLast", GetType(Boolean))
+        For Each strColumn As String In {"CurrentTime", "QuarterTimeOnBench", "GameTimeOnBench", "QuarterTimeOnField", "GameTimeOnField", "HealthState"}
+            dtRows.Columns.Add("TimeOnGround" & strColumn, GetType(Long))
+        Next
+        Dim dtNow As Date = Now
+        ' Left the bench 4 s ago, within a 10 s update, after a 30 s bench stint.
+        Dim drRow As DataRow = dtRows.Rows.Add(dtNow, dtNow.AddSeconds(-4), False, True, 30000, 0, 0, 0, 0, 0)
+
+        tgsPlayer.UpdateTimeOnGroundPlayer(drRow, TimeSpan.FromSeconds(10), True)
+
+        Assert.Equal(6000L, CLng(drRow("TimeOnGroundQuarterTimeOnBench")))
+        Assert.Equal(4000L, CLng(drRow("TimeOnGroundQuarterTimeOnField")))
+        Assert.Equal(4000L, CLng(drRow("TimeOnGroundCurrentTime")))
+        Assert.False(CBool(drRow("TimeOnGroundCurrentlyOnBenchLast")))
+    End Sub
+
+    <Fact>
+    Public Sub Settings_QuarterLengthSurvivesSaveAndLoad()
+        Dim strPath As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
+        Try
+            Dim sSettings As New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(18)}
+            sSettings.SaveSettings(strPath)
+            Assert.Equal(TimeSpan.FromMinutes(18), clsSettings.LoadSettings(strPath).QuarterTime)
+        Finally
+            File.Delete(strPath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConfigurationPopup_OpensAndSavesFreshSettings()
+        ' The settings folder lives under the local application data folder, which Mono takes
+        ' from XDG_DATA_HOME.
+        Dim strOldDataHome As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+        Dim strDataHome As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", strDataHome)
+        Try
+            modGlobals.Settings = New clsSettings
+            Using frmTemp As New frmConfigurationPopup
+                frmTemp.Show()
+                frmTemp.butOk.PerformClick()
+            End Using
+            Assert.True(File.Exists(clsSettings.SettingsFile))
+            Assert.True(clsSettings.LoadSettings().ApplicationConfigured)
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", strOldDataHome)
+            If Directory.Exists(strDataHome) Then Directory.Delete(strDataHome, True)
+        End Try
+    End Sub
+End Class
+
+''' <summary>
+''' Server mode on the SQL Server stand-in: the clock written to gTimeClock and read back by a
+''' client, and frmServerForm's per-second time on ground and End Quarter.
+''' </summary>
+Public Class ServerClockDatabaseTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private Shared Function Execute(ByVal strSql As String, ByVal ParamArray aobjValues() As Object) As Object
+        Using cnDb As New SqlConnection(g_strConnectionString)
+            cnDb.Open()
+            Using cmdSql As New SqlCommand(strSql, cnDb)
+                For intIndex As Integer = 0 To aobjValues.Length - 1
+                    cmdSql.Parameters.AddWithValue("@p" & intIndex, aobjValues(intIndex))
+                Next
+                Return cmdSql.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Private Shared Sub WaitFor(ByVal fnDone As Func(Of Boolean), ByVal intTimeoutMs As Integer)
+        Dim swWait As Stopwatch = Stopwatch.StartNew()
+        Do While Not fnDone() AndAlso swWait.ElapsedMilliseconds < intTimeoutMs
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub ServerClock_WritesGTimeClockThatAClientReadsBack()
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20)}
+        Dim etClock As New clsEmulatedTimeclock
+        Dim tsSwitch As New clsTimeclockSwitcher(Nothing, etClock)
+        Dim tsServer As New clsTimeclockServer(tsSwitch)
+        Dim tcClient As clsTimeclockClient = Nothing
+        Try
+            etClock.CommandRun()
+            Thread.Sleep(300)
+            etClock.CommandAdjust(TimeSpan.FromMinutes(20))
+            Thread.Sleep(300)
+            tcClient = New clsTimeclockClient
+            WaitFor(Function() tcClient.State = GameState.EndQuarter, 5000)
+            Assert.Equal(GameState.EndQuarter, tcClient.State)
+            Assert.Equal(tsServer.Total, tcClient.Total)
+            Assert.Equal(TimeSpan.Zero, tcClient.Quarter)
+            Assert.Equal("Internal", tcClient.Source)
+        Finally
+            If tcClient IsNot Nothing Then tcClient.Dispose()
+            tsServer.Dispose()
+            tsSwitch.Dispose()
+            etClock.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Raises FormClosed, which stops the form's threads, without the exit prompt of Close.
+    ''' </summary>
+    Private Class TestServerForm
+        Inherits frmServerForm
+        Public Sub CloseWithoutPrompt()
+            OnFormClosed(New FormClosedEventArgs(CloseReason.None))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub ServerForm_AccruesTimeOnGroundEachSecondAndEndsTheQuarter()
+        Dim guidClub As Guid = Guid.NewGuid(), guidPlayer As Guid = Guid.NewGuid(), guidGameDay As Guid = Guid.NewGuid()
+        Execute("UPDATE [pGameDay] SET [GameDayActive] = 0")
+        Execute("INSERT INTO [pClubs] ([ClubID], [ClubName], [ClubNickName], [ClubLocation], [ClubActive]) VALUES (@p0, 'Home', 'Home', 'Home', 1)", guidClub)
+        Execute("INSERT INTO [pPlayers] ([PlayerID], [PlayerFullName], [PlayerAbbrName], [ClubID], [PlayerGuernseyNum], [PlayerActive], [PlayerNote], [PlayerIsInjured], [PlayerGroundThresholdYellow], [PlayerGroundThresholdRed], [PlayerBenchThresholdYellow], [PlayerBenchThresholdGreen], [PlayerPosition], [PlayerDeleted]) VALUES (@p0, 'A Player', 'A P', @p1, 7, 1, '', 0, 600, 900, 60, 120, '', 0)", guidPlayer, guidClub)
+        Execute("INSERT INTO [pGameDay] ([GameDayID], [GameDayHomeClub], [GameDayOppositionClub], [GameDayDate], [GameDayCurrentQuarter], [GameDayActive]) VALUES (@p0, @p1, @p1, @p2, 1, 1)", guidGameDay, guidClub, Now.Date)
+        Execute("INSERT INTO [tTimeOnGround] ([TimeOnGroundID], [ClubID], [PlayerID], [GameDayID], [TimeOnGroundClockUpdateTimestamp], [TimeOnGroundBenchUpdateTimestamp], [TimeOnGroundGameTimeOnField], [TimeOnGroundGameTimeOnBench], [TimeOnGroundQuarterTimeOnField], [TimeOnGroundQuarterTimeOnBench], [TimeOnGroundLastTimeOnBench], [TimeOnGroundCurrentTime], [TimeOnGroundCurrentlyOnBench], [TimeOnGroundCurrentlyOnBenchLast], [TimeOnGroundBenchCount], [TimeOnGroundInterchange], [TimeOnGroundHealthState], [TimeOnGroundFlashingState]) VALUES (@p0, @p1, @p2, @p3, @p4, @p4, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)", Guid.NewGuid(), guidClub, guidPlayer, guidGameDay, Now)
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
+
+        Using frmServer As New TestServerForm
+            Try
+                frmServer.Show()
+                DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
+                WaitFor(Function() CLng(Execute("SELECT [TimeOnGroundGameTimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 2000, 6000)
+                Assert.True(CLng(Execute("SELECT [TimeOnGroundQuarterTimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 2000)
+
+                frmServer.butGameDayEndQuarter.PerformClick()
+                Assert.True(CInt(Execute("SELECT [Quarter1Total] FROM [lTimeClockLog] WHERE [GameDayID] = @p0", guidGameDay)) >= 2000)
+                Assert.Equal(2, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDay)))
+                Assert.True(CLng(Execute("SELECT [TimeOnGroundQuarter1TimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 2000)
+            Finally
+                frmServer.CloseWithoutPrompt()
+            End Try
+        End Using
+    End Sub
+End Class
