@@ -26,8 +26,8 @@ Partial Public Class frmGameDaySetup
 
         ' SelectedIndex uses the row's position in lTable, so the combo items must be in the same
         ' order as this query's rows.
-        If CType(lRow("ClubID"), Guid) = m_guidHomeTeamID Then cbHomeTeam.SelectedIndex = lTable.Rows.IndexOf(lRow) : pbHomeTeamLogo.Image = CType(clsHelpers.ByteArrayToBitmap(CType(lRow("ClubLogo"), Byte())), Image)
-        If CType(lRow("ClubID"), Guid) = m_guidOppositionTeamID Then cbOppositionTeam.SelectedIndex = lTable.Rows.IndexOf(lRow) : pbOppositionTeamLogo.Image = CType(clsHelpers.ByteArrayToBitmap(CType(lRow("ClubLogo"), Byte())), Image)
+        If CType(lRow("ClubID"), Guid) = m_guidHomeTeamID Then cbHomeTeam.SelectedIndex = lTable.Rows.IndexOf(lRow) : pbHomeTeamLogo.Image = CType(clsHelpers.ByteArrayToBitmap(TryCast(lRow("ClubLogo"), Byte())), Image)
+        If CType(lRow("ClubID"), Guid) = m_guidOppositionTeamID Then cbOppositionTeam.SelectedIndex = lTable.Rows.IndexOf(lRow) : pbOppositionTeamLogo.Image = CType(clsHelpers.ByteArrayToBitmap(TryCast(lRow("ClubLogo"), Byte())), Image)
 
       Next
 
@@ -40,7 +40,7 @@ Partial Public Class frmGameDaySetup
         ' and m_guidHomeTeamID keep their previous values.
         If CStr(lRowClub.Item("ClubName")) = "West Coast Eagles" Then
           cbHomeTeam.SelectedIndex = lTable.Rows.IndexOf(lRowClub)
-          pbHomeTeamLogo.Image = clsHelpers.ByteArrayToBitmap(lRowClub.Item("ClubLogo"))
+          pbHomeTeamLogo.Image = clsHelpers.ByteArrayToBitmap(TryCast(lRowClub.Item("ClubLogo"), Byte()))
           m_guidHomeTeamID = CType(lRowClub.Item("ClubID"), Guid)
         End If
 
@@ -48,7 +48,7 @@ Partial Public Class frmGameDaySetup
         ' opposition. Later clubs are ignored.
         If CStr(lRowClub.Item("ClubName")) <> "West Coast Eagles" And Not lFirst Then
           cbOppositionTeam.SelectedIndex = lTable.Rows.IndexOf(lRowClub)
-          pbOppositionTeamLogo.Image = clsHelpers.ByteArrayToBitmap(lRowClub.Item("ClubLogo"))
+          pbOppositionTeamLogo.Image = clsHelpers.ByteArrayToBitmap(TryCast(lRowClub.Item("ClubLogo"), Byte()))
           m_guidOppositionTeamID = CType(lRowClub.Item("ClubID"), Guid)
           lFirst = True
         End If
@@ -172,7 +172,7 @@ Partial Public Class frmGameDaySetup
         ' The selected grid is filled from the game-day records even for a player missing from the
         ' squad list. Only players found in the squad are removed from it, so no player shows in
         ' both grids.
-        Dim lPlayer = From lRow In m_dtHomePlayersSquad Where lRow("PlayerID") = lRowPlayer.Item("PlayerID")
+        Dim lPlayer = From lRow In m_dtHomePlayersSquad Where lRow("ID") = lRowPlayer.Item("PlayerID")
         m_dtHomePlayersSelected.Rows.Add(lRowPlayer("PlayerID"), CStr(lRowPlayer.Item("PlayerFullName")), CInt(lRowPlayer.Item("PlayerGuernseyNum")))
         If lPlayer.Count > 0 Then m_dtHomePlayersSquad.Rows.Remove(lPlayer.ElementAtOrDefault(0))
       Next

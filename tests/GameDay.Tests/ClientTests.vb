@@ -87,6 +87,68 @@ Public Class ClientTests
     End Sub
 
     ''' <summary>
+    ''' A squad player is added to the game day through the grids, is still selected when the screen
+    ''' opens again on that game day, and is removed the same way. The clubs have no logos.
+    ''' </summary>
+    <Fact>
+    Public Sub GameDaySetup_AddsAndRemovesAPlayerThroughTheGrids()
+        Dim guidPlayerID As Guid = clsDbpPlayers.Insert("Player 5", "P5", m_guidHomeClubID, 5, True, "", Nothing, False, 0, 0, 0, 0, "Forward", Nothing, Nothing, False)
+        Dim fnSelected As Func(Of DataRow()) = Function() clsDbpGameDayPlayers.GetDataTable(New SqlClient.SqlParameter("@GameDayID", m_guidGameDayID), New SqlClient.SqlParameter("@ClubID", m_guidHomeClubID)).Select()
+        Using frm As New frmParent
+            frm.Show()
+            frm.mnuGameDaySetup.PerformClick()
+            Dim frmSetup As frmGameDaySetup = frm.pnlParent.Controls.OfType(Of frmGameDaySetup)().Single()
+            frmSetup.dgHomeTeamSquad.ActiveRow = frmSetup.dgHomeTeamSquad.Rows(0)
+            frmSetup.butHomeTeamAdd.PerformClick()
+            Assert.Equal(guidPlayerID, fnSelected().Single().Item("PlayerID"))
+
+            frm.mnuGameDaySetup.PerformClick()
+            frmSetup = frm.pnlParent.Controls.OfType(Of frmGameDaySetup)().Single()
+            frmSetup.cmbGameDaySelect.SelectedValue = m_guidGameDayID
+            Assert.Equal({"0", "1"}, {frmSetup.lblHomeTeamSquadCount.Text, frmSetup.lblHomeTeamSelectedCount.Text})
+            frmSetup.dgHomeTeamSelected.ActiveRow = frmSetup.dgHomeTeamSelected.Rows(0)
+            frmSetup.butHomeTeamRemove.PerformClick()
+            Assert.Equal({"1", "0"}, {frmSetup.lblHomeTeamSquadCount.Text, frmSetup.lblHomeTeamSelectedCount.Text})
+            Assert.Empty(fnSelected())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A player dragged from the list onto column 1's bench is stored there as a bench entry, and a
+    ''' right-click on it notes it (the note dialog is answered by a timer while it is open).
+    ''' </summary>
+    <Fact>
+    Public Sub Rotations_PlayerDroppedOnTheBenchIsStoredAndNoted()
+        Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
+        AddPlayer(9, "Forward", Nothing)
+        AddHandler tmrAnswer.Tick, Sub()
+                                       For Each frmNote As frmRotationsNote In Application.OpenForms.OfType(Of frmRotationsNote)().ToList()
+                                           frmNote.Value = "Swap at 5"
+                                           frmNote.butOk.PerformClick()
+                                       Next
+                                   End Sub
+        Using frm As New frmParent
+            frm.Show()
+            FindItem(frm.msMenu.Items, "mnuRotationsSetupQ3").PerformClick()
+            Dim frmScreen As frmRotations = frm.pnlParent.Controls.OfType(Of frmRotations)().Single()
+            Dim intItemY As Integer = Enumerable.Range(0, 200).First(Function(y) frmScreen.ebPlayers.ItemFromPoint(10, y) IsNot Nothing)
+            RaiseMouse(frmScreen.ebPlayers, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, intItemY, 0))
+            GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmScreen.pnlBench1, {New DragEventArgs(New DataObject(""), 0, 0, 0, DragDropEffects.All, DragDropEffects.Move)})
+            tmrAnswer.Start()
+            RaiseMouse(frmScreen.rpBench1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            tmrAnswer.Dispose()
+
+            Dim drRotation As DataRow = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"0", "0", "True", "Swap at 5"}, {CStr(drRotation("RotationSetupRow")), CStr(drRotation("RotationSetupColumn")), CStr(drRotation("RotationPlayerBench")), CStr(drRotation("RotationNote"))})
+            Assert.True(frmScreen.rpBench1.HasNote)
+        End Using
+    End Sub
+
+    Private Shared Sub RaiseMouse(ByVal ctlControl As Control, ByVal strMethod As String, ByVal e As MouseEventArgs)
+        GetType(Control).GetMethod(strMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlControl, {e})
+    End Sub
+
+    ''' <summary>
     ''' Quarter 2 running: a player with nothing stored for quarter 2 reports the running figures,
     ''' one with stored figures reports stored plus running; positions give the sort order.
     ''' </summary>

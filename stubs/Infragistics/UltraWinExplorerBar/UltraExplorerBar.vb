@@ -164,6 +164,8 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 		Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 			MyBase.OnPaint(e)
 			Dim grGraphics As Graphics = e.Graphics
+			' The bar's own Appearance gives its background, under items drawn in the control's ForeColor.
+			If Appearance IsNot Nothing AndAlso Not Appearance.BackColor.IsEmpty Then grGraphics.Clear(Appearance.BackColor)
 			Dim appItem As Infragistics.Win.Appearance = m_setItemSettings.AppearancesLarge.Appearance
 			Dim appActive As Infragistics.Win.Appearance = m_setItemSettings.AppearancesLarge.ActiveAppearance
 			Dim imgItem As Image = TryCast(appItem.Image, Image)
