@@ -16,6 +16,10 @@ Partial Public Class frmGameDaySetup
 
     Dim lRowGameDay As DataRow = clsDbpGameDay.GetDataRow(m_guidGameDayID)
 
+    ' Setting the combos below raises their change handlers, which save the game day while this
+    ' flag is set: it stays off until the chosen game day's own clubs are shown.
+    m_blnGameDayExists = False
+
     If lRowGameDay IsNot Nothing Then
       m_dGameDay = lRowGameDay("GameDayDate")
       m_guidGameDayID = CType(lRowGameDay("GameDayID"), Guid)

@@ -102,9 +102,14 @@ Public Class ClientTests
             frmSetup.butHomeTeamAdd.PerformClick()
             Assert.Equal(guidPlayerID, fnSelected().Single().Item("PlayerID"))
 
+            Dim drGameDay As DataRow = clsDbpGameDay.GetDataRow(m_guidGameDayID)
+            Dim guidOtherGameDayID As Guid = clsDbpGameDay.Insert(drGameDay("GameDayOppositionClub"), m_guidHomeClubID, Date.Today, 1, False)
             frm.mnuGameDaySetup.PerformClick()
             frmSetup = frm.pnlParent.Controls.OfType(Of frmGameDaySetup)().Single()
+            frmSetup.cmbGameDaySelect.SelectedValue = guidOtherGameDayID
             frmSetup.cmbGameDaySelect.SelectedValue = m_guidGameDayID
+            ' Showing a game day leaves its quarter and current flag as they were.
+            Assert.Equal({"2", "True"}, {CStr(clsDbpGameDay.GetDataRow(m_guidGameDayID)("GameDayCurrentQuarter")), CStr(clsDbpGameDay.GetDataRow(m_guidGameDayID)("GameDayActive"))})
             Assert.Equal({"0", "1"}, {frmSetup.lblHomeTeamSquadCount.Text, frmSetup.lblHomeTeamSelectedCount.Text})
             frmSetup.dgHomeTeamSelected.ActiveRow = frmSetup.dgHomeTeamSelected.Rows(0)
             frmSetup.butHomeTeamRemove.PerformClick()
