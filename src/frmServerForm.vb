@@ -731,6 +731,8 @@ Public Class frmServerForm
             butGameDayEndQuarter.ForeColor = Color.White
         Else
             butGameDayEndQuarter.ForeColor = Color.FromKnownColor(KnownColor.ControlText)
+            ' Mono draws BackColor even with UseVisualStyleBackColor, so the red is cleared first.
+            butGameDayEndQuarter.BackColor = Color.FromKnownColor(KnownColor.Control)
             butGameDayEndQuarter.UseVisualStyleBackColor = True
         End If
     End Sub

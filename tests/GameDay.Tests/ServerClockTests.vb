@@ -227,4 +227,24 @@ Public Class ServerClockDatabaseTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ServerForm_TemplateHideAndShowAllWriteScreenHide()
+        Dim guidTemplate As Guid = clsDbScreenHideTemplates.Insert("Gate", 1)
+        clsDbScreenHideItems.Insert(guidTemplate, "GateScreen", True)
+        clsDbScreenHide.Insert("GateScreen", False)
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
+
+        Using frmServer As New TestServerForm
+            Try
+                frmServer.Show()
+                DirectCast(frmServer.Controls.Find("butHideGate", True)(0), Button).PerformClick()
+                Assert.True(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
+                frmServer.butAllShow.PerformClick()
+                Assert.False(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
+            Finally
+                frmServer.CloseWithoutPrompt()
+            End Try
+        End Using
+    End Sub
 End Class
