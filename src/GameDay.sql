@@ -277,4 +277,9 @@ INSERT INTO [dbo].[pConfigurations] ([pConfigurationKey], [pConfigurationValue],
 INSERT INTO [dbo].[pConfigurations] ([pConfigurationKey], [pConfigurationValue], [pConfigurationDescription]) VALUES (N'RotationEnableColumn4', N'True', N'Show rotation column 5');
 INSERT INTO [dbo].[pConfigurations] ([pConfigurationKey], [pConfigurationValue], [pConfigurationDescription]) VALUES (N'RotationEnableColumn5', N'True', N'Show rotation column 6');
 INSERT INTO [dbo].[pConfigurations] ([pConfigurationKey], [pConfigurationValue], [pConfigurationDescription]) VALUES (N'GameModeChangeFlashTime', N'5', N'Seconds the game mode flashes after it changes');
+-- The hide state of each bench display's endpoint (frmFullscreenParent, modMain), which the
+-- program only updates.
+INSERT INTO [dbo].[ScreenHide] ([EndPoint], [Hidden]) VALUES ('BenchTimeOnGround', 0);
+INSERT INTO [dbo].[ScreenHide] ([EndPoint], [Hidden]) VALUES ('BenchRotations', 0);
+INSERT INTO [dbo].[ScreenHide] ([EndPoint], [Hidden]) VALUES ('BenchMatchups', 0);
 GO

@@ -17,6 +17,8 @@ Imports System.Windows.Forms.Design
         ' instance.
         MyBase.New(New Button)
         m_butButton = CType(Control, Button)
+        ' Mono's ToolStripControlHost, unlike .NET's, does not raise its Click for the hosted control's.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler m_butButton.Click, Sub(sender As Object, e As EventArgs) OnClick(e)
     End Sub
 
 End Class

@@ -17,9 +17,15 @@ Public Class frmFullscreenParent
 
         FormBorderStyle = Windows.Forms.FormBorderStyle.None
         ' No border plus the primary screen's full bounds covers the taskbar; the display always
-        ' uses the primary screen.
+        ' uses the primary screen. Manual keeps Mono from moving it to its default location.
+        StartPosition = FormStartPosition.Manual
         Bounds = Screen.PrimaryScreen.Bounds
         TopMost = True
+        ' Mono ignores UseVisualStyleBackColor, so the buttons would take the form's black behind
+        ' their black text.
+        butConfig.BackColor = SystemColors.Control
+        butClose.BackColor = SystemColors.Control
+        sbbHide.BackColor = SystemColors.Control
 
         m_strScreenEndPoint = strScreenEndPoint
     End Sub
