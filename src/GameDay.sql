@@ -282,4 +282,13 @@ INSERT INTO [dbo].[pConfigurations] ([pConfigurationKey], [pConfigurationValue],
 INSERT INTO [dbo].[ScreenHide] ([EndPoint], [Hidden]) VALUES ('BenchTimeOnGround', 0);
 INSERT INTO [dbo].[ScreenHide] ([EndPoint], [Hidden]) VALUES ('BenchRotations', 0);
 INSERT INTO [dbo].[ScreenHide] ([EndPoint], [Hidden]) VALUES ('BenchMatchups', 0);
+
+-- One hide/show template for the server's Hide and Show buttons: the three bench displays.
+INSERT INTO [dbo].[ScreenHideTemplates] ([TemplateID], [TemplateName], [TemplateSortOrder]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'Bench Displays', 1);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D02', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchTimeOnGround', 1);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D03', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchRotations', 1);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D04', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchMatchups', 1);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D05', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchTimeOnGround', 0);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D06', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchRotations', 0);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D07', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchMatchups', 0);
 GO
