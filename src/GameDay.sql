@@ -284,11 +284,11 @@ INSERT INTO [dbo].[ScreenHide] ([EndPoint], [Hidden]) VALUES ('BenchRotations', 
 INSERT INTO [dbo].[ScreenHide] ([EndPoint], [Hidden]) VALUES ('BenchMatchups', 0);
 
 -- One hide/show template for the server's Hide and Show buttons: the three bench displays.
-INSERT INTO [dbo].[ScreenHideTemplates] ([TemplateID], [TemplateName], [TemplateSortOrder]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'Bench Displays', 1);
-INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D02', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchTimeOnGround', 1);
-INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D03', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchRotations', 1);
-INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D04', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchMatchups', 1);
-INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D05', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchTimeOnGround', 0);
-INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D06', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchRotations', 0);
-INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D07', '6D1F0A52-3C1B-4E57-9A43-0B2C7A1E5D01', 'BenchMatchups', 0);
+INSERT INTO [dbo].[ScreenHideTemplates] ([TemplateID], [TemplateName], [TemplateSortOrder]) VALUES ('6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d01', 'Bench Displays', 1);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d02', '6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d01', 'BenchTimeOnGround', 1);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d03', '6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d01', 'BenchRotations', 1);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d04', '6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d01', 'BenchMatchups', 1);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d05', '6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d01', 'BenchTimeOnGround', 0);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d06', '6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d01', 'BenchRotations', 0);
+INSERT INTO [dbo].[ScreenHideItems] ([ItemID], [TemplateID], [EndPoint], [Hidden]) VALUES ('6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d07', '6d1f0a52-3c1b-4e57-9a43-0b2c7a1e5d01', 'BenchMatchups', 0);
 GO
