@@ -71,7 +71,7 @@ Public Class ucTimeSpanEditor
         Set(ByVal Value As TimeSpan)
             m_tsPropValue = Value
             txtSeconds.Text = m_tsPropValue.Seconds.ToString("D2")
-            txtMinutes.Text = CInt(Int(m_tsPropValue.TotalMinutes)).ToString("D2")
+            txtMinutes.Text = CInt(Int(Value.TotalMinutes)).ToString("D2")
         End Set
     End Property
 

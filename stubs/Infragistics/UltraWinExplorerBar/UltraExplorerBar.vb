@@ -17,6 +17,7 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 		Private ReadOnly m_setGroupSettings As New GroupSettings()
 		Private ReadOnly m_setItemSettings As New ItemSettings()
 		Private m_itmActive As UltraExplorerBarItem
+		Private m_appAppearance As Infragistics.Win.Appearance
 
 		Public Event ActiveItemChanged(ByVal sender As Object, ByVal e As ItemEventArgs)
 		Public Event ActiveItemChanging(ByVal sender As Object, ByVal e As CancelableItemEventArgs)
@@ -95,7 +96,17 @@ Namespace Infragistics.Win.UltraWinExplorerBar
 
 		''' <summary>Size items' images are drawn at.</summary>
 		Public Property ImageSizeLarge As Size = New Size(32, 32)
+		''' <summary>The bar's look: its back and fore colours colour the control.</summary>
 		Public Property Appearance As Infragistics.Win.Appearance
+			Get
+				Return m_appAppearance
+			End Get
+			Set(ByVal value As Infragistics.Win.Appearance)
+				m_appAppearance = value
+				If value IsNot Nothing AndAlso Not value.BackColor.IsEmpty Then BackColor = value.BackColor
+				If value IsNot Nothing AndAlso Not value.ForeColor.IsEmpty Then ForeColor = value.ForeColor
+			End Set
+		End Property
 		Public Property BorderStyle As Infragistics.Win.UIElementBorderStyle
 		Public Property Style As UltraExplorerBarStyle
 

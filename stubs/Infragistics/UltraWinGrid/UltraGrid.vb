@@ -269,12 +269,12 @@ Namespace Infragistics.Win.UltraWinGrid
 		Friend Function AddNewRow() As UltraGridRow
 			If m_objLayout.Override.AllowAddNew = AllowAddNew.No Then Throw New InvalidOperationException("Rows cannot be added to this grid.")
 			CommitPendingRow()
-			' The new row joins the table at once (a DataView.AddNew row is announced twice to a
-			' DataGridView under Mono); it counts as the add row until committed.
-			Dim drNew As DataRow = m_dvView.Table.NewRow()
-			Dim rowNew As UltraGridRow = RowFor(drNew)
+			' The new row stands in the view as the add row until committed, when its columns'
+			' rules (such as AllowDBNull) are checked, as with AddNew on any bound list.
+			Dim drvNew As DataRowView = m_dvView.AddNew()
+			Dim rowNew As UltraGridRow = RowFor(drvNew.Row)
 			rowNew.IsAdding = True
-			m_dvView.Table.Rows.Add(drNew)
+			rowNew.AddRowView = drvNew
 			m_rowPending = rowNew
 			SetActiveRow(rowNew)
 			RaiseEvent AfterRowInsert(Me, New RowEventArgs(rowNew))
@@ -313,8 +313,30 @@ Namespace Infragistics.Win.UltraWinGrid
 				Return
 			End If
 			rowPending.EndEdit()
+			If rowPending.IsAdding AndAlso IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf ResetGridRows))
 			rowPending.IsAdding = False
 			RaiseEvent AfterRowUpdate(Me, New RowEventArgs(rowPending))
+		End Sub
+
+		''' <summary>
+		''' Mono's DataView announces a committed new row a second time, which leaves a blank row in
+		''' the DataGridView: its rows are read again, keeping the current cell (after the change
+		''' of cell that committed the row has finished).
+		''' </summary>
+		Private Sub ResetGridRows()
+			If m_dvView Is Nothing OrElse m_dgvGrid.Rows.Count = RowCount Then Return
+			Dim blnBinding As Boolean = m_blnBinding
+			Dim intRow As Integer = If(m_dgvGrid.CurrentCell Is Nothing, -1, m_dgvGrid.CurrentCell.RowIndex)
+			Dim intColumn As Integer = If(m_dgvGrid.CurrentCell Is Nothing, -1, m_dgvGrid.CurrentCell.ColumnIndex)
+			Dim blnEditing As Boolean = m_dgvGrid.IsCurrentCellInEditMode
+			m_blnBinding = True
+			Try
+				DirectCast(m_dgvGrid.BindingContext(m_dvView), CurrencyManager).Refresh()
+				If intRow >= 0 AndAlso intRow < m_dgvGrid.Rows.Count Then m_dgvGrid.CurrentCell = m_dgvGrid.Rows(intRow).Cells(intColumn)
+				If blnEditing AndAlso m_dgvGrid.CurrentCell IsNot Nothing Then m_dgvGrid.BeginEdit(True)
+			Finally
+				m_blnBinding = blnBinding
+			End Try
 		End Sub
 
 		Friend Sub InvalidateRow(ByVal rowRow As UltraGridRow)

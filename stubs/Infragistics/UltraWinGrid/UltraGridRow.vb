@@ -14,6 +14,7 @@ Namespace Infragistics.Win.UltraWinGrid
 		Private ReadOnly m_colCells As CellsCollection
 		Private ReadOnly m_dictUnbound As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
 		Friend IsAdding As Boolean
+		Friend AddRowView As DataRowView
 
 		Friend Sub New(ByVal grdGrid As UltraGrid, ByVal drRow As DataRow)
 			m_grdGrid = grdGrid
@@ -84,6 +85,8 @@ Namespace Infragistics.Win.UltraWinGrid
 
 		''' <summary>Commits the row's changes.</summary>
 		Friend Sub EndEdit()
+			If AddRowView IsNot Nothing Then AddRowView.EndEdit()
+			AddRowView = Nothing
 			If m_drRow.RowState <> DataRowState.Detached AndAlso m_drRow.RowState <> DataRowState.Deleted Then m_drRow.EndEdit()
 		End Sub
 	End Class

@@ -1,0 +1,154 @@
+Imports System.IO
+Imports System.IO.Packaging
+Imports System.Reflection
+
+''' <summary>
+''' The configuration screens on the SQL Server stand-in: play calls added and edited through the
+''' grid, a club and player saved and loaded again, rotation labels saved, and the players import
+''' reading a small .xlsx. Needs DISPLAY.
+''' </summary>
+Public Class ConfigScreensTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly m_strSuffix As String = Guid.NewGuid.ToString("N").Substring(0, 8)
+
+    Public Sub New(ByVal fixture As SqlServerFixture)
+        modGlobals.Settings = New clsSettings With {.RfidReaderPort = "Disabled"}
+    End Sub
+
+    ''' <summary>A private text box of a form, found by name as a user finds it on screen.</summary>
+    Private Shared Function Box(ByVal frm As Form, ByVal strName As String) As TextBox
+        Return DirectCast(frm.Controls.Find(strName, True).Single(), TextBox)
+    End Function
+
+    <Fact>
+    Public Sub PlayCallGrid_InsertsTheAddedRowThenUpdatesItsEdit()
+        Using frm As New frmConfigPlayCall
+            frm.Show()
+            frm.tsbInsert.PerformClick()
+            Dim rowNew As Infragistics.Win.UltraWinGrid.UltraGridRow = frm.ugPlayCall.ActiveRow
+            rowNew.Cells("PlayCallDescription").Value = "Zone " & m_strSuffix
+            frm.ugPlayCall.UpdateData()
+            Dim guidID As Guid = CType(rowNew.Cells("PlayCallID").Value, Guid)
+            Assert.Equal("Zone " & m_strSuffix, clsDbpPlayCall.GetDataRow(guidID).Item("PlayCallDescription"))
+            Assert.True(CBool(clsDbpPlayCall.GetDataRow(guidID).Item("PlayCallIsActive")))
+
+            rowNew.Cells("PlayCallDescription").Value = "Press " & m_strSuffix
+            frm.ugPlayCall.UpdateData()
+            Assert.Equal("Press " & m_strSuffix, clsDbpPlayCall.GetDataRow(guidID).Item("PlayCallDescription"))
+            Assert.Equal(1, clsDbpPlayCall.GetDataTable().Rows.Cast(Of DataRow)().Count(Function(dr) guidID.Equals(dr("PlayCallID"))))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new club and player saved with the Save button; opening the club lists the player, and
+    ''' choosing it loads its fields (the 2:30 threshold comes back as 2:30).
+    ''' </summary>
+    <Fact>
+    Public Sub ClubPlayer_SavesANewClubAndPlayerAndLoadsThePlayerWhenChosen()
+        Dim guidClubID As Guid
+        Using frm As New frmConfigClubPlayer(Guid.Empty)
+            frm.Show()
+            frm.tsmiNewClub.PerformClick()
+            frm.txtClubName.Text = "Kites " & m_strSuffix
+            frm.txtClubNickname.Text = "Kites"
+            frm.tsmiNewPlayer.PerformClick()
+            Box(frm, "txtPlayerName").Text = "John Smith"
+            Box(frm, "txtPlayerAbbr").Text = "J. Smith"
+            Box(frm, "txtPlayerNumber").Text = "7"
+            frm.tsePlayerOnGroundYellow.Value = TimeSpan.FromSeconds(150)
+            frm.tsddbSave.PerformButtonClick()
+            guidClubID = clsDbpClubs.GetDataRow(New SqlParameter("@ClubName", "Kites " & m_strSuffix)).ClubID
+        End Using
+
+        Using frm As New frmConfigClubPlayer(guidClubID)
+            frm.Show()
+            Assert.Equal("Kites", frm.txtClubNickname.Text)
+            Dim itmPlayer As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = frm.ebPlayerMenu.Groups(0).Items.Single()
+            Assert.Equal("7. John Smith", itmPlayer.Text)
+            frm.ebPlayerMenu.ActiveItem = itmPlayer
+            Assert.Equal("J. Smith", Box(frm, "txtPlayerAbbr").Text)
+            Assert.Equal(TimeSpan.FromSeconds(150), frm.tsePlayerOnGroundYellow.Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RotationLabels_SavesLabelsAndColumnFlags()
+        Using frm As New frmConfigRotationLabels
+            frm.Show()
+            frm.txtRotation0.Text = "Interchange " & m_strSuffix
+            frm.chkShowColumn3.Checked = False
+            frm.butSave.PerformClick()
+            Assert.Equal("Configuration saved.", frm.lblStatus.Text)
+        End Using
+
+        Using frm As New frmConfigRotationLabels
+            frm.Show()
+            Assert.Equal("Interchange " & m_strSuffix, frm.txtRotation0.Text)
+            Assert.False(frm.chkShowColumn3.Checked)
+            Assert.True(frm.chkShowColumn2.Checked)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The file the Open button's dialog would give is read and mapped (Begin ends in a message
+    ''' box, so the test stops there): headings skipped, " Rookies" joins the senior club, shared
+    ''' last names get an initial, a known club is mapped and an unknown one left as new.
+    ''' </summary>
+    <Fact>
+    Public Sub PlayersImport_ReadsTheSheetAndMapsItsClubs()
+        Dim guidClubID As Guid = clsDbpClubs.Insert("Kestrels " & m_strSuffix & " FC", "Kestrels", "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "players-" & m_strSuffix & ".xlsx")
+        WriteWorkbook(strFile, {"Club", "No", "First", "Last"}, {"Kestrels " & m_strSuffix & " Rookies", 12, "Jane", "Smith"},
+                      {"Kestrels " & m_strSuffix, 7, "John", "Smith"}, {"Ravens " & m_strSuffix, 3, "Bob", "Jones"})
+        Using frm As New frmPlayersImport
+            frm.Show()
+            Dim dtImport As DataTable = CType(GetType(frmPlayersImport).GetMethod("ImportFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {strFile}), DataTable)
+            GetType(frmPlayersImport).GetField("m_dtImport", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, dtImport)
+            GetType(frmPlayersImport).GetMethod("PopulateClubMapping", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
+
+            Assert.Equal({"J. Smith", "J. Smith", "Jones"}, dtImport.Rows.Cast(Of DataRow)().Select(Function(dr) CStr(dr("NickName"))).ToArray())
+            Assert.Equal({12, 7, 3}, dtImport.Rows.Cast(Of DataRow)().Select(Function(dr) CInt(dr("Guernsey"))).ToArray())
+            Dim dictMapped As Dictionary(Of String, Object) = frm.ugMapping.Rows.ToDictionary(Function(r) CStr(r.Cells("ImportClub").Value), Function(r) r.Cells("MappedClub").Value)
+            Assert.Equal(2, dictMapped.Count)
+            Assert.Equal(guidClubID, dictMapped("Kestrels " & m_strSuffix))
+            Assert.Equal(Guid.Empty, dictMapped("Ravens " & m_strSuffix))
+        End Using
+        File.Delete(strFile)
+    End Sub
+
+    ''' <summary>Writes a one-sheet .xlsx: numbers as numbers, anything else as inline text.</summary>
+    Private Shared Sub WriteWorkbook(ByVal strFile As String, ByVal ParamArray aobjRows()() As Object)
+        Const strMain As String = "http://schemas.openxmlformats.org/spreadsheetml/2006/main"
+        Const strRelations As String = "http://schemas.openxmlformats.org/officeDocument/2006/relationships"
+        Dim sbSheet As New Text.StringBuilder("<worksheet xmlns=""" & strMain & """><sheetData>")
+        For intRow As Integer = 0 To aobjRows.Length - 1
+            sbSheet.AppendFormat("<row r=""{0}"">", intRow + 1)
+            For intColumn As Integer = 0 To aobjRows(intRow).Length - 1
+                Dim strReference As String = ChrW(AscW("A"c) + intColumn) & (intRow + 1)
+                Dim objValue As Object = aobjRows(intRow)(intColumn)
+                If TypeOf objValue Is Integer Then
+                    sbSheet.AppendFormat("<c r=""{0}""><v>{1}</v></c>", strReference, objValue)
+                Else
+                    sbSheet.AppendFormat("<c r=""{0}"" t=""inlineStr""><is><t>{1}</t></is></c>", strReference, objValue)
+                End If
+            Next
+            sbSheet.Append("</row>")
+        Next
+        sbSheet.Append("</sheetData></worksheet>")
+
+        Using pkgBook As Package = Package.Open(strFile, FileMode.Create)
+            Dim prtBook As PackagePart = pkgBook.CreatePart(New Uri("/xl/workbook.xml", UriKind.Relative), "application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml")
+            Dim prtSheet As PackagePart = pkgBook.CreatePart(New Uri("/xl/worksheets/sheet1.xml", UriKind.Relative), "application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml")
+            Using swBook As New StreamWriter(prtBook.GetStream())
+                swBook.Write("<workbook xmlns=""" & strMain & """ xmlns:r=""" & strRelations & """><sheets><sheet name=""Players"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>")
+            End Using
+            Using swSheet As New StreamWriter(prtSheet.GetStream())
+                swSheet.Write(sbSheet.ToString())
+            End Using
+            pkgBook.CreateRelationship(prtBook.Uri, TargetMode.Internal, strRelations & "/officeDocument")
+            prtBook.CreateRelationship(New Uri("worksheets/sheet1.xml", UriKind.Relative), TargetMode.Internal, strRelations & "/worksheet", "rId1")
+        End Using
+    End Sub
+
+End Class
