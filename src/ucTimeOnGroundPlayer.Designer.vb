@@ -158,7 +158,9 @@ Partial Class ucTimeOnGroundPlayer
         'ucTimeOnGroundPlayer
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        ' None, as in ucPlayerTile: SetBoundsCore keeps the tile at 125 x 129, so scaling only the
+        ' children by the font (7 x 14 under Mono, not 6 x 13) pushed the flash lights out of it.
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer), CType(CType(64, Byte), Integer))
         Me.Controls.Add(Me.lblCurrentTime)
         Me.Controls.Add(Me.lblQuarterLabel)

@@ -238,6 +238,21 @@ Public Class ucTimeOnGroundPlayer
         End If
     End Sub
 
+    ''' <summary>
+    ''' Mono workaround: Mono's Label draws its text with StringFormatFlags.LineLimit, so a label
+    ''' shorter than one line of its font (these fixed-size labels all are) shows nothing, where
+    ''' Windows draws the line clipped. The flag is cleared on Mono's private string_format field;
+    ''' on .NET the field does not exist and nothing changes.
+    ''' </summary>
+    Private Sub ucTimeOnGroundPlayer_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+        Dim fiStringFormat As Reflection.FieldInfo = GetType(Label).GetField("string_format", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If fiStringFormat Is Nothing Then Exit Sub
+        For Each lblCurrent As Label In Me.Controls.OfType(Of Label)()
+            Dim sfCurrent As StringFormat = fiStringFormat.GetValue(lblCurrent)
+            sfCurrent.FormatFlags = sfCurrent.FormatFlags And Not StringFormatFlags.LineLimit
+        Next
+    End Sub
+
     Private Sub ptPlayerTile_Click(sender As Object, e As System.EventArgs) Handles ptPlayerTile.Click
         RaiseEvent PlayerTileClicked(Me, EventArgs.Empty)
     End Sub

@@ -66,6 +66,22 @@ Public Class BenchDisplaysTests
 	End Sub
 
 	<Fact>
+	Public Sub TimeOnGround_TheRedFlashLightInsideTheTileSetsHealthAndFlashingState()
+		Using frmTimeOnGround As New frmTimeOnGround(m_guidGameDayID), frm As New frmFullscreenParent(frmTimeOnGround, "BenchTimeOnGround")
+			frm.Show()
+			Assert.True(WaitFor(Function() frmTimeOnGround.togOnField1.Visible))
+			' The tile keeps its fixed size, so the light must lie inside it to be clicked at all.
+			Dim lFlashRed As ucLight = frmTimeOnGround.togOnField1.Controls.OfType(Of ucLight)().Single(Function(l) l.ColorOff = Color.DarkRed)
+			Assert.True(frmTimeOnGround.togOnField1.ClientRectangle.Contains(lFlashRed.Bounds))
+
+			GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lFlashRed, {EventArgs.Empty})
+			Dim drEntry As DataRow = clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, m_aguidHomePlayers(0))
+			Assert.Equal(2, CInt(drEntry.Item("TimeOnGroundHealthState")))
+			Assert.Equal(2, CInt(drEntry.Item("TimeOnGroundFlashingState")))
+		End Using
+	End Sub
+
+	<Fact>
 	Public Sub FullscreenParent_HideButtonWritesScreenHideAndTheServersRowShowsItAgain()
 		Using frm As New frmFullscreenParent(New frmRotationsBench(m_guidGameDayID), "BenchRotations")
 			frm.Show()
