@@ -15,6 +15,8 @@ Public Class frmParent
         ' screen's full bounds, as the bench displays.
         If Settings.ClientFullScreen Then
             FormBorderStyle = Windows.Forms.FormBorderStyle.None
+            ' Manual keeps Mono from moving it to its default location, as in frmFullscreenParent.
+            StartPosition = FormStartPosition.Manual
             Bounds = Screen.PrimaryScreen.Bounds
             TopMost = True
         End If
