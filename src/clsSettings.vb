@@ -29,12 +29,12 @@ Public Class clsSettings
 	End Property
 
 	'Matchup Colors
-	Public MatchupColorsOppoBench As New MatchupColors
-	Public MatchupColorsOppoField As New MatchupColors
-	Public MatchupColorsOppoSub As New MatchupColors
-	Public MatchupColorsHomeBench As New MatchupColors
-	Public MatchupColorsHomeField As New MatchupColors
-	Public MatchupColorsHomeSub As New MatchupColors
+	Public MatchupColorsOppoBench As New MatchupColors(Color.Yellow, Color.Black, Color.Black, Color.White)
+	Public MatchupColorsOppoField As New MatchupColors(Color.Yellow, Color.Black, Color.Black, Color.White)
+	Public MatchupColorsOppoSub As New MatchupColors(Color.Yellow, Color.Black, Color.Black, Color.White)
+	Public MatchupColorsHomeBench As New MatchupColors(Color.White, Color.Black, Color.Black, Color.White)
+	Public MatchupColorsHomeField As New MatchupColors(Color.White, Color.Black, Color.Black, Color.White)
+	Public MatchupColorsHomeSub As New MatchupColors(Color.White, Color.Black, Color.Black, Color.White)
 	Public MatchupBorderWidth As Integer
 
 	Public MatchupFontFamily As String = "Microsoft Sans Serif"

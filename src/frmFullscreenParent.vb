@@ -266,6 +266,11 @@ Public Class frmFullscreenParent
             If drPlayCall IsNot Nothing Then
                 ' Yes. Display it.
                 lblGameMode.Text = CStr(drPlayCall.Item("PlayCallDescription"))
+                ' A new call flashes for the configured seconds, four 250 ms flash ticks a second.
+                If CType(drPlayCall.Item("PlayCallID"), Guid) <> m_guidPlayCallID Then
+                    m_guidPlayCallID = CType(drPlayCall.Item("PlayCallID"), Guid)
+                    m_intGameModeFlashCount = m_intGameModeChangeFlashTime * 4
+                End If
             Else
                 ' No. Clear the display.
                 lblGameMode.Text = ""

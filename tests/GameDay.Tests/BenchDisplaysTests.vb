@@ -95,6 +95,23 @@ Public Class BenchDisplaysTests
 	End Sub
 
 	<Fact>
+	Public Sub FullscreenParent_AChangedPlayCallSetsTheHeaderFlashAndAnUnchangedOneDoesNot()
+		Dim fiFlashCount As FieldInfo = GetType(frmFullscreenParent).GetField("m_intGameModeFlashCount", BindingFlags.NonPublic Or BindingFlags.Instance)
+		Using frm As New frmFullscreenParent(New frmRotationsBench(m_guidGameDayID), "BenchRotations")
+			clsDbpPlayCall.SetActiveCall(clsDbpPlayCall.Insert("Press", True, False))
+			frm.LoadGameMode()
+			fiFlashCount.SetValue(frm, 0)
+			frm.LoadGameMode()
+			Assert.Equal(0, CInt(fiFlashCount.GetValue(frm)))
+
+			clsDbpPlayCall.SetActiveCall(clsDbpPlayCall.Insert("Zone", True, False))
+			frm.LoadGameMode()
+			' GameModeChangeFlashTime is 5 seconds, four 250 ms ticks each.
+			Assert.Equal(20, CInt(fiFlashCount.GetValue(frm)))
+		End Using
+	End Sub
+
+	<Fact>
 	Public Sub RotationsBench_ShowsTheQuarterAndFollowsTheServersNextQuarter()
 		Using frmRotations As New frmRotationsBench(m_guidGameDayID), frm As New frmFullscreenParent(frmRotations, "BenchRotations")
 			frm.Show()
@@ -108,7 +125,6 @@ Public Class BenchDisplaysTests
 
 	<Fact>
 	Public Sub MatchUpsBench_DrawsTaggedPlayersWithTheBenchColours()
-		modGlobals.Settings.MatchupColorsHomeBench.Background = Color.Blue
 		Using frmMatchUps As New frmMatchUpsBench(m_guidGameDayID), frm As New frmFullscreenParent(frmMatchUps, "BenchMatchups")
 			frm.Show()
 			clsDbmMatchup.SetData(7, "H2")
@@ -116,7 +132,10 @@ Public Class BenchDisplaysTests
 			Assert.True(WaitFor(Function() frmMatchUps.mufField(mlCell.LocationX, mlCell.LocationY) IsNot Nothing))
 			Assert.Equal("P2", frmMatchUps.mufField(mlCell.LocationX, mlCell.LocationY).PlayerName)
 			Assert.Equal(2, frmMatchUps.mufField(mlCell.LocationX, mlCell.LocationY).JerseyNumber)
-			Assert.Equal(Color.Blue, frmMatchUps.mufField(mlCell.LocationX, mlCell.LocationY).Colors.Background)
+			' A fresh clsSettings's colours, made opaque as the tile is drawn: text never the background's colour.
+			Dim mcCell As MatchupColors = frmMatchUps.mufField(mlCell.LocationX, mlCell.LocationY).Colors
+			Assert.Same(modGlobals.Settings.MatchupColorsHomeBench, mcCell)
+			Assert.NotEqual(MakeOpaque(mcCell.Background), MakeOpaque(mcCell.Text))
 
 			clsDbmMatchup.SetData(7, Nothing)
 			Assert.True(WaitFor(Function() frmMatchUps.mufField(mlCell.LocationX, mlCell.LocationY) Is Nothing))
