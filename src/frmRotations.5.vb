@@ -59,7 +59,7 @@ Partial Public Class frmRotations
 
         SyncLock m_lstPlayers
             For i As Integer = 0 To m_arcColumns.Length - 1
-                If sender Is m_arcColumns(i).pnlNext Then
+                If sender Is m_arcColumns(i).pnlNext OrElse sender Is m_arcColumns(i).lblNote Then
                     If m_intDragDropSource = DragSource.Bench Then
                         r = GetPlayer(m_intDragDropRow, m_intDragDropColumn)
                         If e.KeyState And 8 Then

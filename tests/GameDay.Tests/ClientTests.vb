@@ -149,6 +149,29 @@ Public Class ClientTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A player dragged from the list onto the note label under column 1's Next slot is stored and
+    ''' logged in that Next slot, as a drop on the Next panel is.
+    ''' </summary>
+    <Fact>
+    Public Sub Rotations_PlayerDroppedOnTheNextSlotsNoteIsStoredInTheNextSlot()
+        AddPlayer(9, "Forward", Nothing)
+        Using frm As New frmParent
+            frm.Show()
+            FindItem(frm.msMenu.Items, "mnuRotationsSetupQ3").PerformClick()
+            Dim frmScreen As frmRotations = frm.pnlParent.Controls.OfType(Of frmRotations)().Single()
+            Dim intItemY As Integer = Enumerable.Range(0, 200).First(Function(y) frmScreen.ebPlayers.ItemFromPoint(10, y) IsNot Nothing)
+            RaiseMouse(frmScreen.ebPlayers, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, intItemY, 0))
+            GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmScreen.lblNote1, {New DragEventArgs(New DataObject(""), 0, 0, 0, DragDropEffects.All, DragDropEffects.Move)})
+
+            Dim drRotation As DataRow = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"1", "0", "False"}, {CStr(drRotation("RotationSetupRow")), CStr(drRotation("RotationSetupColumn")), CStr(drRotation("RotationPlayerBench"))})
+            Dim drLog As DataRow = clsDblLogRotations.GetDataTable(New SqlClient.SqlParameter("@GameDayID", m_guidGameDayID)).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"CREATE", "1", "0", "3"}, {CStr(drLog("LogRotationAction")), CStr(drLog("LogRotationRow")), CStr(drLog("LogRotationCol")), CStr(drLog("LogCurrentQuarter"))})
+            Assert.Equal(drRotation("RotationSetupID"), drLog("RotationID"))
+        End Using
+    End Sub
+
     Private Shared Sub RaiseMouse(ByVal ctlControl As Control, ByVal strMethod As String, ByVal e As MouseEventArgs)
         GetType(Control).GetMethod(strMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlControl, {e})
     End Sub
