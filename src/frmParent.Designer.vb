@@ -37,7 +37,6 @@ Partial Class frmParent
         Me.mnuRotationsSetupQ4 = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuRotationsInGame = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuMatchUps = New System.Windows.Forms.ToolStripMenuItem()
-        Me.mnuTiming = New System.Windows.Forms.ToolStripMenuItem()
         Me.tssScreens1 = New System.Windows.Forms.ToolStripSeparator()
         Me.mnuExit = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuPlayCall = New System.Windows.Forms.ToolStripMenuItem()
@@ -99,7 +98,7 @@ Partial Class frmParent
         '
         'mnuScreens
         '
-        Me.mnuScreens.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuGameDaySetup, Me.mnuRotationsSetup, Me.mnuRotationsInGame, Me.mnuMatchUps, Me.mnuTiming, Me.tssScreens1, Me.mnuExit})
+        Me.mnuScreens.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuGameDaySetup, Me.mnuRotationsSetup, Me.mnuRotationsInGame, Me.mnuMatchUps, Me.tssScreens1, Me.mnuExit})
         Me.mnuScreens.Name = "mnuScreens"
         Me.mnuScreens.Size = New System.Drawing.Size(58, 20)
         Me.mnuScreens.Text = "&Screens"
@@ -156,12 +155,6 @@ Partial Class frmParent
         Me.mnuMatchUps.Name = "mnuMatchUps"
         Me.mnuMatchUps.Size = New System.Drawing.Size(180, 22)
         Me.mnuMatchUps.Text = "&Match Ups"
-        '
-        'mnuTiming
-        '
-        Me.mnuTiming.Name = "mnuTiming"
-        Me.mnuTiming.Size = New System.Drawing.Size(180, 22)
-        Me.mnuTiming.Text = "&Timing"
         '
         'tssScreens1
         '
@@ -386,7 +379,6 @@ Partial Class frmParent
     Friend WithEvents mnuRotationsSetupQ4 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuRotationsInGame As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuMatchUps As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuTiming As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tssScreens1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPlayCall As System.Windows.Forms.ToolStripMenuItem

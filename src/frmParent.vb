@@ -299,14 +299,6 @@ Public Class frmParent
         End If
     End Sub
 
-    ''' <summary>
-    ''' The timing window is a separate tool window beside the hosted screen.
-    ''' </summary>
-    Private Sub mnuTiming_Click(sender As Object, e As EventArgs) Handles mnuTiming.Click
-        Dim frmTimingWindow As New frmTiming
-        frmTimingWindow.Show(Me)
-    End Sub
-
     Private Sub mnuExit_Click(sender As Object, e As EventArgs) Handles mnuExit.Click
         Close()
     End Sub

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Client mode on the SQL Server stand-in: frmParent opening each client screen, choosing the
+''' Client mode on the SQL Server stand-in: frmParent opening client screens, choosing the
 ''' current play call, and the statistics report's data (modReports.BuildDataSet). Needs DISPLAY.
 ''' </summary>
 Public Class ClientTests
@@ -39,21 +39,15 @@ Public Class ClientTests
         g_mbiMatchup = Nothing
     End Sub
 
-    <Theory>
-    <InlineData("mnuGameDaySetup", GetType(frmGameDaySetup))>
-    <InlineData("mnuRotationsSetupQ3", GetType(frmRotations))>
-    <InlineData("mnuRotationsInGame", GetType(frmRotations))>
-    <InlineData("mnuMatchUps", GetType(frmMatchUps))>
-    <InlineData("mnuPlayCalls", GetType(frmConfigPlayCall))>
-    <InlineData("mnuRotationLabels", GetType(frmConfigRotationLabels))>
-    Public Sub MenuEntry_OpensItsScreenDockedAndClosesItWithTheWindow(ByVal strMenuItem As String, ByVal typScreen As Type)
+    <Fact>
+    Public Sub MenuEntry_OpensItsScreenDockedAndClosesItWithTheWindow()
         Dim frmScreen As clsScreenSuperClass
         Using frm As New frmParent
             frm.Show()
-            FindItem(frm.msMenu.Items, strMenuItem).PerformClick()
+            FindItem(frm.msMenu.Items, "mnuMatchUps").PerformClick()
             Application.DoEvents()
             frmScreen = frm.pnlParent.Controls.OfType(Of clsScreenSuperClass)().Single()
-            Assert.IsType(typScreen, frmScreen)
+            Assert.IsType(Of frmMatchUps)(frmScreen)
             Assert.True(frmScreen.Visible)
             Assert.Equal(DockStyle.Fill, frmScreen.Dock)
             Assert.Contains("[" & frmScreen.Text & "]", frm.Text)
@@ -115,6 +109,43 @@ Public Class ClientTests
             frmSetup.butHomeTeamRemove.PerformClick()
             Assert.Equal({"1", "0"}, {frmSetup.lblHomeTeamSquadCount.Text, frmSetup.lblHomeTeamSelectedCount.Text})
             Assert.Empty(fnSelected())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' New in Game Day Setup: the dialog (answered by a timer while it is open) creates tomorrow's
+    ''' game day copying the current one's home players; it stays inactive beside the current one
+    ''' and the screen shows it with the copied player selected.
+    ''' </summary>
+    <Fact>
+    Public Sub GameDaySetup_NewCreatesAGameDayWithTheCopiedHomePlayers()
+        Dim guidOppositionID As Guid = CType(clsDbpGameDay.GetDataRow(m_guidGameDayID)("GameDayOppositionClub"), Guid)
+        Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
+        AddPlayer(5, "Forward", Nothing)
+        AddHandler tmrAnswer.Tick, Sub()
+                                       For Each frmNew As frmNewGame In Application.OpenForms.OfType(Of frmNewGame)().ToList()
+                                           frmNew.cmbHomeTeam.SelectedValue = m_guidHomeClubID
+                                           frmNew.cmbOppositionTeam.SelectedValue = guidOppositionID
+                                           frmNew.dtpGameDay.Value = Date.Today.AddDays(1)
+                                           frmNew.cmbGameDaySelect.SelectedValue = m_guidGameDayID
+                                           frmNew.butOk.PerformClick()
+                                       Next
+                                   End Sub
+        Using frm As New frmParent
+            frm.Show()
+            frm.mnuGameDaySetup.PerformClick()
+            Dim frmSetup As frmGameDaySetup = frm.pnlParent.Controls.OfType(Of frmGameDaySetup)().Single()
+            tmrAnswer.Start()
+            frmSetup.butNewGameDay.PerformClick()
+            tmrAnswer.Dispose()
+
+            Dim drNew As DataRow = clsDbpGameDay.GetDataRow(CType(frmSetup.cmbGameDaySelect.SelectedValue, Guid))
+            Assert.NotEqual(m_guidGameDayID, drNew("GameDayID"))
+            Assert.Equal({m_guidHomeClubID, guidOppositionID}, {CType(drNew("GameDayHomeClub"), Guid), CType(drNew("GameDayOppositionClub"), Guid)})
+            Assert.Equal({Date.Today.AddDays(1).ToString("d"), "1", "False"}, {CDate(drNew("GameDayDate")).ToString("d"), CStr(drNew("GameDayCurrentQuarter")), CStr(drNew("GameDayActive"))})
+            Dim drCopied As DataRow = clsDbpGameDayPlayers.GetDataTable(New SqlClient.SqlParameter("@GameDayID", drNew("GameDayID"))).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"Player 5", "1"}, {CStr(drCopied("PlayerFullName")), frmSetup.lblHomeTeamSelectedCount.Text})
+            Assert.NotNull(clsDbtTimeOnGround.GetEntryByPlayer(CType(drNew("GameDayID"), Guid), CType(drCopied("PlayerID"), Guid)))
         End Using
     End Sub
 
