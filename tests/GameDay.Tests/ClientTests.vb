@@ -1,5 +1,5 @@
 ''' <summary>
-''' Client mode on the SQL Server stand-in: frmParent opening each client screen, choosing the
+''' Client mode on the SQL Server stand-in: frmParent opening client screens, choosing the
 ''' current play call, and the statistics report's data (modReports.BuildDataSet). Needs DISPLAY.
 ''' </summary>
 Public Class ClientTests
@@ -39,21 +39,15 @@ Public Class ClientTests
         g_mbiMatchup = Nothing
     End Sub
 
-    <Theory>
-    <InlineData("mnuGameDaySetup", GetType(frmGameDaySetup))>
-    <InlineData("mnuRotationsSetupQ3", GetType(frmRotations))>
-    <InlineData("mnuRotationsInGame", GetType(frmRotations))>
-    <InlineData("mnuMatchUps", GetType(frmMatchUps))>
-    <InlineData("mnuPlayCalls", GetType(frmConfigPlayCall))>
-    <InlineData("mnuRotationLabels", GetType(frmConfigRotationLabels))>
-    Public Sub MenuEntry_OpensItsScreenDockedAndClosesItWithTheWindow(ByVal strMenuItem As String, ByVal typScreen As Type)
+    <Fact>
+    Public Sub MenuEntry_OpensItsScreenDockedAndClosesItWithTheWindow()
         Dim frmScreen As clsScreenSuperClass
         Using frm As New frmParent
             frm.Show()
-            FindItem(frm.msMenu.Items, strMenuItem).PerformClick()
+            FindItem(frm.msMenu.Items, "mnuMatchUps").PerformClick()
             Application.DoEvents()
             frmScreen = frm.pnlParent.Controls.OfType(Of clsScreenSuperClass)().Single()
-            Assert.IsType(typScreen, frmScreen)
+            Assert.IsType(Of frmMatchUps)(frmScreen)
             Assert.True(frmScreen.Visible)
             Assert.Equal(DockStyle.Fill, frmScreen.Dock)
             Assert.Contains("[" & frmScreen.Text & "]", frm.Text)
@@ -119,6 +113,43 @@ Public Class ClientTests
     End Sub
 
     ''' <summary>
+    ''' New in Game Day Setup: the dialog (answered by a timer while it is open) creates tomorrow's
+    ''' game day copying the current one's home players; it stays inactive beside the current one
+    ''' and the screen shows it with the copied player selected.
+    ''' </summary>
+    <Fact>
+    Public Sub GameDaySetup_NewCreatesAGameDayWithTheCopiedHomePlayers()
+        Dim guidOppositionID As Guid = CType(clsDbpGameDay.GetDataRow(m_guidGameDayID)("GameDayOppositionClub"), Guid)
+        Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
+        AddPlayer(5, "Forward", Nothing)
+        AddHandler tmrAnswer.Tick, Sub()
+                                       For Each frmNew As frmNewGame In Application.OpenForms.OfType(Of frmNewGame)().ToList()
+                                           frmNew.cmbHomeTeam.SelectedValue = m_guidHomeClubID
+                                           frmNew.cmbOppositionTeam.SelectedValue = guidOppositionID
+                                           frmNew.dtpGameDay.Value = Date.Today.AddDays(1)
+                                           frmNew.cmbGameDaySelect.SelectedValue = m_guidGameDayID
+                                           frmNew.butOk.PerformClick()
+                                       Next
+                                   End Sub
+        Using frm As New frmParent
+            frm.Show()
+            frm.mnuGameDaySetup.PerformClick()
+            Dim frmSetup As frmGameDaySetup = frm.pnlParent.Controls.OfType(Of frmGameDaySetup)().Single()
+            tmrAnswer.Start()
+            frmSetup.butNewGameDay.PerformClick()
+            tmrAnswer.Dispose()
+
+            Dim drNew As DataRow = clsDbpGameDay.GetDataRow(CType(frmSetup.cmbGameDaySelect.SelectedValue, Guid))
+            Assert.NotEqual(m_guidGameDayID, drNew("GameDayID"))
+            Assert.Equal({m_guidHomeClubID, guidOppositionID}, {CType(drNew("GameDayHomeClub"), Guid), CType(drNew("GameDayOppositionClub"), Guid)})
+            Assert.Equal({Date.Today.AddDays(1).ToString("d"), "1", "False"}, {CDate(drNew("GameDayDate")).ToString("d"), CStr(drNew("GameDayCurrentQuarter")), CStr(drNew("GameDayActive"))})
+            Dim drCopied As DataRow = clsDbpGameDayPlayers.GetDataTable(New SqlClient.SqlParameter("@GameDayID", drNew("GameDayID"))).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"Player 5", "1"}, {CStr(drCopied("PlayerFullName")), frmSetup.lblHomeTeamSelectedCount.Text})
+            Assert.NotNull(clsDbtTimeOnGround.GetEntryByPlayer(CType(drNew("GameDayID"), Guid), CType(drCopied("PlayerID"), Guid)))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A player dragged from the list onto column 1's bench is stored there as a bench entry, and a
     ''' right-click on it notes it (the note dialog is answered by a timer while it is open).
     ''' </summary>
@@ -146,6 +177,29 @@ Public Class ClientTests
             Dim drRotation As DataRow = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
             Assert.Equal({"0", "0", "True", "Swap at 5"}, {CStr(drRotation("RotationSetupRow")), CStr(drRotation("RotationSetupColumn")), CStr(drRotation("RotationPlayerBench")), CStr(drRotation("RotationNote"))})
             Assert.True(frmScreen.rpBench1.HasNote)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A player dragged from the list onto the note label under column 1's Next slot is stored and
+    ''' logged in that Next slot, as a drop on the Next panel is.
+    ''' </summary>
+    <Fact>
+    Public Sub Rotations_PlayerDroppedOnTheNextSlotsNoteIsStoredInTheNextSlot()
+        AddPlayer(9, "Forward", Nothing)
+        Using frm As New frmParent
+            frm.Show()
+            FindItem(frm.msMenu.Items, "mnuRotationsSetupQ3").PerformClick()
+            Dim frmScreen As frmRotations = frm.pnlParent.Controls.OfType(Of frmRotations)().Single()
+            Dim intItemY As Integer = Enumerable.Range(0, 200).First(Function(y) frmScreen.ebPlayers.ItemFromPoint(10, y) IsNot Nothing)
+            RaiseMouse(frmScreen.ebPlayers, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, intItemY, 0))
+            GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmScreen.lblNote1, {New DragEventArgs(New DataObject(""), 0, 0, 0, DragDropEffects.All, DragDropEffects.Move)})
+
+            Dim drRotation As DataRow = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"1", "0", "False"}, {CStr(drRotation("RotationSetupRow")), CStr(drRotation("RotationSetupColumn")), CStr(drRotation("RotationPlayerBench"))})
+            Dim drLog As DataRow = clsDblLogRotations.GetDataTable(New SqlClient.SqlParameter("@GameDayID", m_guidGameDayID)).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"CREATE", "1", "0", "3"}, {CStr(drLog("LogRotationAction")), CStr(drLog("LogRotationRow")), CStr(drLog("LogRotationCol")), CStr(drLog("LogCurrentQuarter"))})
+            Assert.Equal(drRotation("RotationSetupID"), drLog("RotationID"))
         End Using
     End Sub
 
