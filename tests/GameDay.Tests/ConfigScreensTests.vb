@@ -4,8 +4,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The configuration screens on the SQL Server stand-in: play calls added and edited through the
-''' grid, a club and player saved and loaded again, rotation labels saved, and the players import
-''' reading a small .xlsx. Needs DISPLAY.
+''' grid, a club and player saved and loaded again, rotation labels saved, web users, a saved
+''' injury in the injury history, and the players import reading a small .xlsx. Needs DISPLAY.
 ''' </summary>
 Public Class ConfigScreensTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -88,6 +88,71 @@ Public Class ConfigScreensTests
             Assert.False(frm.chkShowColumn3.Checked)
             Assert.True(frm.chkShowColumn2.Checked)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Closes the dialogs a timer finds open while the test's click waits in ShowDialog, and keeps
+    ''' their titles; fnRead reads each before it closes.
+    ''' </summary>
+    Private Shared Function AnswerDialogs(ByVal lstTitles As List(Of String), Optional ByVal fnRead As Action(Of Form) = Nothing) As Windows.Forms.Timer
+        Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tmrAnswer.Tick, Sub()
+                                       For Each frmDialog As Form In Application.OpenForms.OfType(Of Form)().Where(Function(frm) frm.Modal).ToList()
+                                           lstTitles.Add(frmDialog.Text)
+                                           If fnRead IsNot Nothing Then fnRead(frmDialog)
+                                           frmDialog.Close()
+                                       Next
+                                   End Sub
+        tmrAnswer.Start()
+        Return tmrAnswer
+    End Function
+
+    ''' <summary>
+    ''' Save without a password only shows the message; with one the user is added with its MD5
+    ''' hash, then edited without a password (the hash stays) and deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub WebUsers_AddsEditsAndDeletesAUserButAsksForAPasswordFirst()
+        Dim strName As String = "web" & m_strSuffix
+        Dim lstTitles As New List(Of String)
+        Using tmrAnswer As Windows.Forms.Timer = AnswerDialogs(lstTitles), frm As New frmWebUserManager
+            frm.Show()
+            frm.butNew.PerformClick()
+            frm.txtUserName.Text = strName
+            frm.butSave.PerformClick()
+            Assert.Equal({"Save Web User"}, lstTitles)
+            Assert.Null(clsDbWebUser.GetDataRow(New SqlParameter("@WebUserName", strName)))
+
+            frm.txtPassword.Text = "secret"
+            frm.butSave.PerformClick()
+            frm.lstUsers.SelectedIndex = frm.lstUsers.FindStringExact(strName)
+            frm.txtDescription.Text = "Coach"
+            frm.butSave.PerformClick()
+            Dim drUser As clsDbWebUser.clsDrWebUser = clsDbWebUser.GetDataRow(New SqlParameter("@WebUserName", strName))
+            Assert.Equal({"5EBE2294ECD0E0F08EAB7690D2A6EE69", "Coach"}, {drUser.WebUserPasswordHash, drUser.WebUserDescription})
+
+            frm.butDelete.PerformClick()
+            Assert.Equal(-1, frm.lstUsers.FindStringExact(strName))
+            Assert.Null(clsDbWebUser.GetDataRow(drUser.WebUserID))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClubPlayer_SavedInjuryIsListedInTheInjuryHistory()
+        Dim guidClubID As Guid = clsDbpClubs.Insert("Owls " & m_strSuffix, "Owls", "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+        clsDbpPlayers.Insert("Jane Doe", "J. Doe", guidClubID, 4, True, "", Nothing, False, 0, 0, 0, 0, "Forward", Nothing, Nothing, False)
+        Dim astrNotes() As String = Nothing
+        Using frm As New frmConfigClubPlayer(guidClubID)
+            frm.Show()
+            frm.ebPlayerMenu.ActiveItem = frm.ebPlayerMenu.Groups(0).Items.Single()
+            frm.cbPlayerInjured.Checked = True
+            Box(frm, "txtPlayerInjuryNote").Text = "Hamstring"
+            frm.tsddbSave.PerformButtonClick()
+            Using tmrAnswer As Windows.Forms.Timer = AnswerDialogs(New List(Of String), Sub(frmHistory) astrNotes = DirectCast(frmHistory, frmInjuryHistory).dgInjuryHistory.Rows.Select(Function(r) CStr(r.Cells("InjuryNote").Value)).ToArray())
+                frm.btnInjuryHistory.PerformClick()
+            End Using
+        End Using
+        Assert.Equal({"Hamstring"}, astrNotes)
     End Sub
 
     ''' <summary>

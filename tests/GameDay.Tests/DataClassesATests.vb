@@ -1,6 +1,7 @@
 ''' <summary>
-''' Data classes on the SQL Server stand-in: the clock a client runs forward from the database time,
-''' the matchup board's tag log, and the screen hide items behind the server's template buttons.
+''' Data classes on the SQL Server stand-in, for rules no screen test reaches: the time since the
+''' server wrote the clock, which a client runs a running clock forward by, and a template's Hide
+''' items on the server.
 ''' </summary>
 Public Class DataClassesATests
 	Implements IClassFixture(Of SqlServerFixture)
@@ -9,69 +10,29 @@ Public Class DataClassesATests
 	End Sub
 
 	<Fact>
-	Public Sub TimeClock_GetTimeclockDataGivesStoredClockAndTheTimeSinceItWasWritten()
-		clsDbgTimeClock.SetTimeclockData(TimeSpan.FromMilliseconds(754500), TimeSpan.FromSeconds(90), TimeSpan.FromMinutes(5), GameState.Timeout, False, "Stadium")
+	Public Sub TimeClock_GetTimeclockDataGivesTheTimeSinceTheClockWasWritten()
+		clsDbgTimeClock.SetTimeclockData(TimeSpan.Zero, TimeSpan.Zero, TimeSpan.Zero, GameState.Running, True, "Internal")
 		Threading.Thread.Sleep(1100)
 
 		Dim dtUpdate, dtCurrent As Date
-		Dim tsTotal, tsTimeout, tsQuarter As TimeSpan
-		Dim gsState As GameState
-		Dim blnConnected As Boolean = True
-		Dim strSource As String = Nothing
-		clsDbgTimeClock.GetTimeclockData(dtUpdate, dtCurrent, tsTotal, tsTimeout, tsQuarter, gsState, blnConnected, strSource)
+		clsDbgTimeClock.GetTimeclockData(dtUpdate, dtCurrent, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
-		Assert.Equal(TimeSpan.FromMilliseconds(754500), tsTotal)
-		Assert.Equal(TimeSpan.FromSeconds(90), tsTimeout)
-		Assert.Equal(TimeSpan.FromMinutes(5), tsQuarter)
-		Assert.Equal(GameState.Timeout, gsState)
-		Assert.False(blnConnected)
-		Assert.Equal("Stadium", strSource)
 		Assert.InRange(dtCurrent - dtUpdate, TimeSpan.FromSeconds(1), TimeSpan.FromMinutes(1))
 	End Sub
 
-	<Fact>
-	Public Sub LogMatchUps_InsertedTagEventsReadBackAsTypedRows()
-		Dim guidGameDayID As Guid = Guid.NewGuid
-		Dim guidPlayerID As Guid = Guid.NewGuid
-		Dim guidPlaceID As Guid = clsDblLogMatchUps.Insert(guidGameDayID, 754500, 300000, 9000, 2, guidPlayerID, 4, 11, "PLACE")
-		clsDblLogMatchUps.Insert(guidGameDayID, 760000, 305500, 9000, 2, guidPlayerID, 4, 11, "REMOVE")
-
-		Using dtlLog As clsDblLogMatchUps.clsDtlLogMatchUps = clsDblLogMatchUps.GetDataTable(New SqlParameter("@GameDayID", guidGameDayID))
-			Dim adrlLog() As clsDblLogMatchUps.clsDrlLogMatchUps = dtlLog.Rows.Cast(Of clsDblLogMatchUps.clsDrlLogMatchUps)().OrderBy(Function(drl) drl.LogClockTotal).ToArray()
-			Assert.Equal({"PLACE", "REMOVE"}, adrlLog.Select(Function(drl) drl.LogAction).ToArray())
-			Assert.Equal(guidPlaceID, adrlLog(0).LogID)
-			Assert.Equal(guidPlayerID, adrlLog(0).PlayerID)
-			Assert.Equal(300000, adrlLog(0).LogClockQuarter)
-			Assert.Equal(9000, adrlLog(0).LogClockTimeout)
-			Assert.Equal(2, adrlLog(0).LogCurrentQuarter)
-			Assert.Equal(4, adrlLog(0).LogRow)
-			Assert.Equal(11, adrlLog(0).LogCol)
-			Assert.InRange(adrlLog(0).LogTimestamp, Now.AddMinutes(-1), Now.AddMinutes(1))
-		End Using
-	End Sub
-
 	''' <summary>
-	''' The server's Hide button reads a template's items with Hidden = True, as here; an item
-	''' changed through its typed row and written back moves to the other set.
+	''' The server's Hide button reads a template's items with Hidden = True: not its show items,
+	''' nor another template's.
 	''' </summary>
 	<Fact>
-	Public Sub ScreenHideItems_TemplateItemsReadTypedAndWriteBackThroughTheRow()
+	Public Sub ScreenHideItems_TemplateHideItemsAreOnlyThatTemplatesHiddenOnes()
 		Dim guidTemplateID As Guid = Guid.NewGuid
-		Dim guidItemID As Guid = clsDbScreenHideItems.Insert(guidTemplateID, "Bench1", True)
+		clsDbScreenHideItems.Insert(guidTemplateID, "Bench1", True)
 		clsDbScreenHideItems.Insert(guidTemplateID, "Bench2", False)
 		clsDbScreenHideItems.Insert(Guid.NewGuid, "Bench3", True)
 
 		Using dtItems As clsDbScreenHideItems.clsDtScreenHideItems = clsDbScreenHideItems.GetDataTable(New SqlParameter("@TemplateID", guidTemplateID), New SqlParameter("@Hidden", True))
-			Dim drItem As clsDbScreenHideItems.clsDrScreenHideItems = dtItems.Rows.Cast(Of clsDbScreenHideItems.clsDrScreenHideItems)().Single()
-			Assert.Equal(guidItemID, drItem.ItemID)
-			Assert.Equal(guidTemplateID, drItem.TemplateID)
-			Assert.Equal("Bench1", drItem.EndPoint)
-			drItem.Hidden = False
-			clsDbScreenHideItems.Update(drItem.ItemID, drItem.TemplateID, drItem.EndPoint, drItem.Hidden)
-		End Using
-
-		Using dtItems As clsDbScreenHideItems.clsDtScreenHideItems = clsDbScreenHideItems.GetDataTable(New SqlParameter("@TemplateID", guidTemplateID), New SqlParameter("@Hidden", False))
-			Assert.Equal({"Bench1", "Bench2"}, dtItems.Rows.Cast(Of clsDbScreenHideItems.clsDrScreenHideItems)().Select(Function(dr) dr.EndPoint).OrderBy(Function(str) str).ToArray())
+			Assert.Equal("Bench1", dtItems.Rows.Cast(Of clsDbScreenHideItems.clsDrScreenHideItems)().Single().EndPoint)
 		End Using
 	End Sub
 
