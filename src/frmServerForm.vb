@@ -690,7 +690,7 @@ Public Class frmServerForm
             InitializeGameDay()
         End If
     End Sub
-    Private Sub butGameDayReload_Click(sender As Object, e As EventArgs)
+    Private Sub butGameDayReload_Click(sender As Object, e As EventArgs) Handles butGameDayRefresh.Click
         DestroyGameDay()
         InitializeGameDay()
         LoadMatchupPlayers()

@@ -140,7 +140,7 @@ End Class
 
 ''' <summary>
 ''' Server mode on the SQL Server stand-in: the clock written to gTimeClock and read back by a
-''' client, and frmServerForm's per-second time on ground and End Quarter.
+''' client, and frmServerForm's per-second time on ground, End Quarter and game day Refresh.
 ''' </summary>
 Public Class ServerClockDatabaseTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -189,6 +189,31 @@ Public Class ServerClockDatabaseTests
             tsSwitch.Dispose()
             etClock.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A game day of today in intQuarter between two new clubs, not current; its home club in
+    ''' guidHomeClubID.
+    ''' </summary>
+    Private Shared Function AddGameDay(ByVal intQuarter As Integer, ByRef guidHomeClubID As Guid) As Guid
+        guidHomeClubID = clsDbpClubs.Insert("Home " & Guid.NewGuid.ToString("N"), "Home", "Here", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+        Dim guidOppositionID As Guid = clsDbpClubs.Insert("Away " & Guid.NewGuid.ToString("N"), "Away", "There", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+        Return clsDbpGameDay.Insert(guidHomeClubID, guidOppositionID, Date.Today, intQuarter, False)
+    End Function
+
+    ''' <summary>
+    ''' A home player on the field in the game day: 240 s game time, 60 s stored for quarter 1,
+    ''' 180 s running in the current quarter, and lngQuarter2OnField stored for quarter 2 (Nothing:
+    ''' nothing stored yet).
+    ''' </summary>
+    Private Shared Sub AddPlayer(ByVal guidGameDayID As Guid, ByVal guidClubID As Guid, ByVal intNumber As Integer, ByVal strPosition As String, ByVal lngQuarter2OnField As Long?, Optional ByVal strTag As String = Nothing)
+        Dim intQuarter2Count As Integer? = If(lngQuarter2OnField.HasValue, 0, New Integer?)
+        Dim guidPlayerID As Guid = clsDbpPlayers.Insert("Player " & intNumber, "P" & intNumber, guidClubID, intNumber, True, "", Nothing, False, 0, 0, 0, 0, strPosition, Nothing, strTag, False)
+        clsDbpGameDayPlayers.Insert(guidGameDayID, guidClubID, guidPlayerID, "Player " & intNumber, intNumber)
+        clsDbtTimeOnGround.Insert(guidClubID, guidPlayerID, guidGameDayID, Date.Now, Date.Now, 240000, 0, 180000, 0,
+                                  60000, 0, 0, 0, lngQuarter2OnField, If(lngQuarter2OnField.HasValue, 0L, New Long?), intQuarter2Count, intQuarter2Count,
+                                  Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
+                                  0, 0, False, 0, 0, 0, 0, False)
     End Sub
 
     ''' <summary>
@@ -242,6 +267,33 @@ Public Class ServerClockDatabaseTests
                 Assert.True(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
                 frmServer.butAllShow.PerformClick()
                 Assert.False(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
+            Finally
+                frmServer.CloseWithoutPrompt()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A game day a client makes current while the Server runs is loaded by Refresh: its players
+    ''' counted, Reset Game enabled, and the tags of players added since read again.
+    ''' </summary>
+    <Fact>
+    Public Sub ServerForm_RefreshLoadsAGameDayMadeCurrentAfterItStarted()
+        Execute("UPDATE [pGameDay] SET [GameDayActive] = 0")
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
+
+        Using frmServer As New TestServerForm
+            Try
+                frmServer.Show()
+                Dim guidHomeClubID As Guid
+                Dim guidGameDayID As Guid = AddGameDay(1, guidHomeClubID)
+                AddPlayer(guidGameDayID, guidHomeClubID, 4, "ruck", Nothing, "TAG4")
+                clsDbpGameDay.SetCurrentGameDay(guidGameDayID)
+                frmServer.butGameDayRefresh.PerformClick()
+                Assert.Equal(guidGameDayID, frmServer.cmbGameDaySelect.SelectedValue)
+                Assert.Equal("1", frmServer.lblGameDayPlayers.Text)
+                Assert.True(frmServer.butGameDayReset.Enabled)
+                Assert.True(DirectCast(GetType(frmServerForm).GetField("m_dicPlayerTagToID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmServer), Dictionary(Of String, Guid)).ContainsKey("TAG4"))
             Finally
                 frmServer.CloseWithoutPrompt()
             End Try
