@@ -1,5 +1,5 @@
 Module modReports
-    Friend Function BuildDataSet() As DataSet
+    Private Function BuildDataSet() As DataSet
         Dim _GameDay As DataRow, _DT As DataSet, _GDID As Guid, _Quarter As Integer, _PlayerPositions As New List(Of String)
         Dim Chimney As Boolean, TimeOn As DateTime, TimeOff As DateTime, TimeOut As TimeSpan, TimeOnBench As TimeSpan, _Interchanges As TimeSpan
         Dim _State As GameState, _TimeClockState As Boolean, DurationString As String

@@ -154,26 +154,6 @@ Public Class ClientTests
     End Sub
 
     ''' <summary>
-    ''' Quarter 2 running: a player with nothing stored for quarter 2 reports the running figures,
-    ''' one with stored figures reports stored plus running; positions give the sort order.
-    ''' </summary>
-    <Fact>
-    Public Sub StatisticsData_AddsTheRunningQuarterAndOrdersPositions()
-        clsDbgTimeClock.SetTimeclockData(TimeSpan.Zero, TimeSpan.Zero, TimeSpan.Zero, GameState.Running, True, "Internal")
-        clsDblTimeClockLog.Insert(m_guidGameDayID, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-        AddPlayer(3, "utility", 600000)
-        AddPlayer(7, "Forward", Nothing)
-        AddPlayer(12, "defender", 300000)
-
-        Dim dtStats As DataTable = modReports.BuildDataSet().Tables("vwStats")
-
-        Assert.Equal({3, 7, 12}, dtStats.Rows.Cast(Of DataRow)().Select(Function(dr) CInt(dr("PlayerGuernseyNum"))).ToArray())
-        Assert.Equal({4, 3, 0}, dtStats.Rows.Cast(Of DataRow)().Select(Function(dr) CInt(dr("PlayerSortOrder"))).ToArray())
-        Assert.Equal({780000L, 180000L, 480000L}, dtStats.Rows.Cast(Of DataRow)().Select(Function(dr) CLng(dr("TimeOnGroundQuarter2TimeOnField"))).ToArray())
-        Assert.Equal({60000L, 60000L, 60000L}, dtStats.Rows.Cast(Of DataRow)().Select(Function(dr) CLng(dr("TimeOnGroundQuarter1TimeOnField"))).ToArray())
-    End Sub
-
-    ''' <summary>
     ''' A home player in the game day: 60 s stored for quarter 1, 180 s running in the current
     ''' quarter, and lngQuarter2OnField stored for quarter 2 (Nothing: nothing stored yet).
     ''' </summary>

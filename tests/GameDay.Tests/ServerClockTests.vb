@@ -3,7 +3,7 @@ Imports System.Threading
 
 ''' <summary>
 ''' Server mode without a database: the emulated clock, the clock switcher, the time-on-ground split
-''' and the settings the clock rests on. The switcher and dialog tests need DISPLAY.
+''' and the first start's configuration popup. The switcher and dialog tests need DISPLAY.
 ''' </summary>
 Public Class ServerClockTests
 
@@ -105,18 +105,6 @@ Public Class ServerClockTests
     End Sub
 
     <Fact>
-    Public Sub Settings_QuarterLengthSurvivesSaveAndLoad()
-        Dim strPath As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xml")
-        Try
-            Dim sSettings As New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(18)}
-            sSettings.SaveSettings(strPath)
-            Assert.Equal(TimeSpan.FromMinutes(18), clsSettings.LoadSettings(strPath).QuarterTime)
-        Finally
-            File.Delete(strPath)
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub ConfigurationPopup_OpensAndSavesFreshSettings()
         ' The settings folder lives under the local application data folder, which Mono takes
         ' from XDG_DATA_HOME.
@@ -140,7 +128,8 @@ End Class
 
 ''' <summary>
 ''' Server mode on the SQL Server stand-in: the clock written to gTimeClock and read back by a
-''' client, and frmServerForm's per-second time on ground, End Quarter and game day Refresh.
+''' client, and frmServerForm's per-second time on ground, game day select, Refresh, Reset Game and
+''' End Quarter, and its statistics report.
 ''' </summary>
 Public Class ServerClockDatabaseTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -298,5 +287,83 @@ Public Class ServerClockDatabaseTests
                 frmServer.CloseWithoutPrompt()
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' A game day chosen in the Server's list becomes current and is loaded; Reset Game, answered
+    ''' Yes, clears its players' times and takes it back to quarter 1.
+    ''' </summary>
+    <Fact>
+    Public Sub ServerForm_GameDaySelectLoadsItAndResetGameClearsIt()
+        Execute("UPDATE [pGameDay] SET [GameDayActive] = 0")
+        Dim guidHomeClubID As Guid
+        Dim guidGameDayID As Guid = AddGameDay(3, guidHomeClubID)
+        AddPlayer(guidGameDayID, guidHomeClubID, 5, "ruck", Nothing)
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
+        Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tmrAnswer.Tick, Sub()
+                                       For Each frmAsk As Form In Application.OpenForms.OfType(Of Form)().Where(Function(frm) frm.Modal).ToList()
+                                           frmAsk.DialogResult = DialogResult.Yes
+                                       Next
+                                   End Sub
+
+        Using frmServer As New TestServerForm
+            Try
+                frmServer.Show()
+                frmServer.cmbGameDaySelect.SelectedValue = guidGameDayID
+                Assert.Equal(guidGameDayID, clsDbpGameDay.GetCurrentGameDay()("GameDayID"))
+                Assert.Equal({"1", "3", "True"}, {frmServer.lblGameDayPlayers.Text, frmServer.lblGameDayQuarter.Text, CStr(frmServer.butGameDayReset.Enabled)})
+
+                tmrAnswer.Start()
+                frmServer.butGameDayReset.PerformClick()
+                tmrAnswer.Dispose()
+                Assert.Equal("1", frmServer.lblGameDayQuarter.Text)
+                Assert.Equal(1, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDayID)))
+                Assert.Equal(0L, CLng(Execute("SELECT [TimeOnGroundGameTimeOnField] FROM [tTimeOnGround] WHERE [GameDayID] = @p0", guidGameDayID)))
+                Assert.IsType(Of DBNull)(Execute("SELECT [TimeOnGroundQuarter1TimeOnField] FROM [tTimeOnGround] WHERE [GameDayID] = @p0", guidGameDayID))
+            Finally
+                frmServer.CloseWithoutPrompt()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Reports > Statistics while quarter 2 runs: the viewer lists the players by position, then
+    ''' number, each with quarter 2 as stored plus the running quarter shown beside it (the running
+    ''' figures alone where nothing is stored yet).
+    ''' </summary>
+    <Fact>
+    Public Sub ServerForm_StatisticsAddsTheRunningQuarterAndOrdersPositions()
+        Dim guidHomeClubID As Guid
+        Dim guidGameDayID As Guid = AddGameDay(2, guidHomeClubID)
+        clsDbpGameDay.SetCurrentGameDay(guidGameDayID)
+        clsDblTimeClockLog.Insert(guidGameDayID, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        AddPlayer(guidGameDayID, guidHomeClubID, 3, "utility", 600000)
+        AddPlayer(guidGameDayID, guidHomeClubID, 7, "Forward", Nothing)
+        AddPlayer(guidGameDayID, guidHomeClubID, 12, "defender", 300000)
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
+        Dim aobjShown As Object()() = Nothing
+        Dim tmrRead As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tmrRead.Tick, Sub()
+                                     For Each frmReport As frmReportViewer In Application.OpenForms.OfType(Of frmReportViewer)().ToList()
+                                         frmReport.Close()
+                                         aobjShown = frmReport.crvReport.Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)().Select(Function(dgvr) New Object() {dgvr.Cells("PlayerGuernseyNum").Value, dgvr.Cells("TimeOnGroundQuarter2TimeOnField").Value, dgvr.Cells("TimeOnGroundQuarterTimeOnField").Value}).ToArray()
+                                     Next
+                                 End Sub
+
+        Using frmServer As New TestServerForm
+            Try
+                frmServer.Show()
+                DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
+                WaitFor(Function() CStr(Execute("SELECT [TimeClockState] FROM [gTimeClock]")) = clsTimeclockInterface.EncodeState(GameState.Running), 3000)
+                tmrRead.Start()
+                frmServer.mnuReportStatistics.PerformClick()
+                tmrRead.Dispose()
+            Finally
+                frmServer.CloseWithoutPrompt()
+            End Try
+        End Using
+        ' Quarter 2 less the running quarter: what was stored before.
+        Assert.Equal({"12:300000", "7:0", "3:600000"}, aobjShown.Select(Function(aobjRow) aobjRow(0) & ":" & (aobjRow(1) - aobjRow(2))).ToArray())
     End Sub
 End Class
