@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports System.Threading
 
 ''' <summary>
 ''' The bench displays on the SQL Server stand-in: frmFullscreenParent hosting frmTimeOnGround,
@@ -19,9 +18,8 @@ Public Class BenchDisplaysTests
 		modGlobals.Settings = New clsSettings
 		g_tiTimeclock = New clsTimeclockClient
 		g_mbiMatchup = New clsMatchupBoardClient
-		Dim guidHomeID As Guid = clsDbpClubs.Insert("Home " & Guid.NewGuid.ToString("N"), "Home", "Here", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-		Dim guidOppositionID As Guid = clsDbpClubs.Insert("Away " & Guid.NewGuid.ToString("N"), "Away", "There", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-		m_guidGameDayID = clsDbpGameDay.Insert(guidHomeID, guidOppositionID, Date.Today, 1, False)
+		Dim guidHomeID As Guid
+		m_guidGameDayID = AddGameDay(1, guidHomeID)
 		For intPlayer As Integer = 1 To 3
 			m_aguidHomePlayers(intPlayer - 1) = clsDbpPlayers.Insert("Player " & intPlayer, "P" & intPlayer, guidHomeID, intPlayer, True, "", Nothing, False, 60, 90, 30, 10, "Mid", Nothing, "H" & intPlayer, False)
 			clsDbpGameDayPlayers.Insert(m_guidGameDayID, guidHomeID, m_aguidHomePlayers(intPlayer - 1), "Player " & intPlayer, intPlayer)
@@ -38,16 +36,6 @@ Public Class BenchDisplaysTests
 		g_mbiMatchup = Nothing
 	End Sub
 
-	''' <summary>Pumps messages until the condition holds or 5 seconds pass.</summary>
-	Private Shared Function WaitFor(ByVal fnDone As Func(Of Boolean)) As Boolean
-		Dim swWait As Stopwatch = Stopwatch.StartNew()
-		Do Until fnDone() OrElse swWait.ElapsedMilliseconds > 5000
-			Application.DoEvents()
-			Thread.Sleep(20)
-		Loop
-		Return fnDone()
-	End Function
-
 	<Fact>
 	Public Sub TimeOnGround_ShowsFieldAndBenchAndATileClickBenchesThePlayer()
 		Using frmTimeOnGround As New frmTimeOnGround(m_guidGameDayID), frm As New frmFullscreenParent(frmTimeOnGround, "BenchTimeOnGround")
@@ -58,7 +46,7 @@ Public Class BenchDisplaysTests
 
 			' A click on the tile's player panel, as the mouse gives it.
 			Dim ctlTile As Control = frmTimeOnGround.togOnField1.Controls.OfType(Of ucPlayerTile)().Single()
-			GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctlTile, {EventArgs.Empty})
+			Raise(ctlTile, "OnClick", EventArgs.Empty)
 			Assert.Equal("1", frmTimeOnGround.togOffField1.PlayerNumber)
 			Assert.True(CBool(clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, m_aguidHomePlayers(0)).Item("TimeOnGroundCurrentlyOnBench")))
 			Assert.Equal(1, clsDblLogTimeOnGround.GetDataSet(New SqlParameter("@GameDayID", m_guidGameDayID)).Tables(0).Rows.Count)
@@ -74,7 +62,7 @@ Public Class BenchDisplaysTests
 			Dim lFlashRed As ucLight = frmTimeOnGround.togOnField1.Controls.OfType(Of ucLight)().Single(Function(l) l.ColorOff = Color.DarkRed)
 			Assert.True(frmTimeOnGround.togOnField1.ClientRectangle.Contains(lFlashRed.Bounds))
 
-			GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lFlashRed, {EventArgs.Empty})
+			Raise(lFlashRed, "OnClick", EventArgs.Empty)
 			Dim drEntry As DataRow = clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, m_aguidHomePlayers(0))
 			Assert.Equal(2, CInt(drEntry.Item("TimeOnGroundHealthState")))
 			Assert.Equal(2, CInt(drEntry.Item("TimeOnGroundFlashingState")))

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Client mode on the SQL Server stand-in: frmParent opening client screens, choosing the
-''' current play call, and the statistics report's data (modReports.BuildDataSet). Needs DISPLAY.
+''' current play call, game day setup and rotations setup. Needs DISPLAY.
 ''' </summary>
 Public Class ClientTests
     Implements IClassFixture(Of SqlServerFixture), IDisposable
@@ -15,9 +15,7 @@ Public Class ClientTests
         modGlobals.Settings = New clsSettings With {.RfidReaderPort = "Disabled"}
         g_tiTimeclock = New clsTimeclockClient
         g_mbiMatchup = New clsMatchupBoardClient
-        m_guidHomeClubID = clsDbpClubs.Insert("Home " & Guid.NewGuid.ToString("N"), "Home", "Here", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-        Dim guidOppositionID As Guid = clsDbpClubs.Insert("Away " & Guid.NewGuid.ToString("N"), "Away", "There", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-        m_guidGameDayID = clsDbpGameDay.Insert(m_guidHomeClubID, guidOppositionID, Date.Today, 2, False)
+        m_guidGameDayID = AddGameDay(2, m_guidHomeClubID)
         clsDbpGameDay.SetCurrentGameDay(m_guidGameDayID)
     End Sub
 
@@ -82,7 +80,8 @@ Public Class ClientTests
 
     ''' <summary>
     ''' A squad player is added to the game day through the grids, is still selected when the screen
-    ''' opens again on that game day, and is removed the same way. The clubs have no logos.
+    ''' opens again on that game day, and is removed the same way with his time on ground and
+    ''' rotations of that day. The clubs have no logos.
     ''' </summary>
     <Fact>
     Public Sub GameDaySetup_AddsAndRemovesAPlayerThroughTheGrids()
@@ -98,6 +97,14 @@ Public Class ClientTests
 
             Dim drGameDay As DataRow = clsDbpGameDay.GetDataRow(m_guidGameDayID)
             Dim guidOtherGameDayID As Guid = clsDbpGameDay.Insert(drGameDay("GameDayOppositionClub"), m_guidHomeClubID, Date.Today, 1, False)
+            ' Removing him leaves his other game day, his rotations there and the day's other players.
+            clsDbpGameDayPlayers.Insert(guidOtherGameDayID, m_guidHomeClubID, guidPlayerID, "Player 5", 5)
+            clsDbtTimeOnGround.Insert(m_guidHomeClubID, guidPlayerID, guidOtherGameDayID, Now, Now, 0L, 0L, 0L, 0L, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 0L, 0L, False, 0, 0, 0, 0, False)
+            clsDbpGameDayPlayers.Insert(m_guidGameDayID, drGameDay("GameDayOppositionClub"), Guid.NewGuid, "Away 1", 1)
+            For Each guidDayID As Guid In {m_guidGameDayID, m_guidGameDayID, guidOtherGameDayID}
+                clsDbpRotationSetup.Insert(guidDayID, 1, guidPlayerID, 0, 0, Nothing, False)
+            Next
+            clsDbpRotationSetup.Insert(m_guidGameDayID, 3, Guid.NewGuid, 0, 0, Nothing, False)
             frm.mnuGameDaySetup.PerformClick()
             frmSetup = frm.pnlParent.Controls.OfType(Of frmGameDaySetup)().Single()
             frmSetup.cmbGameDaySelect.SelectedValue = guidOtherGameDayID
@@ -109,6 +116,11 @@ Public Class ClientTests
             frmSetup.butHomeTeamRemove.PerformClick()
             Assert.Equal({"1", "0"}, {frmSetup.lblHomeTeamSquadCount.Text, frmSetup.lblHomeTeamSelectedCount.Text})
             Assert.Empty(fnSelected())
+            Assert.Equal("Away 1", clsDbpGameDayPlayers.GetDataTable(New SqlClient.SqlParameter("@GameDayID", m_guidGameDayID)).Rows.Cast(Of DataRow)().Single()("PlayerFullName"))
+            Assert.Null(clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, guidPlayerID))
+            Assert.NotNull(clsDbtTimeOnGround.GetEntryByPlayer(guidOtherGameDayID, guidPlayerID))
+            Assert.NotNull(clsDbpGameDayPlayers.GetDataRow(New SqlClient.SqlParameter("@GameDayID", guidOtherGameDayID), New SqlClient.SqlParameter("@PlayerID", guidPlayerID)))
+            Assert.Equal({1, 1}, {clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID).Rows.Count, clsDbpRotationSetup.GetActivePlayers(guidOtherGameDayID).Rows.Count})
         End Using
     End Sub
 
@@ -121,7 +133,7 @@ Public Class ClientTests
     Public Sub GameDaySetup_NewCreatesAGameDayWithTheCopiedHomePlayers()
         Dim guidOppositionID As Guid = CType(clsDbpGameDay.GetDataRow(m_guidGameDayID)("GameDayOppositionClub"), Guid)
         Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
-        AddPlayer(5, "Forward", Nothing)
+        AddPlayer(m_guidGameDayID, m_guidHomeClubID, 5, "Forward")
         AddHandler tmrAnswer.Tick, Sub()
                                        For Each frmNew As frmNewGame In Application.OpenForms.OfType(Of frmNewGame)().ToList()
                                            frmNew.cmbHomeTeam.SelectedValue = m_guidHomeClubID
@@ -150,13 +162,25 @@ Public Class ClientTests
     End Sub
 
     ''' <summary>
+    ''' Opens Rotations Setup Q3 and drags the first player of its list onto the control fnTarget picks.
+    ''' </summary>
+    Private Shared Function DragFirstPlayer(ByVal frm As frmParent, ByVal fnTarget As Func(Of frmRotations, Control)) As frmRotations
+        FindItem(frm.msMenu.Items, "mnuRotationsSetupQ3").PerformClick()
+        Dim frmScreen As frmRotations = frm.pnlParent.Controls.OfType(Of frmRotations)().Single()
+        Dim intItemY As Integer = Enumerable.Range(0, 200).First(Function(y) frmScreen.ebPlayers.ItemFromPoint(10, y) IsNot Nothing)
+        Raise(frmScreen.ebPlayers, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, intItemY, 0))
+        Raise(fnTarget(frmScreen), "OnDragDrop", New DragEventArgs(New DataObject(""), 0, 0, 0, DragDropEffects.All, DragDropEffects.Move))
+        Return frmScreen
+    End Function
+
+    ''' <summary>
     ''' A player dragged from the list onto column 1's bench is stored there as a bench entry, and a
     ''' right-click on it notes it (the note dialog is answered by a timer while it is open).
     ''' </summary>
     <Fact>
     Public Sub Rotations_PlayerDroppedOnTheBenchIsStoredAndNoted()
         Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
-        AddPlayer(9, "Forward", Nothing)
+        AddPlayer(m_guidGameDayID, m_guidHomeClubID, 9, "Forward")
         AddHandler tmrAnswer.Tick, Sub()
                                        For Each frmNote As frmRotationsNote In Application.OpenForms.OfType(Of frmRotationsNote)().ToList()
                                            frmNote.Value = "Swap at 5"
@@ -165,13 +189,9 @@ Public Class ClientTests
                                    End Sub
         Using frm As New frmParent
             frm.Show()
-            FindItem(frm.msMenu.Items, "mnuRotationsSetupQ3").PerformClick()
-            Dim frmScreen As frmRotations = frm.pnlParent.Controls.OfType(Of frmRotations)().Single()
-            Dim intItemY As Integer = Enumerable.Range(0, 200).First(Function(y) frmScreen.ebPlayers.ItemFromPoint(10, y) IsNot Nothing)
-            RaiseMouse(frmScreen.ebPlayers, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, intItemY, 0))
-            GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmScreen.pnlBench1, {New DragEventArgs(New DataObject(""), 0, 0, 0, DragDropEffects.All, DragDropEffects.Move)})
+            Dim frmScreen As frmRotations = DragFirstPlayer(frm, Function(frmTarget) frmTarget.pnlBench1)
             tmrAnswer.Start()
-            RaiseMouse(frmScreen.rpBench1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            Raise(frmScreen.rpBench1, "OnMouseUp", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
             tmrAnswer.Dispose()
 
             Dim drRotation As DataRow = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
@@ -186,14 +206,10 @@ Public Class ClientTests
     ''' </summary>
     <Fact>
     Public Sub Rotations_PlayerDroppedOnTheNextSlotsNoteIsStoredInTheNextSlot()
-        AddPlayer(9, "Forward", Nothing)
+        AddPlayer(m_guidGameDayID, m_guidHomeClubID, 9, "Forward")
         Using frm As New frmParent
             frm.Show()
-            FindItem(frm.msMenu.Items, "mnuRotationsSetupQ3").PerformClick()
-            Dim frmScreen As frmRotations = frm.pnlParent.Controls.OfType(Of frmRotations)().Single()
-            Dim intItemY As Integer = Enumerable.Range(0, 200).First(Function(y) frmScreen.ebPlayers.ItemFromPoint(10, y) IsNot Nothing)
-            RaiseMouse(frmScreen.ebPlayers, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, intItemY, 0))
-            GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmScreen.lblNote1, {New DragEventArgs(New DataObject(""), 0, 0, 0, DragDropEffects.All, DragDropEffects.Move)})
+            Dim frmScreen As frmRotations = DragFirstPlayer(frm, Function(frmTarget) frmTarget.lblNote1)
 
             Dim drRotation As DataRow = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
             Assert.Equal({"1", "0", "False"}, {CStr(drRotation("RotationSetupRow")), CStr(drRotation("RotationSetupColumn")), CStr(drRotation("RotationPlayerBench"))})
@@ -201,24 +217,6 @@ Public Class ClientTests
             Assert.Equal({"CREATE", "1", "0", "3"}, {CStr(drLog("LogRotationAction")), CStr(drLog("LogRotationRow")), CStr(drLog("LogRotationCol")), CStr(drLog("LogCurrentQuarter"))})
             Assert.Equal(drRotation("RotationSetupID"), drLog("RotationID"))
         End Using
-    End Sub
-
-    Private Shared Sub RaiseMouse(ByVal ctlControl As Control, ByVal strMethod As String, ByVal e As MouseEventArgs)
-        GetType(Control).GetMethod(strMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlControl, {e})
-    End Sub
-
-    ''' <summary>
-    ''' A home player in the game day: 60 s stored for quarter 1, 180 s running in the current
-    ''' quarter, and lngQuarter2OnField stored for quarter 2 (Nothing: nothing stored yet).
-    ''' </summary>
-    Private Sub AddPlayer(ByVal intNumber As Integer, ByVal strPosition As String, ByVal lngQuarter2OnField As Long?)
-        Dim intQuarter2Count As Integer? = If(lngQuarter2OnField.HasValue, 0, New Integer?)
-        Dim guidPlayerID As Guid = clsDbpPlayers.Insert("Player " & intNumber, "P" & intNumber, m_guidHomeClubID, intNumber, True, "", Nothing, False, 0, 0, 0, 0, strPosition, Nothing, Nothing, False)
-        clsDbpGameDayPlayers.Insert(m_guidGameDayID, m_guidHomeClubID, guidPlayerID, "Player " & intNumber, intNumber)
-        clsDbtTimeOnGround.Insert(m_guidHomeClubID, guidPlayerID, m_guidGameDayID, Date.Now, Date.Now, 240000, 0, 180000, 0,
-                                  60000, 0, 0, 0, lngQuarter2OnField, If(lngQuarter2OnField.HasValue, 0L, New Long?), intQuarter2Count, intQuarter2Count,
-                                  Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
-                                  0, 0, False, 0, 0, 0, 0, False)
     End Sub
 
 End Class

@@ -91,23 +91,6 @@ Public Class ConfigScreensTests
     End Sub
 
     ''' <summary>
-    ''' Closes the dialogs a timer finds open while the test's click waits in ShowDialog, and keeps
-    ''' their titles; fnRead reads each before it closes.
-    ''' </summary>
-    Private Shared Function AnswerDialogs(ByVal lstTitles As List(Of String), Optional ByVal fnRead As Action(Of Form) = Nothing) As Windows.Forms.Timer
-        Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tmrAnswer.Tick, Sub()
-                                       For Each frmDialog As Form In Application.OpenForms.OfType(Of Form)().Where(Function(frm) frm.Modal).ToList()
-                                           lstTitles.Add(frmDialog.Text)
-                                           If fnRead IsNot Nothing Then fnRead(frmDialog)
-                                           frmDialog.Close()
-                                       Next
-                                   End Sub
-        tmrAnswer.Start()
-        Return tmrAnswer
-    End Function
-
-    ''' <summary>
     ''' Save without a password only shows the message; with one the user is added with its MD5
     ''' hash, then edited without a password (the hash stays) and deleted.
     ''' </summary>

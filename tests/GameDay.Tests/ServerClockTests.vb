@@ -7,14 +7,6 @@ Imports System.Threading
 ''' </summary>
 Public Class ServerClockTests
 
-    Private Shared Sub WaitFor(ByVal fnDone As Func(Of Boolean), ByVal intTimeoutMs As Integer)
-        Dim swWait As Stopwatch = Stopwatch.StartNew()
-        Do While Not fnDone() AndAlso swWait.ElapsedMilliseconds < intTimeoutMs
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-    End Sub
-
     <Fact>
     Public Sub EmulatedClock_RunTimeoutAdjustAndResetMoveTheTimes()
         modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20)}
@@ -146,14 +138,6 @@ Public Class ServerClockDatabaseTests
         End Using
     End Function
 
-    Private Shared Sub WaitFor(ByVal fnDone As Func(Of Boolean), ByVal intTimeoutMs As Integer)
-        Dim swWait As Stopwatch = Stopwatch.StartNew()
-        Do While Not fnDone() AndAlso swWait.ElapsedMilliseconds < intTimeoutMs
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-    End Sub
-
     <Fact>
     Public Sub ServerClock_WritesGTimeClockThatAClientReadsBack()
         modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20)}
@@ -181,35 +165,16 @@ Public Class ServerClockDatabaseTests
     End Sub
 
     ''' <summary>
-    ''' A game day of today in intQuarter between two new clubs, not current; its home club in
-    ''' guidHomeClubID.
-    ''' </summary>
-    Private Shared Function AddGameDay(ByVal intQuarter As Integer, ByRef guidHomeClubID As Guid) As Guid
-        guidHomeClubID = clsDbpClubs.Insert("Home " & Guid.NewGuid.ToString("N"), "Home", "Here", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-        Dim guidOppositionID As Guid = clsDbpClubs.Insert("Away " & Guid.NewGuid.ToString("N"), "Away", "There", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-        Return clsDbpGameDay.Insert(guidHomeClubID, guidOppositionID, Date.Today, intQuarter, False)
-    End Function
-
-    ''' <summary>
-    ''' A home player on the field in the game day: 240 s game time, 60 s stored for quarter 1,
-    ''' 180 s running in the current quarter, and lngQuarter2OnField stored for quarter 2 (Nothing:
-    ''' nothing stored yet).
-    ''' </summary>
-    Private Shared Sub AddPlayer(ByVal guidGameDayID As Guid, ByVal guidClubID As Guid, ByVal intNumber As Integer, ByVal strPosition As String, ByVal lngQuarter2OnField As Long?, Optional ByVal strTag As String = Nothing)
-        Dim intQuarter2Count As Integer? = If(lngQuarter2OnField.HasValue, 0, New Integer?)
-        Dim guidPlayerID As Guid = clsDbpPlayers.Insert("Player " & intNumber, "P" & intNumber, guidClubID, intNumber, True, "", Nothing, False, 0, 0, 0, 0, strPosition, Nothing, strTag, False)
-        clsDbpGameDayPlayers.Insert(guidGameDayID, guidClubID, guidPlayerID, "Player " & intNumber, intNumber)
-        clsDbtTimeOnGround.Insert(guidClubID, guidPlayerID, guidGameDayID, Date.Now, Date.Now, 240000, 0, 180000, 0,
-                                  60000, 0, 0, 0, lngQuarter2OnField, If(lngQuarter2OnField.HasValue, 0L, New Long?), intQuarter2Count, intQuarter2Count,
-                                  Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
-                                  0, 0, False, 0, 0, 0, 0, False)
-    End Sub
-
-    ''' <summary>
-    ''' Raises FormClosed, which stops the form's threads, without the exit prompt of Close.
+    ''' Raises FormClosed, which stops the form's threads, without the exit prompt of Close. Start
+    ''' shows one with a 20 minute quarter and no serial devices.
     ''' </summary>
     Private Class TestServerForm
         Inherits frmServerForm
+        Public Shared Function Start() As TestServerForm
+            modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
+            Start = New TestServerForm
+            Start.Show()
+        End Function
         Public Sub CloseWithoutPrompt()
             OnFormClosed(New FormClosedEventArgs(CloseReason.None))
         End Sub
@@ -217,25 +182,20 @@ Public Class ServerClockDatabaseTests
 
     <Fact>
     Public Sub ServerForm_AccruesTimeOnGroundEachSecondAndEndsTheQuarter()
-        Dim guidClub As Guid = Guid.NewGuid(), guidPlayer As Guid = Guid.NewGuid(), guidGameDay As Guid = Guid.NewGuid()
-        Execute("UPDATE [pGameDay] SET [GameDayActive] = 0")
-        Execute("INSERT INTO [pClubs] ([ClubID], [ClubName], [ClubNickName], [ClubLocation], [ClubActive]) VALUES (@p0, 'Home', 'Home', 'Home', 1)", guidClub)
-        Execute("INSERT INTO [pPlayers] ([PlayerID], [PlayerFullName], [PlayerAbbrName], [ClubID], [PlayerGuernseyNum], [PlayerActive], [PlayerNote], [PlayerIsInjured], [PlayerGroundThresholdYellow], [PlayerGroundThresholdRed], [PlayerBenchThresholdYellow], [PlayerBenchThresholdGreen], [PlayerPosition], [PlayerDeleted]) VALUES (@p0, 'A Player', 'A P', @p1, 7, 1, '', 0, 600, 900, 60, 120, '', 0)", guidPlayer, guidClub)
-        Execute("INSERT INTO [pGameDay] ([GameDayID], [GameDayHomeClub], [GameDayOppositionClub], [GameDayDate], [GameDayCurrentQuarter], [GameDayActive]) VALUES (@p0, @p1, @p1, @p2, 1, 1)", guidGameDay, guidClub, Now.Date)
-        Execute("INSERT INTO [tTimeOnGround] ([TimeOnGroundID], [ClubID], [PlayerID], [GameDayID], [TimeOnGroundClockUpdateTimestamp], [TimeOnGroundBenchUpdateTimestamp], [TimeOnGroundGameTimeOnField], [TimeOnGroundGameTimeOnBench], [TimeOnGroundQuarterTimeOnField], [TimeOnGroundQuarterTimeOnBench], [TimeOnGroundLastTimeOnBench], [TimeOnGroundCurrentTime], [TimeOnGroundCurrentlyOnBench], [TimeOnGroundCurrentlyOnBenchLast], [TimeOnGroundBenchCount], [TimeOnGroundInterchange], [TimeOnGroundHealthState], [TimeOnGroundFlashingState]) VALUES (@p0, @p1, @p2, @p3, @p4, @p4, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0)", Guid.NewGuid(), guidClub, guidPlayer, guidGameDay, Now)
-        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
-
-        Using frmServer As New TestServerForm
+        Dim guidClub As Guid
+        Dim guidGameDay As Guid = AddGameDay(1, guidClub)
+        Dim guidPlayer As Guid = AddPlayer(guidGameDay, guidClub, 7, "")
+        clsDbpGameDay.SetCurrentGameDay(guidGameDay)
+        Using frmServer As TestServerForm = TestServerForm.Start()
             Try
-                frmServer.Show()
                 DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
-                WaitFor(Function() CLng(Execute("SELECT [TimeOnGroundGameTimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 2000, 6000)
-                Assert.True(CLng(Execute("SELECT [TimeOnGroundQuarterTimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 2000)
+                WaitFor(Function() CLng(Execute("SELECT [TimeOnGroundGameTimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 242000, 6000)
+                Assert.True(CLng(Execute("SELECT [TimeOnGroundQuarterTimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 182000)
 
                 frmServer.butGameDayEndQuarter.PerformClick()
                 Assert.True(CInt(Execute("SELECT [Quarter1Total] FROM [lTimeClockLog] WHERE [GameDayID] = @p0", guidGameDay)) >= 2000)
                 Assert.Equal(2, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDay)))
-                Assert.True(CLng(Execute("SELECT [TimeOnGroundQuarter1TimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 2000)
+                Assert.True(CLng(Execute("SELECT [TimeOnGroundQuarter1TimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 182000)
             Finally
                 frmServer.CloseWithoutPrompt()
             End Try
@@ -245,14 +205,18 @@ Public Class ServerClockDatabaseTests
     <Fact>
     Public Sub ServerForm_TemplateHideAndShowAllWriteScreenHide()
         Dim guidTemplate As Guid = clsDbScreenHideTemplates.Insert("Gate", 1)
+        ' Hide sets only the template's hide items: not its show item, nor another template's.
         clsDbScreenHideItems.Insert(guidTemplate, "GateScreen", True)
-        clsDbScreenHide.Insert("GateScreen", False)
-        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
+        clsDbScreenHideItems.Insert(guidTemplate, "GateShow", False)
+        clsDbScreenHideItems.Insert(Guid.NewGuid, "GateOther", True)
+        For Each strEndPoint As String In {"GateScreen", "GateShow", "GateOther"}
+            clsDbScreenHide.Insert(strEndPoint, False)
+        Next
 
-        Using frmServer As New TestServerForm
+        Using frmServer As TestServerForm = TestServerForm.Start()
             Try
-                frmServer.Show()
                 DirectCast(frmServer.Controls.Find("butHideGate", True)(0), Button).PerformClick()
+                Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM [ScreenHide] WHERE [EndPoint] LIKE 'Gate%' AND [Hidden] = 1")))
                 Assert.True(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
                 frmServer.butAllShow.PerformClick()
                 Assert.False(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
@@ -269,14 +233,12 @@ Public Class ServerClockDatabaseTests
     <Fact>
     Public Sub ServerForm_RefreshLoadsAGameDayMadeCurrentAfterItStarted()
         Execute("UPDATE [pGameDay] SET [GameDayActive] = 0")
-        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
 
-        Using frmServer As New TestServerForm
+        Using frmServer As TestServerForm = TestServerForm.Start()
             Try
-                frmServer.Show()
                 Dim guidHomeClubID As Guid
                 Dim guidGameDayID As Guid = AddGameDay(1, guidHomeClubID)
-                AddPlayer(guidGameDayID, guidHomeClubID, 4, "ruck", Nothing, "TAG4")
+                AddPlayer(guidGameDayID, guidHomeClubID, 4, "ruck", strTag:="TAG4")
                 clsDbpGameDay.SetCurrentGameDay(guidGameDayID)
                 frmServer.butGameDayRefresh.PerformClick()
                 Assert.Equal(guidGameDayID, frmServer.cmbGameDaySelect.SelectedValue)
@@ -298,25 +260,17 @@ Public Class ServerClockDatabaseTests
         Execute("UPDATE [pGameDay] SET [GameDayActive] = 0")
         Dim guidHomeClubID As Guid
         Dim guidGameDayID As Guid = AddGameDay(3, guidHomeClubID)
-        AddPlayer(guidGameDayID, guidHomeClubID, 5, "ruck", Nothing)
-        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
-        Dim tmrAnswer As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tmrAnswer.Tick, Sub()
-                                       For Each frmAsk As Form In Application.OpenForms.OfType(Of Form)().Where(Function(frm) frm.Modal).ToList()
-                                           frmAsk.DialogResult = DialogResult.Yes
-                                       Next
-                                   End Sub
+        AddPlayer(guidGameDayID, guidHomeClubID, 5, "ruck")
 
-        Using frmServer As New TestServerForm
+        Using frmServer As TestServerForm = TestServerForm.Start()
             Try
-                frmServer.Show()
                 frmServer.cmbGameDaySelect.SelectedValue = guidGameDayID
                 Assert.Equal(guidGameDayID, clsDbpGameDay.GetCurrentGameDay()("GameDayID"))
                 Assert.Equal({"1", "3", "True"}, {frmServer.lblGameDayPlayers.Text, frmServer.lblGameDayQuarter.Text, CStr(frmServer.butGameDayReset.Enabled)})
 
-                tmrAnswer.Start()
-                frmServer.butGameDayReset.PerformClick()
-                tmrAnswer.Dispose()
+                Using tmrAnswer As Windows.Forms.Timer = AnswerDialogs(New List(Of String), drAnswer:=DialogResult.Yes)
+                    frmServer.butGameDayReset.PerformClick()
+                End Using
                 Assert.Equal("1", frmServer.lblGameDayQuarter.Text)
                 Assert.Equal(1, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDayID)))
                 Assert.Equal(0L, CLng(Execute("SELECT [TimeOnGroundGameTimeOnField] FROM [tTimeOnGround] WHERE [GameDayID] = @p0", guidGameDayID)))
@@ -339,26 +293,17 @@ Public Class ServerClockDatabaseTests
         clsDbpGameDay.SetCurrentGameDay(guidGameDayID)
         clsDblTimeClockLog.Insert(guidGameDayID, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
         AddPlayer(guidGameDayID, guidHomeClubID, 3, "utility", 600000)
-        AddPlayer(guidGameDayID, guidHomeClubID, 7, "Forward", Nothing)
+        AddPlayer(guidGameDayID, guidHomeClubID, 7, "Forward")
         AddPlayer(guidGameDayID, guidHomeClubID, 12, "defender", 300000)
-        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20), .TimeclockPort = "Disabled", .MatchupPort = "Disabled", .RfidReaderPort = "Disabled"}
         Dim aobjShown As Object()() = Nothing
-        Dim tmrRead As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler tmrRead.Tick, Sub()
-                                     For Each frmReport As frmReportViewer In Application.OpenForms.OfType(Of frmReportViewer)().ToList()
-                                         frmReport.Close()
-                                         aobjShown = frmReport.crvReport.Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)().Select(Function(dgvr) New Object() {dgvr.Cells("PlayerGuernseyNum").Value, dgvr.Cells("TimeOnGroundQuarter2TimeOnField").Value, dgvr.Cells("TimeOnGroundQuarterTimeOnField").Value}).ToArray()
-                                     Next
-                                 End Sub
 
-        Using frmServer As New TestServerForm
+        Using frmServer As TestServerForm = TestServerForm.Start()
             Try
-                frmServer.Show()
                 DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
                 WaitFor(Function() CStr(Execute("SELECT [TimeClockState] FROM [gTimeClock]")) = clsTimeclockInterface.EncodeState(GameState.Running), 3000)
-                tmrRead.Start()
-                frmServer.mnuReportStatistics.PerformClick()
-                tmrRead.Dispose()
+                Using tmrRead As Windows.Forms.Timer = AnswerDialogs(New List(Of String), Sub(frmReport) aobjShown = DirectCast(frmReport, frmReportViewer).crvReport.Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)().Select(Function(dgvr) New Object() {dgvr.Cells("PlayerGuernseyNum").Value, dgvr.Cells("TimeOnGroundQuarter2TimeOnField").Value, dgvr.Cells("TimeOnGroundQuarterTimeOnField").Value}).ToArray())
+                    frmServer.mnuReportStatistics.PerformClick()
+                End Using
             Finally
                 frmServer.CloseWithoutPrompt()
             End Try

@@ -1,9 +1,10 @@
 ''' <summary>
-''' Data classes on the SQL Server stand-in, for rules no screen test reaches: the database time the
-''' time-on-ground rows carry and stamp, and which game day's time-on-ground and rotation rows the
-''' setup, rotation and bench screens read, delete and bench.
+''' Data classes on the SQL Server stand-in, for rules no screen test reaches: the time since the
+''' server wrote the clock, which a client runs a running clock forward by; the rotation screen's
+''' player list of one club and game day by guernsey number; the database time the time-on-ground
+''' rows carry and stamp; and the rotation rows Clear Game deletes and a bench tile click benches.
 ''' </summary>
-Public Class DataClassesCTests
+Public Class DataClassesTests
 	Implements IClassFixture(Of SqlServerFixture)
 
 	Public Sub New(ByVal fixture As SqlServerFixture)
@@ -13,22 +14,38 @@ Public Class DataClassesCTests
 		Return clsDbtTimeOnGround.Insert(guidClubID, guidPlayerID, guidGameDayID, dteStamp, dteStamp, 60000L, 0L, 60000L, 0L, 45000L, Nothing, Nothing, 2, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 0L, 0L, False, 0, 0, 0, 0, False)
 	End Function
 
+	<Fact>
+	Public Sub TimeClock_GetTimeclockDataGivesTheTimeSinceTheClockWasWritten()
+		clsDbgTimeClock.SetTimeclockData(TimeSpan.Zero, TimeSpan.Zero, TimeSpan.Zero, GameState.Running, True, "Internal")
+		Threading.Thread.Sleep(1100)
+
+		Dim dtUpdate, dtCurrent As Date
+		clsDbgTimeClock.GetTimeclockData(dtUpdate, dtCurrent, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+
+		Assert.InRange(dtCurrent - dtUpdate, TimeSpan.FromSeconds(1), TimeSpan.FromMinutes(1))
+	End Sub
+
+	<Fact>
+	Public Sub GameDayPlayers_SortedListHoldsOnlyThatClubAndDayByGuernsey()
+		Dim guidGameDayID As Guid = Guid.NewGuid
+		Dim guidClubID As Guid = Guid.NewGuid
+		clsDbpGameDayPlayers.Insert(guidGameDayID, guidClubID, Guid.NewGuid, "Thirty", 30)
+		clsDbpGameDayPlayers.Insert(guidGameDayID, guidClubID, Guid.NewGuid, "Four", 4)
+		clsDbpGameDayPlayers.Insert(guidGameDayID, guidClubID, Guid.NewGuid, "Twelve", 12)
+		clsDbpGameDayPlayers.Insert(guidGameDayID, Guid.NewGuid, Guid.NewGuid, "Other club", 1)
+		clsDbpGameDayPlayers.Insert(Guid.NewGuid, guidClubID, Guid.NewGuid, "Other day", 2)
+
+		Using dtPlayers As DataTable = clsDbpGameDayPlayers.GetDataTableByGameDayIDClubIDSorted(guidGameDayID, guidClubID)
+			Assert.Equal({4, 12, 30}, dtPlayers.Rows.Cast(Of DataRow)().Select(Function(dr) CInt(dr("PlayerGuernseyNum"))).ToArray())
+		End Using
+	End Sub
+
 	''' <summary>The bench tile runs the stored times forward from the update stamp to this time.</summary>
 	<Fact>
 	Public Sub TimeOnGround_GetEntryCarriesTheDatabaseTime()
 		Dim guidID As Guid = InsertTimeOnGround(Guid.NewGuid, Guid.NewGuid, Guid.NewGuid, Now.AddHours(-1))
 
 		Assert.InRange(CDate(clsDbtTimeOnGround.GetEntry(guidID)("TimeOnGroundCurrentTimestamp")), Now.AddMinutes(-1), Now.AddMinutes(1))
-	End Sub
-
-	<Fact>
-	Public Sub TimeOnGround_GetEntryByPlayerPicksThatGameDay()
-		Dim guidPlayerID As Guid = Guid.NewGuid
-		Dim guidGameDayID As Guid = Guid.NewGuid
-		InsertTimeOnGround(Guid.NewGuid, guidPlayerID, Guid.NewGuid, Now)
-		Dim guidID As Guid = InsertTimeOnGround(Guid.NewGuid, guidPlayerID, guidGameDayID, Now)
-
-		Assert.Equal(guidID, CType(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDayID, guidPlayerID)("TimeOnGroundID"), Guid))
 	End Sub
 
 	''' <summary>The server splits the second of a bench switch at the bench stamp.</summary>
@@ -44,20 +61,6 @@ Public Class DataClassesCTests
 		Assert.Equal(dteOld, CDate(drEntry("TimeOnGroundClockUpdateTimestamp")), TimeSpan.FromSeconds(1))
 	End Sub
 
-	<Fact>
-	Public Sub TimeOnGround_DeleteEntryKeepsThePlayersOtherGameDays()
-		Dim guidClubID As Guid = Guid.NewGuid
-		Dim guidPlayerID As Guid = Guid.NewGuid
-		Dim guidGameDayID As Guid = Guid.NewGuid
-		Dim guidDroppedID As Guid = InsertTimeOnGround(guidClubID, guidPlayerID, guidGameDayID, Now)
-		Dim guidKeptID As Guid = InsertTimeOnGround(guidClubID, guidPlayerID, Guid.NewGuid, Now)
-
-		clsDbtTimeOnGround.DeleteEntryByGameDayClubPlayerID(guidGameDayID, guidClubID, guidPlayerID)
-
-		Assert.Null(clsDbtTimeOnGround.GetEntry(guidDroppedID))
-		Assert.NotNull(clsDbtTimeOnGround.GetEntry(guidKeptID))
-	End Sub
-
 	''' <summary>Clear Game reads the game day's rows in every quarter and deletes them one by one.</summary>
 	<Fact>
 	Public Sub RotationSetup_GetActivePlayersOfTheDayThenDeleteOne()
@@ -70,22 +73,6 @@ Public Class DataClassesCTests
 		clsDbpRotationSetup.Delete(guidQ1ID)
 
 		Assert.Equal(guidQ2ID, CType(clsDbpRotationSetup.GetActivePlayers(guidGameDayID).Rows.Cast(Of DataRow)().Single()("RotationSetupID"), Guid))
-	End Sub
-
-	<Fact>
-	Public Sub RotationSetup_DeleteByGameDayPlayerIDRemovesAllQuartersOfThatDayOnly()
-		Dim guidGameDayID As Guid = Guid.NewGuid
-		Dim guidPlayerID As Guid = Guid.NewGuid
-		clsDbpRotationSetup.Insert(guidGameDayID, 1, guidPlayerID, 0, 0, Nothing, False)
-		clsDbpRotationSetup.Insert(guidGameDayID, 3, guidPlayerID, 1, 0, Nothing, False)
-		Dim guidKeptID As Guid = clsDbpRotationSetup.Insert(guidGameDayID, 1, Guid.NewGuid, 1, 0, Nothing, False)
-		Dim guidOtherDayID As Guid = Guid.NewGuid
-		clsDbpRotationSetup.Insert(guidOtherDayID, 1, guidPlayerID, 0, 0, Nothing, False)
-
-		clsDbpRotationSetup.DeleteByGameDayPlayerID(guidGameDayID, guidPlayerID)
-
-		Assert.Equal(guidKeptID, CType(clsDbpRotationSetup.GetActivePlayers(guidGameDayID).Rows.Cast(Of DataRow)().Single()("RotationSetupID"), Guid))
-		Assert.Equal(1, clsDbpRotationSetup.GetActivePlayers(guidOtherDayID).Rows.Count)
 	End Sub
 
 	<Fact>
