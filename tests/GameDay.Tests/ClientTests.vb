@@ -86,7 +86,7 @@ Public Class ClientTests
     <Fact>
     Public Sub GameDaySetup_AddsAndRemovesAPlayerThroughTheGrids()
         Dim guidPlayerID As Guid = clsDbpPlayers.Insert("Player 5", "P5", m_guidHomeClubID, 5, True, "", Nothing, False, 0, 0, 0, 0, "Forward", Nothing, Nothing, False)
-        Dim fnSelected As Func(Of DataRow()) = Function() clsDbpGameDayPlayers.GetDataTable(New SqlClient.SqlParameter("@GameDayID", m_guidGameDayID), New SqlClient.SqlParameter("@ClubID", m_guidHomeClubID)).Select()
+        Dim fnSelected As Func(Of DataRow()) = Function() clsDbpGameDayPlayers.GetDataTable(New SqlParameter("@GameDayID", m_guidGameDayID), New SqlParameter("@ClubID", m_guidHomeClubID)).Select()
         Using frm As New frmParent
             frm.Show()
             frm.mnuGameDaySetup.PerformClick()
@@ -116,10 +116,10 @@ Public Class ClientTests
             frmSetup.butHomeTeamRemove.PerformClick()
             Assert.Equal({"1", "0"}, {frmSetup.lblHomeTeamSquadCount.Text, frmSetup.lblHomeTeamSelectedCount.Text})
             Assert.Empty(fnSelected())
-            Assert.Equal("Away 1", clsDbpGameDayPlayers.GetDataTable(New SqlClient.SqlParameter("@GameDayID", m_guidGameDayID)).Rows.Cast(Of DataRow)().Single()("PlayerFullName"))
+            Assert.Equal("Away 1", clsDbpGameDayPlayers.GetDataTable(New SqlParameter("@GameDayID", m_guidGameDayID)).Rows.Cast(Of DataRow)().Single()("PlayerFullName"))
             Assert.Null(clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, guidPlayerID))
             Assert.NotNull(clsDbtTimeOnGround.GetEntryByPlayer(guidOtherGameDayID, guidPlayerID))
-            Assert.NotNull(clsDbpGameDayPlayers.GetDataRow(New SqlClient.SqlParameter("@GameDayID", guidOtherGameDayID), New SqlClient.SqlParameter("@PlayerID", guidPlayerID)))
+            Assert.NotNull(clsDbpGameDayPlayers.GetDataRow(New SqlParameter("@GameDayID", guidOtherGameDayID), New SqlParameter("@PlayerID", guidPlayerID)))
             Assert.Equal({1, 1}, {clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID).Rows.Count, clsDbpRotationSetup.GetActivePlayers(guidOtherGameDayID).Rows.Count})
         End Using
     End Sub
@@ -155,7 +155,7 @@ Public Class ClientTests
             Assert.NotEqual(m_guidGameDayID, drNew("GameDayID"))
             Assert.Equal({m_guidHomeClubID, guidOppositionID}, {CType(drNew("GameDayHomeClub"), Guid), CType(drNew("GameDayOppositionClub"), Guid)})
             Assert.Equal({Date.Today.AddDays(1).ToString("d"), "1", "False"}, {CDate(drNew("GameDayDate")).ToString("d"), CStr(drNew("GameDayCurrentQuarter")), CStr(drNew("GameDayActive"))})
-            Dim drCopied As DataRow = clsDbpGameDayPlayers.GetDataTable(New SqlClient.SqlParameter("@GameDayID", drNew("GameDayID"))).Rows.Cast(Of DataRow)().Single()
+            Dim drCopied As DataRow = clsDbpGameDayPlayers.GetDataTable(New SqlParameter("@GameDayID", drNew("GameDayID"))).Rows.Cast(Of DataRow)().Single()
             Assert.Equal({"Player 5", "1"}, {CStr(drCopied("PlayerFullName")), frmSetup.lblHomeTeamSelectedCount.Text})
             Assert.NotNull(clsDbtTimeOnGround.GetEntryByPlayer(CType(drNew("GameDayID"), Guid), CType(drCopied("PlayerID"), Guid)))
         End Using
@@ -213,7 +213,7 @@ Public Class ClientTests
 
             Dim drRotation As DataRow = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
             Assert.Equal({"1", "0", "False"}, {CStr(drRotation("RotationSetupRow")), CStr(drRotation("RotationSetupColumn")), CStr(drRotation("RotationPlayerBench"))})
-            Dim drLog As DataRow = clsDblLogRotations.GetDataTable(New SqlClient.SqlParameter("@GameDayID", m_guidGameDayID)).Rows.Cast(Of DataRow)().Single()
+            Dim drLog As DataRow = clsDblLogRotations.GetDataTable(New SqlParameter("@GameDayID", m_guidGameDayID)).Rows.Cast(Of DataRow)().Single()
             Assert.Equal({"CREATE", "1", "0", "3"}, {CStr(drLog("LogRotationAction")), CStr(drLog("LogRotationRow")), CStr(drLog("LogRotationCol")), CStr(drLog("LogCurrentQuarter"))})
             Assert.Equal(drRotation("RotationSetupID"), drLog("RotationID"))
         End Using

@@ -122,8 +122,9 @@ Public Class ConfigScreensTests
 
     <Fact>
     Public Sub ClubPlayer_SavedInjuryIsListedInTheInjuryHistory()
-        Dim guidClubID As Guid = clsDbpClubs.Insert("Owls " & m_strSuffix, "Owls", "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-        clsDbpPlayers.Insert("Jane Doe", "J. Doe", guidClubID, 4, True, "", Nothing, False, 0, 0, 0, 0, "Forward", Nothing, Nothing, False)
+        Dim guidClubID As Guid
+        Dim guidGameDayID As Guid = AddGameDay(1, guidClubID)
+        AddPlayer(guidGameDayID, guidClubID, 4, "Forward")
         Dim astrNotes() As String = Nothing
         Using frm As New frmConfigClubPlayer(guidClubID)
             frm.Show()

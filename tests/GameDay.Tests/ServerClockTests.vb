@@ -189,13 +189,13 @@ Public Class ServerClockDatabaseTests
         Using frmServer As TestServerForm = TestServerForm.Start()
             Try
                 DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
-                WaitFor(Function() CLng(Execute("SELECT [TimeOnGroundGameTimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 242000, 6000)
-                Assert.True(CLng(Execute("SELECT [TimeOnGroundQuarterTimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 182000)
+                WaitFor(Function() CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundGameTimeOnField")) >= 242000, 6000)
+                Assert.True(CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundQuarterTimeOnField")) >= 182000)
 
                 frmServer.butGameDayEndQuarter.PerformClick()
                 Assert.True(CInt(Execute("SELECT [Quarter1Total] FROM [lTimeClockLog] WHERE [GameDayID] = @p0", guidGameDay)) >= 2000)
                 Assert.Equal(2, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDay)))
-                Assert.True(CLng(Execute("SELECT [TimeOnGroundQuarter1TimeOnField] FROM [tTimeOnGround] WHERE [PlayerID] = @p0", guidPlayer)) >= 182000)
+                Assert.True(CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundQuarter1TimeOnField")) >= 182000)
             Finally
                 frmServer.CloseWithoutPrompt()
             End Try

@@ -13,8 +13,6 @@ Public Class SqlServerFixture
 	Private ReadOnly m_prcServer As Process
 	Private ReadOnly m_strDataFolder As String
 
-	Public ReadOnly Property ConnectionString As String
-
 	Public Sub New()
 		Dim strRoot As String = FindRepositoryRoot()
 		Dim strServer As String = Directory.GetFiles(Path.Combine(strRoot, "stubs", "SqlServer", "bin"), "SqlServer.dll", SearchOption.AllDirectories).OrderByDescending(Function(s) File.GetLastWriteTimeUtc(s)).First()
@@ -45,8 +43,7 @@ Public Class SqlServerFixture
 			End Try
 		Loop
 
-		ConnectionString = "Data Source=127.0.0.1," & intPort & ";Initial Catalog=GameDay;User ID=sa;Password=x"
-		GameDay.modGlobals.g_strConnectionString = ConnectionString
+		GameDay.modGlobals.g_strConnectionString = "Data Source=127.0.0.1," & intPort & ";Initial Catalog=GameDay;User ID=sa;Password=x"
 	End Sub
 
 	''' <summary>The folder holding src/ and stubs/, found upward from the test assembly.</summary>

@@ -36,10 +36,7 @@ Module TestSupport
         Return tmrAnswer
     End Function
 
-    ''' <summary>
-    ''' A game day of today in intQuarter between two new clubs, not current; its home club in
-    ''' guidHomeClubID.
-    ''' </summary>
+    ''' <summary>A game day of today in intQuarter between two new clubs, not current.</summary>
     Function AddGameDay(ByVal intQuarter As Integer, ByRef guidHomeClubID As Guid) As Guid
         guidHomeClubID = clsDbpClubs.Insert("Home " & Guid.NewGuid.ToString("N"), "Home", "Here", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
         Dim guidOppositionID As Guid = clsDbpClubs.Insert("Away " & Guid.NewGuid.ToString("N"), "Away", "There", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
