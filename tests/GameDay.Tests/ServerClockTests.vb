@@ -165,8 +165,8 @@ Public Class ServerClockDatabaseTests
     End Sub
 
     ''' <summary>
-    ''' Raises FormClosed, which stops the form's threads, without the exit prompt of Close. Start
-    ''' shows one with a 20 minute quarter and no serial devices.
+    ''' Disposing raises FormClosed, which stops the form's threads, without the exit prompt of
+    ''' Close. Start shows one with a 20 minute quarter and no serial devices.
     ''' </summary>
     Private Class TestServerForm
         Inherits frmServerForm
@@ -175,8 +175,11 @@ Public Class ServerClockDatabaseTests
             Start = New TestServerForm
             Start.Show()
         End Function
-        Public Sub CloseWithoutPrompt()
-            OnFormClosed(New FormClosedEventArgs(CloseReason.None))
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then OnFormClosed(New FormClosedEventArgs(CloseReason.None))
+            MyBase.Dispose(disposing)
+            ' A thread aborted mid-request can leave a half-sent request on a pooled connection.
+            SqlConnection.ClearAllPools()
         End Sub
     End Class
 
@@ -187,18 +190,14 @@ Public Class ServerClockDatabaseTests
         Dim guidPlayer As Guid = AddPlayer(guidGameDay, guidClub, 7, "")
         clsDbpGameDay.SetCurrentGameDay(guidGameDay)
         Using frmServer As TestServerForm = TestServerForm.Start()
-            Try
-                DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
-                WaitFor(Function() CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundGameTimeOnField")) >= 242000, 6000)
-                Assert.True(CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundQuarterTimeOnField")) >= 182000)
+            DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
+            WaitFor(Function() CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundGameTimeOnField")) >= 242000, 6000)
+            Assert.True(CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundQuarterTimeOnField")) >= 182000)
 
-                frmServer.butGameDayEndQuarter.PerformClick()
-                Assert.True(CInt(Execute("SELECT [Quarter1Total] FROM [lTimeClockLog] WHERE [GameDayID] = @p0", guidGameDay)) >= 2000)
-                Assert.Equal(2, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDay)))
-                Assert.True(CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundQuarter1TimeOnField")) >= 182000)
-            Finally
-                frmServer.CloseWithoutPrompt()
-            End Try
+            frmServer.butGameDayEndQuarter.PerformClick()
+            Assert.True(CInt(Execute("SELECT [Quarter1Total] FROM [lTimeClockLog] WHERE [GameDayID] = @p0", guidGameDay)) >= 2000)
+            Assert.Equal(2, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDay)))
+            Assert.True(CLng(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, guidPlayer)("TimeOnGroundQuarter1TimeOnField")) >= 182000)
         End Using
     End Sub
 
@@ -214,15 +213,11 @@ Public Class ServerClockDatabaseTests
         Next
 
         Using frmServer As TestServerForm = TestServerForm.Start()
-            Try
-                DirectCast(frmServer.Controls.Find("butHideGate", True)(0), Button).PerformClick()
-                Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM [ScreenHide] WHERE [EndPoint] LIKE 'Gate%' AND [Hidden] = 1")))
-                Assert.True(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
-                frmServer.butAllShow.PerformClick()
-                Assert.False(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
-            Finally
-                frmServer.CloseWithoutPrompt()
-            End Try
+            DirectCast(frmServer.Controls.Find("butHideGate", True)(0), Button).PerformClick()
+            Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM [ScreenHide] WHERE [EndPoint] LIKE 'Gate%' AND [Hidden] = 1")))
+            Assert.True(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
+            frmServer.butAllShow.PerformClick()
+            Assert.False(CBool(Execute("SELECT [Hidden] FROM [ScreenHide] WHERE [EndPoint] = 'GateScreen'")))
         End Using
     End Sub
 
@@ -235,19 +230,15 @@ Public Class ServerClockDatabaseTests
         Execute("UPDATE [pGameDay] SET [GameDayActive] = 0")
 
         Using frmServer As TestServerForm = TestServerForm.Start()
-            Try
-                Dim guidHomeClubID As Guid
-                Dim guidGameDayID As Guid = AddGameDay(1, guidHomeClubID)
-                AddPlayer(guidGameDayID, guidHomeClubID, 4, "ruck", strTag:="TAG4")
-                clsDbpGameDay.SetCurrentGameDay(guidGameDayID)
-                frmServer.butGameDayRefresh.PerformClick()
-                Assert.Equal(guidGameDayID, frmServer.cmbGameDaySelect.SelectedValue)
-                Assert.Equal("1", frmServer.lblGameDayPlayers.Text)
-                Assert.True(frmServer.butGameDayReset.Enabled)
-                Assert.True(DirectCast(GetType(frmServerForm).GetField("m_dicPlayerTagToID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmServer), Dictionary(Of String, Guid)).ContainsKey("TAG4"))
-            Finally
-                frmServer.CloseWithoutPrompt()
-            End Try
+            Dim guidHomeClubID As Guid
+            Dim guidGameDayID As Guid = AddGameDay(1, guidHomeClubID)
+            AddPlayer(guidGameDayID, guidHomeClubID, 4, "ruck", strTag:="TAG4")
+            clsDbpGameDay.SetCurrentGameDay(guidGameDayID)
+            frmServer.butGameDayRefresh.PerformClick()
+            Assert.Equal(guidGameDayID, frmServer.cmbGameDaySelect.SelectedValue)
+            Assert.Equal("1", frmServer.lblGameDayPlayers.Text)
+            Assert.True(frmServer.butGameDayReset.Enabled)
+            Assert.True(DirectCast(GetType(frmServerForm).GetField("m_dicPlayerTagToID", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmServer), Dictionary(Of String, Guid)).ContainsKey("TAG4"))
         End Using
     End Sub
 
@@ -263,21 +254,17 @@ Public Class ServerClockDatabaseTests
         AddPlayer(guidGameDayID, guidHomeClubID, 5, "ruck")
 
         Using frmServer As TestServerForm = TestServerForm.Start()
-            Try
-                frmServer.cmbGameDaySelect.SelectedValue = guidGameDayID
-                Assert.Equal(guidGameDayID, clsDbpGameDay.GetCurrentGameDay()("GameDayID"))
-                Assert.Equal({"1", "3", "True"}, {frmServer.lblGameDayPlayers.Text, frmServer.lblGameDayQuarter.Text, CStr(frmServer.butGameDayReset.Enabled)})
+            frmServer.cmbGameDaySelect.SelectedValue = guidGameDayID
+            Assert.Equal(guidGameDayID, clsDbpGameDay.GetCurrentGameDay()("GameDayID"))
+            Assert.Equal({"1", "3", "True"}, {frmServer.lblGameDayPlayers.Text, frmServer.lblGameDayQuarter.Text, CStr(frmServer.butGameDayReset.Enabled)})
 
-                Using tmrAnswer As Windows.Forms.Timer = AnswerDialogs(New List(Of String), drAnswer:=DialogResult.Yes)
-                    frmServer.butGameDayReset.PerformClick()
-                End Using
-                Assert.Equal("1", frmServer.lblGameDayQuarter.Text)
-                Assert.Equal(1, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDayID)))
-                Assert.Equal(0L, CLng(Execute("SELECT [TimeOnGroundGameTimeOnField] FROM [tTimeOnGround] WHERE [GameDayID] = @p0", guidGameDayID)))
-                Assert.IsType(Of DBNull)(Execute("SELECT [TimeOnGroundQuarter1TimeOnField] FROM [tTimeOnGround] WHERE [GameDayID] = @p0", guidGameDayID))
-            Finally
-                frmServer.CloseWithoutPrompt()
-            End Try
+            Using tmrAnswer As Windows.Forms.Timer = AnswerDialogs(New List(Of String), drAnswer:=DialogResult.Yes)
+                frmServer.butGameDayReset.PerformClick()
+            End Using
+            Assert.Equal("1", frmServer.lblGameDayQuarter.Text)
+            Assert.Equal(1, CInt(Execute("SELECT [GameDayCurrentQuarter] FROM [pGameDay] WHERE [GameDayID] = @p0", guidGameDayID)))
+            Assert.Equal(0L, CLng(Execute("SELECT [TimeOnGroundGameTimeOnField] FROM [tTimeOnGround] WHERE [GameDayID] = @p0", guidGameDayID)))
+            Assert.IsType(Of DBNull)(Execute("SELECT [TimeOnGroundQuarter1TimeOnField] FROM [tTimeOnGround] WHERE [GameDayID] = @p0", guidGameDayID))
         End Using
     End Sub
 
@@ -298,15 +285,11 @@ Public Class ServerClockDatabaseTests
         Dim aobjShown As Object()() = Nothing
 
         Using frmServer As TestServerForm = TestServerForm.Start()
-            Try
-                DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
-                WaitFor(Function() CStr(Execute("SELECT [TimeClockState] FROM [gTimeClock]")) = clsTimeclockInterface.EncodeState(GameState.Running), 3000)
-                Using tmrRead As Windows.Forms.Timer = AnswerDialogs(New List(Of String), Sub(frmReport) aobjShown = DirectCast(frmReport, frmReportViewer).crvReport.Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)().Select(Function(dgvr) New Object() {dgvr.Cells("PlayerGuernseyNum").Value, dgvr.Cells("TimeOnGroundQuarter2TimeOnField").Value, dgvr.Cells("TimeOnGroundQuarterTimeOnField").Value}).ToArray())
-                    frmServer.mnuReportStatistics.PerformClick()
-                End Using
-            Finally
-                frmServer.CloseWithoutPrompt()
-            End Try
+            DirectCast(frmServer.Controls.Find("butTimeclockRun", True)(0), Button).PerformClick()
+            WaitFor(Function() CStr(Execute("SELECT [TimeClockState] FROM [gTimeClock]")) = clsTimeclockInterface.EncodeState(GameState.Running), 3000)
+            Using tmrRead As Windows.Forms.Timer = AnswerDialogs(New List(Of String), Sub(frmReport) aobjShown = DirectCast(frmReport, frmReportViewer).crvReport.Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)().Select(Function(dgvr) New Object() {dgvr.Cells("PlayerGuernseyNum").Value, dgvr.Cells("TimeOnGroundQuarter2TimeOnField").Value, dgvr.Cells("TimeOnGroundQuarterTimeOnField").Value}).ToArray())
+                frmServer.mnuReportStatistics.PerformClick()
+            End Using
         End Using
         ' Quarter 2 less the running quarter: what was stored before.
         Assert.Equal({"12:300000", "7:0", "3:600000"}, aobjShown.Select(Function(aobjRow) aobjRow(0) & ":" & (aobjRow(1) - aobjRow(2))).ToArray())
