@@ -606,7 +606,8 @@ Public Class frmConfigClubPlayer
 
     ''' <summary>
     ''' Order matters here: the injury record is written first, then the tag is cleared everywhere,
-    ''' then the player row is inserted or updated. The player is saved as inactive whenever
+    ''' then the player row is inserted or updated. A new player's injury is written after its
+    ''' row is inserted, under the ID the insert returns. The player is saved as inactive whenever
     ''' injured, because Active is stored as "Active And Not Injured".
     ''' </summary>
     Private Sub SavePlayer()
@@ -620,7 +621,7 @@ Public Class frmConfigClubPlayer
                 New SqlClient.SqlParameter("@InjuryIsActive", True))
 
             'Check for no data, and the injury is selected
-            If objRow Is Nothing AndAlso cbPlayerInjured.Checked Then
+            If objRow Is Nothing AndAlso cbPlayerInjured.Checked AndAlso Not m_blnNewPlayer Then
 
                 'Player is injured - add an injury record
                 clsDbpInjury.Insert(m_guidPlayerID, dtpPlayerInjuryStart.Value, dtpPlayerInjuryExpected.Value, dtpPlayerInjuryActual.Value, txtPlayerInjuryNote.Text, True)
@@ -648,6 +649,8 @@ Public Class frmConfigClubPlayer
                                                         tsePlayerOnGroundYellow.Value.TotalSeconds, tsePlayerOnGroundRed.Value.TotalSeconds, tsePlayerOnBenchYellow.Value.TotalSeconds, tsePlayerOnBenchGreen.Value.TotalSeconds, _
                                                         txtPlayerPosition.Text, BitmapToByteArray(pbPlayerProfile.Image), txtPlayerTag.Text, False)
 
+                'Player is injured - add an injury record under the new ID
+                If cbPlayerInjured.Checked Then clsDbpInjury.Insert(m_guidPlayerID, dtpPlayerInjuryStart.Value, dtpPlayerInjuryExpected.Value, dtpPlayerInjuryActual.Value, txtPlayerInjuryNote.Text, True)
 
                 'Add a new menu item
                 Dim objItem As New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem(m_guidPlayerID.ToString)

@@ -125,18 +125,35 @@ Public Class ConfigScreensTests
         Dim guidClubID As Guid
         Dim guidGameDayID As Guid = AddGameDay(1, guidClubID)
         AddPlayer(guidGameDayID, guidClubID, 4, "Forward")
-        Dim astrNotes() As String = Nothing
+        Dim lstNotes As New List(Of String())
         Using frm As New frmConfigClubPlayer(guidClubID)
             frm.Show()
+            Dim ShowHistory As Action = Sub()
+                                            Using tmrAnswer As Windows.Forms.Timer = AnswerDialogs(New List(Of String), Sub(frmHistory) lstNotes.Add(DirectCast(frmHistory, frmInjuryHistory).dgInjuryHistory.Rows.Select(Function(r) CStr(r.Cells("InjuryNote").Value)).ToArray()))
+                                                frm.btnInjuryHistory.PerformClick()
+                                            End Using
+                                        End Sub
             frm.ebPlayerMenu.ActiveItem = frm.ebPlayerMenu.Groups(0).Items.Single()
             frm.cbPlayerInjured.Checked = True
             Box(frm, "txtPlayerInjuryNote").Text = "Hamstring"
             frm.tsddbSave.PerformButtonClick()
-            Using tmrAnswer As Windows.Forms.Timer = AnswerDialogs(New List(Of String), Sub(frmHistory) astrNotes = DirectCast(frmHistory, frmInjuryHistory).dgInjuryHistory.Rows.Select(Function(r) CStr(r.Cells("InjuryNote").Value)).ToArray())
-                frm.btnInjuryHistory.PerformClick()
-            End Using
+            ShowHistory()
+
+            ' A new player saved as injured keeps the injury under the ID its insert returns.
+            frm.tsmiNewPlayer.PerformClick()
+            Box(frm, "txtPlayerName").Text = "Player 9"
+            Box(frm, "txtPlayerAbbr").Text = "P9"
+            Box(frm, "txtPlayerNumber").Text = "9"
+            frm.cbPlayerInjured.Checked = True
+            Box(frm, "txtPlayerInjuryNote").Text = "Knee"
+            frm.tsddbSave.PerformButtonClick()
+            frm.ebPlayerMenu.ActiveItem = frm.ebPlayerMenu.Groups(0).Items.Last()
+            Assert.True(frm.cbPlayerInjured.Checked)
+            Assert.Equal("Knee", Box(frm, "txtPlayerInjuryNote").Text)
+            ShowHistory()
         End Using
-        Assert.Equal({"Hamstring"}, astrNotes)
+        Assert.Equal({"Hamstring"}, lstNotes(0))
+        Assert.Equal({"Knee"}, lstNotes(1))
     End Sub
 
     ''' <summary>
