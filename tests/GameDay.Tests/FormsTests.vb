@@ -9,13 +9,11 @@ Public Class FormsTests
     ''' Pumps messages until the list shows the wanted section names (the Total row is always last).
     ''' </summary>
     Private Shared Function WaitForSections(ByVal frm As frmTiming, ByVal ParamArray astrWanted() As String) As String()
-        Dim swWait As Stopwatch = Stopwatch.StartNew()
-        Dim astrShown() As String
-        Do
-            Application.DoEvents()
-            Thread.Sleep(20)
-            astrShown = (From lvi As ListViewItem In frm.lvTiming.Items Select lvi.Text).ToArray()
-        Loop Until astrShown.SequenceEqual(astrWanted) OrElse swWait.ElapsedMilliseconds > 3000
+        Dim astrShown() As String = Nothing
+        WaitFor(Function()
+                    astrShown = (From lvi As ListViewItem In frm.lvTiming.Items Select lvi.Text).ToArray()
+                    Return astrShown.SequenceEqual(astrWanted)
+                End Function, 3000)
         Return astrShown
     End Function
 
