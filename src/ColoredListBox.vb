@@ -41,7 +41,7 @@ Public Class ColoredListBox
 
         Public Sub New(ByVal objItem As Object)
             Me.m_objItem = objItem
-            Me.m_blnColorSpecified = True
+            Me.m_blnColorSpecified = False
         End Sub
 
         Public Sub New(ByVal objItem As Object, ByVal cColor As Color)
