@@ -287,7 +287,7 @@ Public Class clsAnimation
 
                     For Each asAnimation In lstAnimating
                         If (Not asAnimation.AnimationBegun) Then
-                            asAnimation.StartAnimation()
+                            Me.m_frmForm.Invoke(New MethodInvoker(AddressOf asAnimation.StartAnimation))
                             asAnimation.AnimationBegun = True
                         End If
                         ' Control changes are made on the form's thread. Invoke waits for each
@@ -297,7 +297,7 @@ Public Class clsAnimation
                     lstAnimating.Clear()
 
                     For Each asAnimation In lstFinished
-                        asAnimation.EndAnimation()
+                        Me.m_frmForm.Invoke(New MethodInvoker(AddressOf asAnimation.EndAnimation))
                     Next asAnimation
                     SyncLock Me.m_lstAnimations
                         For Each asAnimation In lstFinished
@@ -311,6 +311,8 @@ Public Class clsAnimation
                 ' and animations left in the list continue on the next trigger.
                 Exit Do
             Catch ex As Exception
+                lstAnimating.Clear()
+                lstFinished.Clear()
             End Try
         Loop
     End Sub
