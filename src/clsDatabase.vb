@@ -35,7 +35,7 @@ Public Class clsDatabase
     Friend Shared Sub UpgradeDatabase(ByVal strConnectionString As String,
                                       ByVal lstCommands As List(Of String))
 
-        Using iConnection As New SqlClient.SqlConnection(g_strConnectionString)
+        Using iConnection As New SqlClient.SqlConnection(strConnectionString)
             iConnection.Open()
             For iLoop As Integer = 0 To lstCommands.Count - 1
                 Using iCommand As New SqlClient.SqlCommand(lstCommands(iLoop), iConnection)
@@ -56,7 +56,7 @@ Public Class clsDatabase
         Dim lReturn As New List(Of String)
         Dim strTable As String
 
-        Using iConnection As New SqlClient.SqlConnection(g_strConnectionString)
+        Using iConnection As New SqlClient.SqlConnection(strConnectionString)
             iConnection.Open()
             Using iCommand As New SqlClient.SqlCommand(strSQL, iConnection)
                 iCommand.CommandTimeout = 1
@@ -82,7 +82,7 @@ Public Class clsDatabase
         Dim lReturn As New List(Of String)
         Dim strField As String
 
-        Using iConnection As New SqlClient.SqlConnection(g_strConnectionString)
+        Using iConnection As New SqlClient.SqlConnection(strConnectionString)
             iConnection.Open()
             Using iCommand As New SqlClient.SqlCommand(strSQL, iConnection)
                 iCommand.CommandTimeout = 1
