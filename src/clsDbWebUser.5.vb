@@ -44,15 +44,15 @@ Partial Friend NotInheritable Class clsDbWebUser
 					strSQLSelect &= " WHERE " & Join(strSQLWhereClause.ToArray, " AND ")
 				End If
 				' Only column names, commas and sort directions are allowed in the sort clause
-				If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+				If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
 					Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
 				End If
 				' The sort text is added to the SQL as it stands, not as a parameter, so the
-				' pattern check above is its only guard. It lets through word characters, spaces,
-				' square brackets, commas and dots, so "[WebUserName] DESC, WebUserID" is accepted
-				' and anything with a quote, semicolon or hyphen is refused. A Nothing sort clause
+				' pattern check above is its only guard. It lets through only column names, each with
+				' an optional ASC or DESC, so "[WebUserName] DESC, WebUserID" is accepted
+				' and anything with a quote, semicolon, hyphen or other word is refused. A Nothing sort clause
 				' skips the check.
-				strSQLSelect &= " ORDER BY " & strOrderBy
+				If Trim(strOrderBy) <> "" Then strSQLSelect &= " ORDER BY " & strOrderBy
 				' Create a SQL command object to get a data set
 				Using cmSQL As New SqlCommand(strSQLSelect, scConnection)
 					' Set SQL command time out
@@ -162,10 +162,10 @@ Partial Friend NotInheritable Class clsDbWebUser
 					strSQLSelect &= " WHERE " & Join(strSQLWhereClause.ToArray, " AND ")
 				End If
 				' Only column names, commas and sort directions are allowed in the sort clause
-				If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+				If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
 					Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
 				End If
-				strSQLSelect &= " ORDER BY " & strOrderBy
+				If Trim(strOrderBy) <> "" Then strSQLSelect &= " ORDER BY " & strOrderBy
 				' Create a SQL command object to get a data set
 				Using cmSQL As New SqlCommand(strSQLSelect, scConnection)
 					' Set SQL command time out
@@ -228,11 +228,12 @@ Partial Friend NotInheritable Class clsDbWebUser
 			' never reaches a command.
 			Try
 				' Only column names, commas and sort directions are allowed in the sort clause
-				If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+				If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
 					Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
 				End If
 				' Concat the Where Clause if applicable
-				Dim strSQLSelect As String = "SELECT [WebUserID], [WebUserName], [WebUserPasswordHash], [WebUserHome], [WebUserActive], [WebUserDescription] FROM [WebUser] WHERE [WebUserID] = @WebUserID ORDER BY " & strOrderBy
+				Dim strSQLSelect As String = "SELECT [WebUserID], [WebUserName], [WebUserPasswordHash], [WebUserHome], [WebUserActive], [WebUserDescription] FROM [WebUser] WHERE [WebUserID] = @WebUserID"
+				If Trim(strOrderBy) <> "" Then strSQLSelect &= " ORDER BY " & strOrderBy
 				' Create a SQL command object to get a data set
 				Using cmSQL As New SqlCommand(strSQLSelect, scConnection)
 					' Set SQL command time out
