@@ -5,13 +5,14 @@ Partial Friend NotInheritable Class clsDbWebUser
 #Region " Provider "
     ''' <summary>
     ''' Nothing skips the check, and an empty or blank string passes the pattern. In both cases the
-    ''' query ends in a bare "ORDER BY", which the server rejects, and the caller gets the wrapped
-    ''' ApplicationException. Quotes, parentheses, semicolons and dashes are rejected, so sorting
-    ''' cannot use expressions or function calls.
+    ''' callers leave the ORDER BY out. Quotes, parentheses, semicolons, dashes and words other than
+    ''' ASC and DESC are rejected, so sorting cannot use expressions or function calls.
     ''' </summary>
     Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' Only column names, brackets, commas, dots and whitespace (ASC/DESC included) are allowed
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException( _
+        ' Each item is a possibly dotted column name, optionally followed by a single ASC or DESC
+        Dim strItem As String = "(?:\[[\w\s]+\]|\w+)(?:\.(?:\[[\w\s]+\]|\w+))*(?:\s+(?:ASC|DESC))?"
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, _
+            "^\s*(?:" & strItem & "(?:\s*,\s*" & strItem & ")*)?\s*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException( _
             "Invalid ORDER BY clause.")
     End Sub
     ''' <summary>
@@ -82,7 +83,7 @@ Partial Friend NotInheritable Class clsDbWebUser
                 & "[WebUserActive], " _
                 & "[WebUserDescription] " _
                 & "FROM [WebUser] " _
-                & "ORDER BY " & strOrderBy
+                & If(Trim(strOrderBy) = "", "", "ORDER BY " & strOrderBy)
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(scCommand)
@@ -190,7 +191,7 @@ Partial Friend NotInheritable Class clsDbWebUser
             ' WHERE
             If alst.Count > 0 Then strSQL += " WHERE " & Join(alst.ToArray, " AND ")
             ' ORDER BY
-            strSQL += " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL += " ORDER BY " & strOrderBy
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 scCommand.Parameters.AddRange(aspParams)
@@ -309,7 +310,7 @@ Partial Friend NotInheritable Class clsDbWebUser
             ' WHERE
             If alst.Count > 0 Then strSQL += " WHERE " & Join(alst.ToArray, " AND ")
             ' ORDER BY
-            strSQL += " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL += " ORDER BY " & strOrderBy
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 scCommand.Parameters.AddRange(aspParams)
@@ -388,7 +389,7 @@ Partial Friend NotInheritable Class clsDbWebUser
                 & "FROM [WebUser] " _
                 & "WHERE " _
                 & "[WebUserID] = @WebUserID " _
-                & "ORDER BY " & strOrderBy
+                & If(Trim(strOrderBy) = "", "", "ORDER BY " & strOrderBy)
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 scCommand.Parameters.AddWithValue("@WebUserID", guidWebUserID)
@@ -461,7 +462,7 @@ Partial Friend NotInheritable Class clsDbWebUser
                 & "[WebUserActive], " _
                 & "[WebUserDescription] " _
                 & "FROM [WebUser] " _
-                & "ORDER BY " & strOrderBy
+                & If(Trim(strOrderBy) = "", "", "ORDER BY " & strOrderBy)
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(scCommand)
@@ -561,7 +562,7 @@ Partial Friend NotInheritable Class clsDbWebUser
             ' WHERE
             If alst.Count > 0 Then strSQL += " WHERE " & Join(alst.ToArray, " AND ")
             ' ORDER BY
-            strSQL += " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL += " ORDER BY " & strOrderBy
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 scCommand.Parameters.AddRange(aspParams)
