@@ -34,12 +34,12 @@ Partial Friend NotInheritable Class clsDbWebUser
 			' With no parameters there is no WHERE clause and every row in the table is returned.
 			' Several filters are ANDed, so a row must match all of them.
 			If lstWhere.Count > 0 Then strSql = strSql & " WHERE " & Join(lstWhere.ToArray(), " AND ")
-			' Nothing skips this check. Any other value may hold only word characters, brackets,
-			' whitespace, commas and periods, so a value like "[WebUserName] DESC, WebUserID"
-			' passes and one with quotes, semicolons or dashes is rejected before the text is
+			' Nothing skips this check. Any other value may hold only column names, each with an
+			' optional ASC or DESC, so a value like "[WebUserName] DESC, WebUserID"
+			' passes and one with quotes, semicolons, dashes or other words is rejected before the text is
 			' joined into the SQL.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-			strSql = strSql & " ORDER BY " & strOrderBy
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then strSql = strSql & " ORDER BY " & strOrderBy
 			Using scCommand As New SqlCommand(strSql, scConnection, stTransaction)
 				' Five seconds. A query that runs longer raises a SqlException, which is wrapped
 				' below.
