@@ -118,8 +118,8 @@ Partial Friend NotInheritable Class clsDbgTimeClock
          "SELECT [TimeClockUpdateTimestamp], [TimeClockTotal], " & _
          "[TimeClockTimeout], [TimeClockQuarter], [TimeClockState], " & _
          "[TimeClockConnected], [TimeClockSource] " & _
-         "FROM [gTimeClock]" & _
-         " ORDER BY " & CheckOrderBy(strOrderBy)
+         "FROM [gTimeClock]"
+      If Not String.IsNullOrEmpty(strOrderBy) Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
       Try
          dbConn = New SqlConnection(g_strConnectionString)
@@ -345,7 +345,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
 
          ' ORDER BY must come after WHERE. Example: "... WHERE [TimeClockQuarter] =
          ' @TimeClockQuarter ORDER BY TimeClockUpdateTimestamp DESC".
-         strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
+         If Not String.IsNullOrEmpty(strOrderBy) Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
          dbConn = New SqlConnection(g_strConnectionString)
          Try
@@ -571,7 +571,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
          End If
 
          ' The sort clause goes last, after any WHERE clause.
-         strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
+         If Not String.IsNullOrEmpty(strOrderBy) Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
          dbConn = New SqlConnection(g_strConnectionString)
          Try
@@ -719,8 +719,8 @@ Partial Friend NotInheritable Class clsDbgTimeClock
          "SELECT [TimeClockUpdateTimestamp], [TimeClockTotal], " & _
          "[TimeClockTimeout], [TimeClockQuarter], [TimeClockState], " & _
          "[TimeClockConnected], [TimeClockSource] " & _
-         "FROM [gTimeClock]" & _
-         " ORDER BY " & CheckOrderBy(strOrderBy)
+         "FROM [gTimeClock]"
+      If Not String.IsNullOrEmpty(strOrderBy) Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
       Try
          dbConn = New SqlConnection(g_strConnectionString)
@@ -927,7 +927,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
          End If
 
          ' ORDER BY is appended only after the WHERE clause is complete.
-         strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
+         If Not String.IsNullOrEmpty(strOrderBy) Then strQuery &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
          dbConn = New SqlConnection(g_strConnectionString)
          Try
