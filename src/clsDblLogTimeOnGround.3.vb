@@ -22,7 +22,7 @@ Partial Friend NotInheritable Class clsDblLogTimeOnGround
             End If
             ' Collect the records for the GUID passed in
             ' SELECT [LogID], [LogTimestamp], [GameDayID], [LogClockTotal], [LogClockQuarter], [LogClockTimeout], [LogCurrentQuarter], [TimeOnGroundID], [LogMatchTimeOnField], [LogMatchTimeOnBench], [LogQuarterTimeOnField], [LogQuarterTimeOnBench], [LogIsOnBench], [LogBenchCount], [LogPlayerState], [LogPlayerFlashing] FROM [lLogTimeOnGround] WHERE [LogID] = @LogID ORDER BY 
-            sSQL = "SELECT [LogID], [LogTimestamp], [GameDayID], [LogClockTotal], [LogClockQuarter], [LogClockTimeout], [LogCurrentQuarter], [TimeOnGroundID], [LogMatchTimeOnField], [LogMatchTimeOnBench], [LogQuarterTimeOnField], [LogQuarterTimeOnBench], [LogIsOnBench], [LogBenchCount], [LogPlayerState], [LogPlayerFlashing] FROM [lLogTimeOnGround] WHERE [LogID] = @LogID ORDER BY " & strOrderBy
+            sSQL = "SELECT [LogID], [LogTimestamp], [GameDayID], [LogClockTotal], [LogClockQuarter], [LogClockTimeout], [LogCurrentQuarter], [TimeOnGroundID], [LogMatchTimeOnField], [LogMatchTimeOnBench], [LogQuarterTimeOnField], [LogQuarterTimeOnBench], [LogIsOnBench], [LogBenchCount], [LogPlayerState], [LogPlayerFlashing] FROM [lLogTimeOnGround] WHERE [LogID] = @LogID" & If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & strOrderBy)
             ' The caller owns the connection and the transaction. Fill opens a closed connection
             ' and closes it again. A transaction, if given, must belong to scConnection, and that
             ' connection must already be open.
@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsDblLogTimeOnGround
             End If
             ' Collect everything
             ' SELECT [LogID], [LogTimestamp], [GameDayID], [LogClockTotal], [LogClockQuarter], [LogClockTimeout], [LogCurrentQuarter], [TimeOnGroundID], [LogMatchTimeOnField], [LogMatchTimeOnBench], [LogQuarterTimeOnField], [LogQuarterTimeOnBench], [LogIsOnBench], [LogBenchCount], [LogPlayerState], [LogPlayerFlashing] FROM [lLogTimeOnGround] ORDER BY 
-            sSQL = "SELECT [LogID], [LogTimestamp], [GameDayID], [LogClockTotal], [LogClockQuarter], [LogClockTimeout], [LogCurrentQuarter], [TimeOnGroundID], [LogMatchTimeOnField], [LogMatchTimeOnBench], [LogQuarterTimeOnField], [LogQuarterTimeOnBench], [LogIsOnBench], [LogBenchCount], [LogPlayerState], [LogPlayerFlashing] FROM [lLogTimeOnGround] ORDER BY " & strOrderBy
+            sSQL = "SELECT [LogID], [LogTimestamp], [GameDayID], [LogClockTotal], [LogClockQuarter], [LogClockTimeout], [LogCurrentQuarter], [TimeOnGroundID], [LogMatchTimeOnField], [LogMatchTimeOnBench], [LogQuarterTimeOnField], [LogQuarterTimeOnBench], [LogIsOnBench], [LogBenchCount], [LogPlayerState], [LogPlayerFlashing] FROM [lLogTimeOnGround]" & If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & strOrderBy)
             Using scmdCommand As New SqlCommand(sSQL, scConnection, stTransaction), _
                         sdaDataAdapter As New SqlDataAdapter(scmdCommand)
                 scmdCommand.CommandTimeout = 5
@@ -187,7 +187,7 @@ Partial Friend NotInheritable Class clsDblLogTimeOnGround
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
             ' ORDER BY has to follow WHERE in SQL, so it is appended last.
-            sSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrEmpty(strOrderBy) Then sSQL &= " ORDER BY " & strOrderBy
             Using scmdCommand As New SqlCommand(sSQL, scConnection, stTransaction)
                 scmdCommand.CommandTimeout = 5
                 scmdCommand.Parameters.AddRange(aspParams)
@@ -285,7 +285,7 @@ Partial Friend NotInheritable Class clsDblLogTimeOnGround
             If Not IsSafeOrderBy(strOrderBy) Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
-            sSQL &= " ORDER BY " & strOrderBy
+            If Not String.IsNullOrEmpty(strOrderBy) Then sSQL &= " ORDER BY " & strOrderBy
             Using scmdCommand As New SqlCommand(sSQL, scConnection, stTransaction)
                 scmdCommand.CommandTimeout = 5
                 scmdCommand.Parameters.AddRange(aspParams)
@@ -480,10 +480,11 @@ Partial Friend NotInheritable Class clsDblLogTimeOnGround
     ' A sort order may hold only column names, brackets, dots, commas, spaces and ASC/DESC
     Private Shared Function IsSafeOrderBy(ByVal strOrderBy As String) As Boolean
         If String.IsNullOrEmpty(strOrderBy) Then Return True
-        ' Letters, digits, underscores, brackets, whitespace, commas and dots are allowed, and
-        ' nothing else. For example, "[LogTimestamp] DESC, [TimeOnGroundID]" passes, while
-        ' "LEN(LogID)" fails at the parentheses. Quotes and semicolons are also rejected.
-        Return Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$")
+        ' Each comma-separated item is a column name, plain or bracketed and optionally dotted,
+        ' followed by an optional ASC or DESC. For example, "[LogTimestamp] DESC, [TimeOnGroundID]"
+        ' passes, while "LEN(LogID)" fails at the parentheses. Quotes and semicolons are also rejected.
+        Dim strItem As String = "(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?"
+        Return Regex.IsMatch(strOrderBy, "^\s*" & strItem & "\s*(,\s*" & strItem & "\s*)*$", RegexOptions.IgnoreCase)
     End Function
 
 End Class
