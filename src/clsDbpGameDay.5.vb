@@ -98,7 +98,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 				If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^\s*\[?\w+\]?(\.\[?\w+\]?)?(\s+(ASC|DESC))?\s*(,\s*\[?\w+\]?(\.\[?\w+\]?)?(\s+(ASC|DESC))?\s*)*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 				' ORDER BY has to follow the WHERE clause, so it is appended only after all
 				' filters are built.
-				strCmdText &= " ORDER BY " & strOrderBy
+				If Not String.IsNullOrEmpty(strOrderBy) Then strCmdText &= " ORDER BY " & strOrderBy
 				
 				Using scCmd As New SqlCommand(strCmdText, scConnection)
 					scCmd.CommandTimeout = 5
@@ -200,7 +200,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 				' Same pattern as in GetDataSetSort; the check must run before strOrderBy is
 				' joined into the SQL text.
 				If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^\s*\[?\w+\]?(\.\[?\w+\]?)?(\s+(ASC|DESC))?\s*(,\s*\[?\w+\]?(\.\[?\w+\]?)?(\s+(ASC|DESC))?\s*)*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-				strCmdText &= " ORDER BY " & strOrderBy
+				If Not String.IsNullOrEmpty(strOrderBy) Then strCmdText &= " ORDER BY " & strOrderBy
 				
 				Using scCmd As New SqlCommand(strCmdText, scConnection)
 					scCmd.CommandTimeout = 5
@@ -284,7 +284,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 					"[GameDayHomeClub], [GameDayOppositionClub], [GameDayDate], " & _
 					"[GameDayCurrentQuarter], [GameDayActive] " & _
 					"FROM [pGameDay]" & _
-					" WHERE [GameDayID] = @GameDayID ORDER BY " & strOrderBy
+					" WHERE [GameDayID] = @GameDayID" & If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & strOrderBy)
 				
 				Using scCmd As New SqlCommand(strCmdText, scConnection)
 					scCmd.CommandTimeout = 5
