@@ -125,13 +125,15 @@ Partial Friend NotInheritable Class clsDbpGameDay
         strSelect &= " WHERE " & Join(astrConditions.ToArray(), " AND ")
       End If
       ' Only column names, directions and separators are accepted in the sort clause.
-      If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+      If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
         Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       End If
       ' An example that passes the check above is "[GameDayDate] DESC, [GameDayHomeClub]".
       ' Quotes, parentheses, semicolons and hyphens are rejected, so expressions and SQL
       ' comments cannot reach this clause.
-      strSelect &= " ORDER BY " & strOrderBy
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+        strSelect &= " ORDER BY " & strOrderBy
+      End If
 
       ' Execute query
       Using scCommand As New SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
