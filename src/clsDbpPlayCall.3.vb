@@ -139,13 +139,14 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 					Join(lstrSql.ToArray, " AND ")
 
 			' Add sort information.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then _
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then _
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			' Only word characters, whitespace, square brackets, commas and dots pass the check
 			' above, as in "[PlayCallDescription] DESC, [PlayCallID]". A quote, semicolon or
 			' parenthesis throws before the database is contacted. That throw happens inside the
 			' Try, so the handler below wraps it like any other error.
-			lstrSqlBase = lstrSqlBase & " ORDER BY " & strOrderBy
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
+				lstrSqlBase = lstrSqlBase & " ORDER BY " & strOrderBy
 
 			' Define Connection object to retrieve the dataset.
 			Using scnData As New SqlConnection(g_strConnectionString)
@@ -312,9 +313,10 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 					Join(lstrSql.ToArray, " AND ")
 
 			' Add sort information.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then _
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then _
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-			lstrSqlBase = lstrSqlBase & " ORDER BY " & strOrderBy
+			If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then _
+				lstrSqlBase = lstrSqlBase & " ORDER BY " & strOrderBy
 
 			' Define Connection object to retrieve the dataset.
 			Using scnData As New SqlConnection(g_strConnectionString)
@@ -434,14 +436,15 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 		Try
 
 			' Local variables.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then _
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then _
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			' The sort text is checked before it is appended, so a rejected expression never
 			' reaches the SQL string.
 			Dim lstrSqlBase As String =
 				"SELECT [PlayCallID], [PlayCallDescription], [PlayCallIsActive], [PlayCallIsCurrent] " & _
 					"FROM [pPlayCall] " & _
-						"WHERE [PlayCallID] = @PlayCallID ORDER BY " & strOrderBy
+						"WHERE [PlayCallID] = @PlayCallID" & _
+							If(strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0, " ORDER BY " & strOrderBy, "")
 
 			' Define Connection object to retrieve the dataset.
 			Using scnData As New SqlConnection(g_strConnectionString)
