@@ -45,7 +45,7 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 			' wrapped in an ApplicationException, with the validation message kept as
 			' InnerException.
 			ValidateOrderBy(strOrderBy)
-			strSQL &= " ORDER BY " & strOrderBy
+			If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 			Using cmdSelect As New SqlCommand(strSQL, scConnection)
 				' The timeout is in seconds. A query running longer than 5 seconds fails with a
 				' SqlException, which the general catch wraps.
@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 			' The sort expression is checked only after the WHERE clause has been built. It is
 			' still checked before the SQL text reaches a command.
 			ValidateOrderBy(strOrderBy)
-			strSQL &= " ORDER BY " & strOrderBy
+			If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 			Using cmdSelect As New SqlCommand(strSQL, scConnection)
 				cmdSelect.CommandTimeout = 5
 				cmdSelect.Parameters.AddRange(aspParams)
@@ -249,7 +249,7 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 			' expression never reaches a command.
 			ValidateOrderBy(strOrderBy)
 			Dim strSQL As String = _
-				 "SELECT [PlayCallID], [PlayCallDescription], [PlayCallIsActive], [PlayCallIsCurrent] FROM [pPlayCall] WHERE [PlayCallID] = @PlayCallID ORDER BY " & strOrderBy
+				 "SELECT [PlayCallID], [PlayCallDescription], [PlayCallIsActive], [PlayCallIsCurrent] FROM [pPlayCall] WHERE [PlayCallID] = @PlayCallID" & If(Trim(strOrderBy) = "", "", " ORDER BY " & strOrderBy)
 			Using cmdSelect As New SqlCommand(strSQL, scConnection)
 				cmdSelect.CommandTimeout = 5
 				' The key is bound as a GUID parameter; only the sort expression is concatenated
@@ -650,12 +650,16 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 	'''     brackets, commas, dots and sort keywords.
 	''' </summary>
 	Private Shared Sub ValidateOrderBy(ByVal strOrderBy As String)
-		' Nothing and an empty string both pass this check. Only letters, digits, underscore,
-		' whitespace, brackets, commas and dots are allowed. So "[PlayCallDescription] DESC,
-		' PlayCallID" passes, while anything with a quote, semicolon, dash or parenthesis is
-		' rejected. The expression is concatenated into the SQL text rather than sent as a
-		' parameter, so it must pass this check first.
-		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+		' Nothing and an empty string both pass this check. Otherwise only a comma-separated
+		' list of column names (plain or bracketed, optionally dotted), each optionally
+		' followed by ASC or DESC, is allowed. So "[PlayCallDescription] DESC, PlayCallID"
+		' passes, while any other word, quote, semicolon, dash or parenthesis is rejected.
+		' The expression is concatenated into the SQL text rather than sent as a parameter,
+		' so it must pass this check first.
+		Const strName As String = "(?:\[[\w\s]+\]|\w+)"
+		Const strTerm As String = strName & "(?:\." & strName & ")*(?:\s+(?:ASC|DESC))?"
+		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, _
+		 "^\s*(?:" & strTerm & "(?:\s*,\s*" & strTerm & ")*)?\s*$", RegexOptions.IgnoreCase) Then
 			Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 		End If
 	End Sub
