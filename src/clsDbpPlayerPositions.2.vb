@@ -159,13 +159,12 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
         Try
 
-            ' Accepts only letters, digits, underscore, square brackets, whitespace, commas and
-            ' periods. For example "[PlayerPositionTitle] DESC, PlayerPositionID" passes, while
-            ' anything containing a quote, semicolon, hyphen or parenthesis fails. Appending ""
-            ' turns Nothing into an empty string, and the * quantifier lets an empty string pass.
-            ' That leaves "ORDER BY" with nothing after it, which the server rejects when the
-            ' query runs.
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]*$") Then
+            ' Each comma-separated item must be a column name, optionally qualified with periods
+            ' and followed by ASC or DESC. For example "[PlayerPositionTitle] DESC, PlayerPositionID"
+            ' passes, while anything containing a quote, semicolon, hyphen, parenthesis or other
+            ' word fails. Appending "" turns Nothing into an empty string, which passes, and the
+            ' ORDER BY is then left out.
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^\s*(?:(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?:ASC|DESC))?(?:\s*,\s*(?:\[\w+\]|\w+)(?:\.(?:\[\w+\]|\w+))*(?:\s+(?:ASC|DESC))?)*)?\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 ' Thrown inside the outer Try, so the Catch below wraps it. Callers receive it as
                 ' the InnerException of the retrieval error, not directly.
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
@@ -175,7 +174,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
             ' the result. An unknown column fails only when the server runs the query.
             strSQL = "SELECT [PlayerPositionID], [PlayerPositionTitle] " & _
                     "FROM [pPlayerPositions] " & _
-                    "ORDER BY " & strOrderBy
+                    If(Trim(strOrderBy) = "", "", "ORDER BY " & strOrderBy)
 
             cnnSQL = New SqlClient.SqlConnection(g_strConnectionString)
             Try
@@ -358,12 +357,12 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
             ' Checked after the WHERE clause is built but before the connection is opened. Either
             ' kind of bad input fails without contacting the server.
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]*$") Then
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 
             ' Add the sort order
-            strSQL &= " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
             ' Create connection
             cnnSQL = New SqlClient.SqlConnection(g_strConnectionString)
@@ -555,12 +554,12 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
             ' Runs only after every parameter name has passed the "@" check, so a bad parameter is
             ' reported before a bad sort order.
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]*$") Then
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 
             ' Add the sort order
-            strSQL &= " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
             ' Create connection
             cnnSQL = New SqlClient.SqlConnection(g_strConnectionString)
@@ -682,15 +681,15 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
         Try
 
-            ' The same character check as GetDataTableSort is made before the statement is built.
-            ' An empty or Nothing order passes here but produces an incomplete ORDER BY.
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]*$") Then
+            ' The same check as GetDataTableSort is made before the statement is built.
+            ' An empty or Nothing order passes here and leaves the ORDER BY out.
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 
             strSQL = "SELECT [PlayerPositionID], [PlayerPositionTitle] " & _
                     "FROM [pPlayerPositions] " & _
-                    "WHERE [PlayerPositionID] = @PlayerPositionID ORDER BY " & strOrderBy
+                    "WHERE [PlayerPositionID] = @PlayerPositionID" & If(Trim(strOrderBy) = "", "", " ORDER BY " & strOrderBy)
 
             cnnSQL = New SqlClient.SqlConnection(g_strConnectionString)
             Try
@@ -809,13 +808,13 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
         Try
 
-            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]*$") Then
+            If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             End If
 
             strSQL = "SELECT [PlayerPositionID], [PlayerPositionTitle] " & _
                     "FROM [pPlayerPositions] " & _
-                    "ORDER BY " & strOrderBy
+                    If(Trim(strOrderBy) = "", "", "ORDER BY " & strOrderBy)
 
             cnnSQL = New SqlClient.SqlConnection(g_strConnectionString)
             Try
