@@ -93,16 +93,18 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
                 strSQL &= " WHERE " & String.Join(" AND ", aspWhere.ToArray)
             End If
 
-            ' The sort text is pasted into the SQL, so it must contain only word characters,
-            ' square brackets, whitespace, commas and dots. "[PlayerPositionTitle] DESC,
-            ' [PlayerPositionID]" passes, while quotes, semicolons, parentheses and dashes are
+            ' The sort text is pasted into the SQL, so it must contain only column names, each
+            ' with an optional ASC or DESC. "[PlayerPositionTitle] DESC,
+            ' [PlayerPositionID]" passes, while quotes, semicolons, parentheses, dashes and other words are
             ' rejected. The check is skipped when strOrderBy is Nothing.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' ORDER BY column names cannot be sent as SqlParameters, which is why the pattern
             ' check above must run before this concatenation.
-            strSQL &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso strOrderBy.Trim().Length > 0 Then
+                strSQL &= " ORDER BY " & strOrderBy
+            End If
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                 scCommand.CommandTimeout = 5
@@ -153,11 +155,11 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
         Try
             ' The sort text is validated before any SQL is built, so an invalid expression never
             ' reaches the server.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' The key filter comes before ORDER BY, so at most the rows for that key are sorted.
-            Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions] WHERE [PlayerPositionID] = @PlayerPositionID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions] WHERE [PlayerPositionID] = @PlayerPositionID" & If(Trim(strOrderBy) = "", "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                 scCommand.CommandTimeout = 5
@@ -481,11 +483,11 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
         Try
             ' Same sort-expression rule as GetDataSetLikeSort: only word characters, brackets,
             ' whitespace, commas and dots.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' The validated sort text is appended as raw SQL.
-            Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions] ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions]" & If(Trim(strOrderBy) = "", "", " ORDER BY " & strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
