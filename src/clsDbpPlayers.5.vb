@@ -219,11 +219,12 @@ Partial Friend NotInheritable Class clsDbpPlayers
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
             ByVal scConnection as SqlConnection) As clsDtpPlayers
         Try
-            ' The sort text is joined straight into the SQL, so it may hold only word characters,
-            ' brackets, whitespace, commas and dots. "[PlayerFullName] DESC, PlayerGuernseyNum"
-            ' passes. Quotes, semicolons, dashes and parentheses raise ArgumentException.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            Dim strSelect As String = "SELECT [PlayerID], [PlayerFullName], [PlayerAbbrName], [ClubID], [PlayerGuernseyNum], [PlayerActive], [PlayerNote], [PlayerColour], [PlayerIsInjured], [PlayerGroundThresholdYellow], [PlayerGroundThresholdRed], [PlayerBenchThresholdYellow], [PlayerBenchThresholdGreen], [PlayerPosition], [PlayerProfile], [PlayerTag], [PlayerDeleted] FROM [pPlayers] ORDER BY " & strOrderBy
+            ' The sort text is joined straight into the SQL, so it may hold only column names,
+            ' each with an optional ASC or DESC. "[PlayerFullName] DESC, PlayerGuernseyNum"
+            ' passes. Quotes, semicolons, dashes, parentheses and other words raise ArgumentException.
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            Dim strSelect As String = "SELECT [PlayerID], [PlayerFullName], [PlayerAbbrName], [ClubID], [PlayerGuernseyNum], [PlayerActive], [PlayerNote], [PlayerColour], [PlayerIsInjured], [PlayerGroundThresholdYellow], [PlayerGroundThresholdRed], [PlayerBenchThresholdYellow], [PlayerBenchThresholdGreen], [PlayerPosition], [PlayerProfile], [PlayerTag], [PlayerDeleted] FROM [pPlayers]"
+            If Trim(strOrderBy) <> "" Then strSelect &= " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSelect, scConnection)
                 scCommand.CommandTimeout = 5
                 Using sdAdapter As New SqlDataAdapter(scCommand)
@@ -285,8 +286,8 @@ Partial Friend NotInheritable Class clsDbpPlayers
             If strQuery.Count > 0 Then strSelect &= " WHERE " & Join(strQuery.ToArray, " AND ")
             ' The sort text is checked before it is added, because it goes into the SQL as text
             ' rather than as a parameter.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
-            strSelect &= " ORDER BY " & strOrderBy
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then Throw New ArgumentException("Invalid sort expression: " & strOrderBy)
+            If Trim(strOrderBy) <> "" Then strSelect &= " ORDER BY " & strOrderBy
             Using scCommand as New SqlCommand(strSelect, scConnection)
                 scCommand.CommandTimeout = 5
                 scCommand.Parameters.AddRange(aspParams)
