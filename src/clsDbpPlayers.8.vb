@@ -25,11 +25,13 @@ Partial Friend NotInheritable Class clsDbpPlayers
     ''' -----------------------------------------------------------------------------
     Private Shared Function CheckPlayersOrderBy(ByVal strOrderBy As String) As String
 
-        ' Only the characters are checked, not the words. Letters, digits, underscore, whitespace,
-        ' square brackets, commas and dots pass, so "[PlayerFullName] ASC, PlayerGuernseyNum DESC"
-        ' is accepted. Any text with a quote, semicolon, dash or parenthesis is rejected. Nothing
-        ' skips the check, and an empty string matches the pattern, so both come back unchanged.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        ' Each comma-separated item must be one column name, plain or bracketed and optionally
+        ' dot-qualified, followed by at most ASC or DESC, so "[PlayerFullName] ASC, PlayerGuernseyNum DESC"
+        ' is accepted. Any other word, or a quote, semicolon, dash or parenthesis, is rejected. Nothing
+        ' skips the check, and an empty string matches the pattern, so both come back unchanged
+        ' and the callers leave the ORDER BY out.
+        Dim strItem As String = "(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?"
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*(" & strItem & "(\s*,\s*" & strItem & ")*)?\s*$", RegexOptions.IgnoreCase) Then
             ' Every caller makes this call inside its Try, so this exception reaches the caller
             ' wrapped in a second ApplicationException.
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
@@ -230,7 +232,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
             ' ORDER BY has to follow the WHERE text. The clause goes into the SQL as raw text
             ' after the character check, not as a parameter, so it must name pPlayers columns such
             ' as PlayerFullName.
-            strSql &= " ORDER BY " & CheckPlayersOrderBy(strOrderBy)
+            If Trim(strOrderBy) <> "" Then strSql &= " ORDER BY " & CheckPlayersOrderBy(strOrderBy)
 
             Using scmCommand As New SqlCommand(strSql, scConnection, stTransaction)
                 ' Five seconds. A timeout surfaces wrapped in ApplicationException.
@@ -355,7 +357,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
 
             ' CheckPlayersOrderBy runs while this string is built, inside the Try, so a rejected
             ' clause is wrapped like any other failure.
-            Dim strSql As String = "SELECT [PlayerID], [PlayerFullName], [PlayerAbbrName], [ClubID], [PlayerGuernseyNum], [PlayerActive], [PlayerNote], [PlayerColour], [PlayerIsInjured], [PlayerGroundThresholdYellow], [PlayerGroundThresholdRed], [PlayerBenchThresholdYellow], [PlayerBenchThresholdGreen], [PlayerPosition], [PlayerProfile], [PlayerTag], [PlayerDeleted] FROM [pPlayers] WHERE [PlayerID] = @PlayerID ORDER BY " & CheckPlayersOrderBy(strOrderBy)
+            Dim strSql As String = "SELECT [PlayerID], [PlayerFullName], [PlayerAbbrName], [ClubID], [PlayerGuernseyNum], [PlayerActive], [PlayerNote], [PlayerColour], [PlayerIsInjured], [PlayerGroundThresholdYellow], [PlayerGroundThresholdRed], [PlayerBenchThresholdYellow], [PlayerBenchThresholdGreen], [PlayerPosition], [PlayerProfile], [PlayerTag], [PlayerDeleted] FROM [pPlayers] WHERE [PlayerID] = @PlayerID" & If(Trim(strOrderBy) = "", "", " ORDER BY " & CheckPlayersOrderBy(strOrderBy))
 
             Using scmCommand As New SqlCommand(strSql, scConnection, stTransaction)
 
@@ -471,7 +473,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
         Try
 
             ' The clause is appended straight after FROM because there is no WHERE here.
-            Dim strSql As String = "SELECT [PlayerID], [PlayerFullName], [PlayerAbbrName], [ClubID], [PlayerGuernseyNum], [PlayerActive], [PlayerNote], [PlayerColour], [PlayerIsInjured], [PlayerGroundThresholdYellow], [PlayerGroundThresholdRed], [PlayerBenchThresholdYellow], [PlayerBenchThresholdGreen], [PlayerPosition], [PlayerProfile], [PlayerTag], [PlayerDeleted] FROM [pPlayers] ORDER BY " & CheckPlayersOrderBy(strOrderBy)
+            Dim strSql As String = "SELECT [PlayerID], [PlayerFullName], [PlayerAbbrName], [ClubID], [PlayerGuernseyNum], [PlayerActive], [PlayerNote], [PlayerColour], [PlayerIsInjured], [PlayerGroundThresholdYellow], [PlayerGroundThresholdRed], [PlayerBenchThresholdYellow], [PlayerBenchThresholdGreen], [PlayerPosition], [PlayerProfile], [PlayerTag], [PlayerDeleted] FROM [pPlayers]" & If(Trim(strOrderBy) = "", "", " ORDER BY " & CheckPlayersOrderBy(strOrderBy))
 
             Using scmCommand As New SqlCommand(strSql, scConnection, stTransaction)
 
@@ -655,7 +657,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
 
             ' The ORDER BY has to come after any WHERE text, and the clause has passed
             ' CheckPlayersOrderBy before it is appended.
-            strSql &= " ORDER BY " & CheckPlayersOrderBy(strOrderBy)
+            If Trim(strOrderBy) <> "" Then strSql &= " ORDER BY " & CheckPlayersOrderBy(strOrderBy)
 
             Using scmCommand As New SqlCommand(strSql, scConnection, stTransaction)
                 scmCommand.CommandTimeout = 5
@@ -847,7 +849,7 @@ Partial Friend NotInheritable Class clsDbpPlayers
 
             ' The clause has passed CheckPlayersOrderBy and goes into the SQL as raw text after
             ' the WHERE.
-            strSql &= " ORDER BY " & CheckPlayersOrderBy(strOrderBy)
+            If Trim(strOrderBy) <> "" Then strSql &= " ORDER BY " & CheckPlayersOrderBy(strOrderBy)
 
             Using scmCommand As New SqlCommand(strSql, scConnection, stTransaction)
                 scmCommand.CommandTimeout = 5
