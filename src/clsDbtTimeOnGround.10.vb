@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 
 		Try
 			'ONLY ALLOW COLUMN NAMES, BRACKETS, COMMAS AND SORT KEYWORDS IN THE SORT EXPRESSION
-			If (strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$")) Then
+			If (strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[\w+\]|\w+)(\.(\[\w+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[\w+\]|\w+)(\.(\[\w+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase)) Then
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			End If
 
@@ -270,8 +270,10 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 					 & "[TimeOnGroundLastTimeOnBench], [TimeOnGroundCurrentTime], [TimeOnGroundCurrentlyOnBench], " _
 					 & "[TimeOnGroundBenchCount], [TimeOnGroundInterchange], [TimeOnGroundHealthState], " _
 					 & "[TimeOnGroundFlashingState], [TimeOnGroundCurrentlyOnBenchLast] " _
-					 & "FROM [tTimeOnGround] " _
-					 & "ORDER BY " & strOrderBy
+					 & "FROM [tTimeOnGround] "
+			If (Trim(strOrderBy) <> "") Then
+				strSQL &= "ORDER BY " & strOrderBy
+			End If
 
 			Using cnnDB As New SqlConnection(g_strConnectionString)
 				cnnDB.Open()
@@ -415,12 +417,14 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 			End If
 
 			'ONLY ALLOW COLUMN NAMES, BRACKETS, COMMAS AND SORT KEYWORDS IN THE SORT EXPRESSION
-			If (strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$")) Then
+			If (strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[\w+\]|\w+)(\.(\[\w+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[\w+\]|\w+)(\.(\[\w+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase)) Then
 				Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 			End If
 			' ORDER BY is appended after the WHERE clause because SQL requires that order. The
 			' sort text is checked above before it is joined in.
-			strSQL &= " ORDER BY " & strOrderBy
+			If (Trim(strOrderBy) <> "") Then
+				strSQL &= " ORDER BY " & strOrderBy
+			End If
 
 			Using cnnDB As New SqlConnection(g_strConnectionString)
 				cnnDB.Open()
