@@ -7,9 +7,9 @@ Public Class clsHelpers
 	''' </summary>
 	Public Shared Function ByteArrayToBitmap(ByVal abytData As Byte()) As Bitmap
 		Try
-			Using ms As New MemoryStream(abytData)
-				Return Bitmap.FromStream(ms)
-			End Using
+			' The stream is left open because the bitmap keeps reading from it for its lifetime.
+			Dim ms As New MemoryStream(abytData)
+			Return Bitmap.FromStream(ms)
 		Catch ex As Exception
 			Return Nothing
 		End Try
@@ -48,22 +48,20 @@ Public Class clsHelpers
 		Dim intPadLeft As Integer = (intNewWidth - (bmpInput.Width * fltScaling)) / 2
 		Dim intPadTop As Integer = (intNewHeight - (bmpInput.Height * fltScaling)) / 2
 
-		Using graInput As Graphics = Graphics.FromImage(bmpInput)
-			Dim bmpDrawTarget As New Bitmap(intNewWidth, intNewHeight, Imaging.PixelFormat.Format32bppArgb)
-			Using graDrawTarget As Graphics = Graphics.FromImage(bmpDrawTarget)
-				graDrawTarget.Clear(Color.Transparent)
-				graDrawTarget.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
-				graDrawTarget.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
-				graDrawTarget.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-				' SourceCopy writes the source pixels and their alpha as they are, instead of
-				' blending them over the transparent fill.
-				graDrawTarget.CompositingMode = Drawing2D.CompositingMode.SourceCopy
-				Dim rectDraw As Rectangle = New Rectangle(intPadLeft, intPadTop, bmpInput.Width * fltScaling, bmpInput.Height * fltScaling)
-				graDrawTarget.DrawImage(bmpInput, rectDraw)
-			End Using
-
-			Return bmpDrawTarget
+		Dim bmpDrawTarget As New Bitmap(intNewWidth, intNewHeight, Imaging.PixelFormat.Format32bppArgb)
+		Using graDrawTarget As Graphics = Graphics.FromImage(bmpDrawTarget)
+			graDrawTarget.Clear(Color.Transparent)
+			graDrawTarget.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
+			graDrawTarget.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
+			graDrawTarget.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+			' SourceCopy writes the source pixels and their alpha as they are, instead of
+			' blending them over the transparent fill.
+			graDrawTarget.CompositingMode = Drawing2D.CompositingMode.SourceCopy
+			Dim rectDraw As Rectangle = New Rectangle(intPadLeft, intPadTop, bmpInput.Width * fltScaling, bmpInput.Height * fltScaling)
+			graDrawTarget.DrawImage(bmpInput, rectDraw)
 		End Using
+
+		Return bmpDrawTarget
 
 	End Function
 
