@@ -53,7 +53,7 @@ Public Class clsMatchupBoardClient
 								' IndexOf returns -1 when the tag is not recorded at any other
 								' position.
 								If intPreviousPosition >= 0 Then
-									OnTagRemoved(CInt(row.Item("MatchupPosition")), m_astrCurrentTagPositions(intPreviousPosition))
+									OnTagRemoved(intPreviousPosition, m_astrCurrentTagPositions(intPreviousPosition))
 								End If
 								OnTagPlaced(CInt(row.Item("MatchupPosition")), row.Item("MatchupTag"))
 							End If
