@@ -11,6 +11,7 @@ Public Class clsMatchupBoardSwitcher
     Private WithEvents m_mbiBoard As clsMatchupBoardInterface
 
     Protected Overrides Sub Destructor()
+        If (m_mbiBoard IsNot Nothing) Then m_mbiBoard.Dispose()
         m_mbiBoard = Nothing
     End Sub
 
