@@ -469,6 +469,7 @@ Public Class clsPlayerRotations
         'Updates the database using the sent data row IF the properties of this object have changed.
         'Returns TRUE if the database was updated and FALSE if not
 
+        SyncLock m_objSyncObject
         If m_blnPropertiesChanged Then
             drRow.Item("RotationSetupRow") = m_intPropRow
             drRow.Item("RotationSetupColumn") = m_intPropColumn
@@ -479,6 +480,7 @@ Public Class clsPlayerRotations
         Else
             Return False
         End If
+        End SyncLock
 
     End Function
 
@@ -492,6 +494,7 @@ Public Class clsPlayerRotations
         Dim intColumn As Integer
         Dim strNote As String
 
+        SyncLock m_objSyncObject
         'Grab object varibles
         m_intPropQuarter = CInt(drRow("RotationSetupQuarter"))
         intRow = CInt(drRow("RotationSetupRow"))
@@ -512,6 +515,7 @@ Public Class clsPlayerRotations
             m_strPropNote = strNote
             m_blnPropertiesChanged = True
         End If
+        End SyncLock
 
     End Sub
 
@@ -533,6 +537,7 @@ Public Class clsPlayerRotations
         blnCurrentGameState = (g_tiTimeclock.State = GameState.Running) Or _
             (g_tiTimeclock.State = GameState.Timeout)
 
+        SyncLock m_objSyncObject
         'Check for benched state
         m_blnCurrentlyOnBench = CBool(drRow("TimeOnGroundCurrentlyOnBench"))
         m_guidPropPlayerID = drRow("PlayerID")
@@ -560,6 +565,7 @@ Public Class clsPlayerRotations
                                     datCurrentTime)
         'Store the benchcount
         m_intBenchCount = CInt(drRow("TimeOnGroundBenchCount"))
+        End SyncLock
 
     End Sub
 
