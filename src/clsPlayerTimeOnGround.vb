@@ -83,6 +83,7 @@ Public Class clsPlayerTimeOnGround
     m_blnCurrentlyOnBench = CBool(drRow("TimeOnGroundCurrentlyOnBench"))
 
     m_intBenchCount = CInt(drRow("TimeOnGroundBenchCount"))
+    m_intInterchangeCount = CInt(drRow("TimeOnGroundInterchange"))
 
     m_phsHealthState = CType(CInt(drRow("TimeOnGroundHealthState")), PlayerHealthState)
 
@@ -243,6 +244,10 @@ Public Class clsPlayerTimeOnGround
           ' The new stint starts at zero and only ticks if the game clock is running or in a
           ' timeout.
           m_tsCurrentTime.Reset(blnGameState, TimeSpan.Zero)
+          m_tsGameTimeOnField.Reset(blnGameState And Not m_blnCurrentlyOnBench, m_tsGameTimeOnField.Time)
+          m_tsGameTimeOnBench.Reset(blnGameState And m_blnCurrentlyOnBench, m_tsGameTimeOnBench.Time)
+          m_tsQuarterTimeOnField.Reset(blnGameState And Not m_blnCurrentlyOnBench, m_tsQuarterTimeOnField.Time)
+          m_tsQuarterTimeOnBench.Reset(blnGameState And m_blnCurrentlyOnBench, m_tsQuarterTimeOnBench.Time)
           m_tsLastTime = TimeSpan.Zero
 
           ' The bench timestamp column is stamped with this write, and the last bench time is
@@ -358,6 +363,7 @@ Public Class clsPlayerTimeOnGround
 
     Dim blnRunning As Boolean = ((g_tiTimeclock.State = GameState.Running) Or (g_tiTimeclock.State = GameState.Timeout))
 
+    SyncLock m_objSyncObject
     m_blnCurrentlyOnBench = CBool(drRow("TimeOnGroundCurrentlyOnBench"))
     m_guidPropPlayerID = CType(drRow("PlayerID"), System.Guid)
 
@@ -377,6 +383,7 @@ Public Class clsPlayerTimeOnGround
     m_intInterchangeCount = CInt(drRow("TimeOnGroundInterchange"))
     m_phsHealthState = CType(CInt(drRow("TimeOnGroundHealthState")), PlayerHealthState)
     m_intFlashingState = CInt(drRow("TimeOnGroundFlashingState"))
+    End SyncLock
   End Sub
 #End Region
 
