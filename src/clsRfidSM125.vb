@@ -65,8 +65,8 @@ Public Class clsRfidSM125
 
         blnBreak = True
 
-        ' The loop repeats only after a byte has been discarded. Once a valid packet is handled,
-        ' the loop ends.
+        ' The loop repeats after a byte has been discarded or a valid packet has been handled,
+        ' and ends when no complete frame remains.
         Do Until blnBreak = False
             blnBreak = False
 
@@ -93,6 +93,7 @@ Public Class clsRfidSM125
                                 'Full packet exists and checksum validates
                                 HandlePacket(m_bbBuffer(3), m_bbBuffer.Read(4, intLength - 5))
                                 m_bbBuffer.Discard(intLength)
+                                blnBreak = True
                             Else
                                 'Invalid checksum
                                 m_bbBuffer.Discard(1)
