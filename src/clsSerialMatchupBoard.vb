@@ -44,6 +44,11 @@ Public Class clsSerialMatchupBoard
 
     Protected Overrides Sub Destructor()
         Try
+            If (m_timTimer IsNot Nothing) Then
+                m_timTimer.Stop()
+                m_timTimer.Dispose()
+                m_timTimer = Nothing
+            End If
             If (m_spInput IsNot Nothing) Then
                 ' The handler is detached before closing so no read runs during teardown.
                 RemoveHandler m_spInput.DataReceived, AddressOf m_spInput_DataReceived
@@ -114,11 +119,12 @@ Public Class clsSerialMatchupBoard
             Dim blnValid As Boolean
 
             ' Each frame is the 14 characters before a carriage return. Extra leading characters
-            ' are ignored. A shorter segment ends the loop, and the text after it stays buffered.
-            Do While (intTerminator >= POSITION_ID_LENGTH + TAG_SERIAL_LENGTH) AndAlso ((intTerminator - intLast) >= POSITION_ID_LENGTH + TAG_SERIAL_LENGTH)
-                blnValid = True
+            ' are ignored. A shorter segment is skipped.
+            Do While (intTerminator >= 0)
+                blnValid = ((intTerminator - intLast) >= POSITION_ID_LENGTH + TAG_SERIAL_LENGTH)
 
                 'check for valid position/id values
+                If (blnValid) Then
                 For intScan As Integer = intTerminator - TAG_SERIAL_LENGTH - POSITION_ID_LENGTH To intTerminator - 1
                     ' Only uppercase hex is accepted. Spaces are allowed only in the tag field, at
                     ' offset 4 or later.
@@ -129,6 +135,7 @@ Public Class clsSerialMatchupBoard
                         Exit For
                     End If
                 Next intScan
+                End If
 
                 If (blnValid) Then
                     ' Example: "001F0123456789" reports tag "0123456789" in slot 31. "0005"
