@@ -36,6 +36,11 @@ Public Class clsSerialTimeclock
 
     Protected Overrides Sub Destructor()
         Try
+            If m_timTimer IsNot Nothing Then
+                m_timTimer.Enabled = False
+                m_timTimer.Dispose()
+                m_timTimer = Nothing
+            End If
             If m_spInput IsNot Nothing Then
                 If m_spInput.IsOpen Then m_spInput.Close()
                 m_spInput.Dispose()
