@@ -146,8 +146,10 @@ Public Class clsTimeclockClient
             OnHeartbeat()
         End If
 
-        OnConnectionState(m_blnConnected)
-        OnSource(m_strSource)
-        OnTimeReceived(m_tsTotalTime.Time, m_tsTimeoutTime.Time, m_tsQuarterTime.Time, m_gsValueGameState)
+        SyncLock m_tTimeclockThread
+            OnConnectionState(m_blnConnected)
+            OnSource(m_strSource)
+            OnTimeReceived(m_tsTotalTime.Time, m_tsTimeoutTime.Time, m_tsQuarterTime.Time, m_gsValueGameState)
+        End SyncLock
     End Sub
 End Class
