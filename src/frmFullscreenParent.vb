@@ -187,7 +187,7 @@ Public Class frmFullscreenParent
 
         ' While the time clock is disconnected, both clock backgrounds alternate with the flash
         ' cycle; when it is connected they stay grey.
-        If g_tiTimeclock.Connected Or Not m_blnFlashCycle Then
+        If g_tiTimeclock Is Nothing OrElse g_tiTimeclock.Connected OrElse Not m_blnFlashCycle Then
             cdClockTotal.BackColor = Color.FromArgb(64, 64, 64)
             cdClockQuarter.BackColor = Color.FromArgb(64, 64, 64)
         Else
