@@ -72,6 +72,7 @@ Partial Public Class frmGameDaySetup
             For Each GameDayPlayersRow In (From tblRow As DataRow In m_dtHomePlayersSelected.Rows Where guidIDs.Contains(tblRow.Item("ID")))
                 clsDbpGameDayPlayers.DeleteByGamePlayerID(m_guidGameDayID, CType(GameDayPlayersRow.Item("ID"), Guid))
                 clsDbtTimeOnGround.DeleteEntryByGameDayClubPlayerID(m_guidGameDayID, m_guidHomeTeamID, CType(GameDayPlayersRow.Item("ID"), Guid))
+                clsDbpRotationSetup.DeleteByGameDayPlayerID(m_guidGameDayID, CType(GameDayPlayersRow.Item("ID"), Guid))
             Next
 
             ' Update the rotation player guernsey numbers
@@ -109,9 +110,6 @@ Partial Public Class frmGameDaySetup
         Dim guidIDs As List(Of Guid)
         Dim GameDayPlayersRow As DataRow
 
-        ' Store the newly selected team ID
-        m_guidOppositionTeamID = CType(cbOppositionTeam.SelectedValue, Guid)
-
         ' Store the newly selected team ID into the game day record
         If m_blnGameDayExists Then
 
@@ -142,10 +140,13 @@ Partial Public Class frmGameDaySetup
 
         End If
 
+        ' Store the newly selected team ID
+        m_guidOppositionTeamID = CType(cbOppositionTeam.SelectedValue, Guid)
+
         ' Populate the oppo squad
         Try
 
-            ' Loads the club whose ID was stored at the top of this handler.
+            ' Loads the club whose ID was stored just above.
             PopulateOppositionTeam()
 
         Catch ex As Exception
