@@ -202,10 +202,13 @@ Public Class frmNewGame
         ' after every step succeeds, so on error the dialog stays open.
         Try
             ' // Create a new game day.
-            Me.m_guidGameDayID = clsDbpGameDay.Insert(Me.cmbHomeTeam.SelectedValue, _
-                                        Me.cmbOppositionTeam.SelectedValue, _
-                                        Me.dtpGameDay.Value.Date, _
-                                        1, False)
+            If Not Me.m_blnGameDayExists Then
+                Me.m_guidGameDayID = clsDbpGameDay.Insert(Me.cmbHomeTeam.SelectedValue, _
+                                            Me.cmbOppositionTeam.SelectedValue, _
+                                            Me.dtpGameDay.Value.Date, _
+                                            1, False)
+                Me.m_blnGameDayExists = True
+            End If
             ' // Set as the current game day if no current game is exists.
             If clsDbpGameDay.GetCurrentGameDay Is Nothing Then clsDbpGameDay.SetCurrentGameDay(m_guidGameDayID)
             ' // Duplicate.
