@@ -215,14 +215,14 @@ Public Class frmPlayersImport
 
                     dr("Club") = strClub.Trim()
                     ' A numeric value that is not an integer, such as 12.5, fails conversion and
-                    ' the empty catch drops the row.
+                    ' the import stops with an error naming the row.
                     dr("Guernsey") = wsLoadSheet.Rows(i).Cells(1).Value.ToString()
                     dr("FirstName") = wsLoadSheet.Rows(i).Cells(2).Value.ToString().Trim()
                     dr("LastName") = wsLoadSheet.Rows(i).Cells(3).Value.ToString().Trim()
                     dt.Rows.Add(dr)
                 End If
             Catch ex As Exception
-
+                Throw New Exception("Row " & (i + 1).ToString() & " of the import file could not be read: " & ex.Message, ex)
             End Try
         Next
 
