@@ -252,6 +252,8 @@ Partial Public Class frmRotations
         lblNote2.Font = lblFont
         lblNote3.Font = lblFont
         lblNote4.Font = lblFont
+        lblNote5.Font = lblFont
+        lblNote6.Font = lblFont
 
         ' initialize copy to drop down
         cmbCopyTo.SelectedIndex = 0
