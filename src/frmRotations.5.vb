@@ -281,6 +281,7 @@ Partial Public Class frmRotations
                 ' Leaving the bench for the queue drops the slot note.
                 If intDestRow >= 2 And intOriginRow = 0 Then
                     prPlayer.Note = ""
+                    clsDbpRotationSetup.Update(prPlayer.RotationSetupID, New SqlClient.SqlParameter("@RotationNote", ""))
                 End If
                 intDestRow = BoundInsertRow(intDestRow, intDestCol)
                 ShiftPlayersDown(intDestRow, intDestCol)
