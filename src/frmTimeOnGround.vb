@@ -400,6 +400,9 @@ Public Class frmTimeOnGround
                                                           plyHit.QuarterTimeOnBench.TotalMilliseconds, True, plyHit.BenchCount, _
                                                           plyHit.HealthState, plyHit.FlashingState)
 
+                'Change the bench state for this player in the database
+                Call clsDbpRotationSetup.SetPlayerBenchByPlayerIDGameDayID(plyHit.PlayerID, plyHit.GameDayID, True)
+
                 'Set the player to be OnBench = True
                 plyHit.OnBench = True
 
