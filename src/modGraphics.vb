@@ -73,7 +73,6 @@ Friend Module modGraphics
                     .Alignment = saHAlignment
                     .LineAlignment = saVAlignment
                     .Trimming = StringTrimming.EllipsisCharacter
-                    .LineAlignment = StringAlignment.Center
                     .FormatFlags = StringFormatFlags.NoWrap
                 End With
                 ' Converts points to pixels for AddString. For example, 12 pt at 96 dpi gives 16
@@ -140,7 +139,7 @@ Friend Module modGraphics
 
         gCanvas.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
-        Using lbLightBrush As New LinearGradientBrush(New Point(0, 0), New Point(0, rRect.Height), cColorTop, cColorBottom), pLightBorder As New Pen(cColorBorder, intBorderWidth)
+        Using lbLightBrush As New LinearGradientBrush(New Point(0, rRect.Y), New Point(0, rRect.Y + rRect.Height), cColorTop, cColorBottom), pLightBorder As New Pen(cColorBorder, intBorderWidth)
             gCanvas.FillEllipse(lbLightBrush, recEllipseRec)
             gCanvas.DrawEllipse(pLightBorder, recLightRec)
         End Using
