@@ -44,6 +44,7 @@ Module modMain
 						Exit Sub
 					End If
 
+					g_strConnectionString = Settings.ConnectionString
 					ex = clsDatabase.TestConnection(g_strConnectionString)
 				End While
 			Catch ex As Exception
@@ -116,6 +117,7 @@ Module modMain
 			End Select
 
 		Catch ex As Exception
+			DestroyInterfaces()
 			MsgBox("Unhandled exception """ & ex.GetType.ToString & """" & _
 				   vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Critical, "Error")
 		End Try
