@@ -20,8 +20,8 @@ Module modReports
             Using _Conn As New SqlClient.SqlConnection(g_strConnectionString)
                 _Conn.Open()
                 Using _Cmd As New SqlClient.SqlCommand(_SQL, _Conn)
-                    ' The query fails with a timeout if it takes longer than one second.
-                    _Cmd.CommandTimeout = 1
+                    ' The query uses the standard command timeout of thirty seconds.
+                    _Cmd.CommandTimeout = 30
                     _Cmd.Parameters.AddWithValue("@GameDayID", _GDID)
                     _DT.Tables.Add("vwStats")
                     _DT.Tables(0).Load(_Cmd.ExecuteReader)
