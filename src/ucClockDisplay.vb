@@ -7,7 +7,7 @@ Public Class ucClockDisplay
     ' Time value
     Private m_tsPropValue As TimeSpan
     <Category("Data"), _
-        DefaultValue(GetType(TimeSpan), "01:30:00"), _
+        DefaultValue(GetType(TimeSpan), "00:00:00"), _
         Description("Time to display on time clock."), _
         DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), _
         EditorBrowsable(EditorBrowsableState.Always), _
@@ -32,7 +32,7 @@ Public Class ucClockDisplay
     ' Display mode
     Private m_cdmPropDisplayMode As ClockDisplayMode
     <Category("Data"), _
-        DefaultValue(GetType(ClockDisplayMode), "AllEights"), _
+        DefaultValue(GetType(ClockDisplayMode), "Blank"), _
         Description("What to display on the time clock."), _
         DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), _
         EditorBrowsable(EditorBrowsableState.Always), _
@@ -48,7 +48,7 @@ Public Class ucClockDisplay
     End Property
 
     ' Caption text
-    Private m_strPropText As String
+    Private m_strPropText As String = ""
     <Category("Data"), _
         DefaultValue(""), _
         Description("Caption to display on time clock."), _
