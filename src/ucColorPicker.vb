@@ -73,6 +73,7 @@ Public Class ucColorPicker
                         Me.cmbColors.Items.RemoveAt(0)
                     End If
                 End If
+                Me.SelectChosenColor()
             End If
         End Set
     End Property
@@ -171,8 +172,12 @@ Public Class ucColorPicker
         Me.m_blnIgnoreEvents = True
 
         If Not Me.m_cPropValue.HasValue Then
-            ' no colour set - must set to "unspecified"
-            Me.cmbColors.SelectedIndex = 0
+            ' no colour set - show "unspecified", or nothing when that entry is not in the list
+            If Me.m_blnAllowUnspecified AndAlso Me.cmbColors.Items.Count > 0 Then
+                Me.cmbColors.SelectedIndex = 0
+            Else
+                Me.cmbColors.SelectedIndex = -1
+            End If
         Else
 
             ' Select matching value from list
