@@ -448,10 +448,12 @@ Public Class ucMatchUpField
         End Using
 
         'Draw eagles.
-        gCanvas.DrawImage(My.Resources.DORSAZA_Eagle, New RectangleF(10.2, 2.2, 1, 0.6))
-        ' Image rectangles are in grid units, so these calls must stay before the transform reset.
-        gCanvas.DrawImage(My.Resources.DORSAZA_Eagle, New RectangleF(9.1, 8.2, 2.8, 1.6))
-        gCanvas.DrawImage(My.Resources.DORSAZA_Eagle, New RectangleF(10.2, 15.2, 1, 0.6))
+        Using imgEagle As Image = My.Resources.DORSAZA_Eagle
+            gCanvas.DrawImage(imgEagle, New RectangleF(10.2, 2.2, 1, 0.6))
+            ' Image rectangles are in grid units, so these calls must stay before the transform reset.
+            gCanvas.DrawImage(imgEagle, New RectangleF(9.1, 8.2, 2.8, 1.6))
+            gCanvas.DrawImage(imgEagle, New RectangleF(10.2, 15.2, 1, 0.6))
+        End Using
 
         'Draw text.
         gCanvas.Transform = New Matrix(1, 0, 0, 1, 0, 0)
