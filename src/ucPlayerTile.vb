@@ -166,8 +166,10 @@ Public Class ucPlayerTile
     Dim m_strPropPlayerName As String = ""
     Dim m_cPropBackColor As Color = Color.Lime
     Dim m_cPropForeColor As Color = Color.Black
-    Dim m_fPropFontPlayer As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CByte(0))
-    Dim m_fPropFontJersey As New Font("Microsoft Sans Serif", 26.25, FontStyle.Regular, GraphicsUnit.Point, CByte(0))
+    Dim m_fDefaultFontPlayer As New Font("Microsoft Sans Serif", 8.25, FontStyle.Regular, GraphicsUnit.Point, CByte(0))
+    Dim m_fDefaultFontJersey As New Font("Microsoft Sans Serif", 26.25, FontStyle.Regular, GraphicsUnit.Point, CByte(0))
+    Dim m_fPropFontPlayer As Font = m_fDefaultFontPlayer
+    Dim m_fPropFontJersey As Font = m_fDefaultFontJersey
     ''' <summary>
     ''' True means the back buffer no longer matches the properties and must be redrawn before the
     ''' next flip.
@@ -190,6 +192,14 @@ Public Class ucPlayerTile
         If (m_dbBackBuffer Is Nothing) Then
             m_dbBackBuffer = New clsDoubleBuffer(Me.ClientSize.Width, Me.ClientSize.Height)
         End If
+    End Sub
+
+    Private Sub ucPlayerTile_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        'Release the fonts this tile created and the back buffer
+        m_fDefaultFontPlayer.Dispose()
+        m_fDefaultFontJersey.Dispose()
+        If m_dbBackBuffer IsNot Nothing Then m_dbBackBuffer.Dispose()
+        m_dbBackBuffer = Nothing
     End Sub
 
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
