@@ -162,7 +162,7 @@ Public Class ucRotationsBenchPlayer
         End Set
     End Property
 
-    <Browsable(True), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), EditorBrowsable(EditorBrowsableState.Always), DefaultValue("0"), Category("Data"), Description("Number on the back of the player jersey.")> _
+    <Browsable(True), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible), EditorBrowsable(EditorBrowsableState.Always), DefaultValue(0), Category("Data"), Description("Number on the back of the player jersey.")> _
     Public Property JerseyNumber() As Integer
         Get
             Return m_intPropJerseyNumber
@@ -276,7 +276,9 @@ Public Class ucRotationsBenchPlayer
         If m_blnPropHasNote Then
             ' The text area is narrowed by the icon's width so the name does not run under it. For
             ' example, a 144-pixel tile with a 16-pixel icon leaves 128 pixels for the text.
-            sngNoteWidth = ilNoteImage.Images(0).Width
+            Using imgNoteSize As Image = ilNoteImage.Images(0)
+                sngNoteWidth = imgNoteSize.Width
+            End Using
         Else
             sngNoteWidth = 0
         End If
@@ -294,7 +296,9 @@ Public Class ucRotationsBenchPlayer
         If m_blnPropHasNote Then
             ' The icon is drawn unscaled at the top right, after the text, so it stays visible
             ' over any overflow.
-            gCanvas.DrawImageUnscaled(ilNoteImage.Images(0), rCanvas.X + rCanvas.Width - sngNoteWidth, rCanvas.Y)
+            Using imgNote As Image = ilNoteImage.Images(0)
+                gCanvas.DrawImageUnscaled(imgNote, rCanvas.X + rCanvas.Width - sngNoteWidth, rCanvas.Y)
+            End Using
         End If
     End Sub
 #End Region
