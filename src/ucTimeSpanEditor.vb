@@ -153,10 +153,10 @@ Public Class ucTimeSpanEditor
         Dim intValueSeconds, intValueMinutes As Integer
 
         ' Text that fails these checks keeps the last valid value and raises nothing. "60" seconds
-        ' counts as a whole minute, so 1:60 gives 120 seconds. Minutes times 60 is Integer
-        ' arithmetic, so minute counts near 35.8 million overflow.
+        ' counts as a whole minute, so 1:60 gives 120 seconds. Minutes times 60 is Long
+        ' arithmetic, so any Integer minute count fits.
         If Int32.TryParse(txtSeconds.Text, intValueSeconds) = True AndAlso Int32.TryParse(txtMinutes.Text, intValueMinutes) = True AndAlso intValueSeconds >= 0 AndAlso intValueSeconds <= 60 AndAlso intValueMinutes >= 0 Then
-            m_tsPropValue = TimeSpan.FromSeconds(intValueSeconds + (intValueMinutes * 60))
+            m_tsPropValue = TimeSpan.FromSeconds(intValueSeconds + (CLng(intValueMinutes) * 60))
 
             RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End If
