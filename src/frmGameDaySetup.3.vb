@@ -108,8 +108,6 @@ Partial Public Class frmGameDaySetup
 
     Dim lRow As DataRow
 
-    m_guidHomeTeamID = CType(cbHomeTeam.SelectedValue, Guid)
-
     If m_blnGameDayExists Then
 
       Try
@@ -129,6 +127,8 @@ Partial Public Class frmGameDaySetup
       End Try
 
     End If
+
+    m_guidHomeTeamID = CType(cbHomeTeam.SelectedValue, Guid)
 
     ' This runs even when the save failed, so the grids are reloaded from the stored records
     ' rather than left in an edited state.
