@@ -115,4 +115,11 @@ Public Class clsHeartbeatTimeout
 
     End Sub
 
+    '
+    ' Method to stop the timer when the owner is torn down
+    '
+    Public Sub Dispose()
+        m_timTimer.Dispose()
+    End Sub
+
 End Class

@@ -36,6 +36,7 @@ Public Class clsSerialTimeclock
 
     Protected Overrides Sub Destructor()
         Try
+            m_htTimeout.Dispose()
             If m_timTimer IsNot Nothing Then
                 m_timTimer.Enabled = False
                 m_timTimer.Dispose()
