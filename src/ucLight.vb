@@ -155,4 +155,10 @@ Public Class ucLight
         ' the position is taken from the caller.
         Call MyBase.SetBoundsCore(x, y, 16, 16, specified)
     End Sub
+
+    Private Sub ucLight_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        'Release the back buffer
+        If m_dbBackBuffer IsNot Nothing Then m_dbBackBuffer.Dispose()
+        m_dbBackBuffer = Nothing
+    End Sub
 End Class

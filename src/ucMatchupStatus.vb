@@ -263,4 +263,10 @@ Public Class ucMatchupStatus
 
 #End Region
 
+    Private Sub ucMatchupStatus_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        'Release the back buffer
+        If m_dbBackBuffer IsNot Nothing Then m_dbBackBuffer.Dispose()
+        m_dbBackBuffer = Nothing
+    End Sub
+
 End Class

@@ -303,4 +303,10 @@ Public Class ucRotationsBenchPlayer
     End Sub
 #End Region
 
+    Private Sub ucRotationsBenchPlayer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        'Release the back buffer
+        If m_dbBackBuffer IsNot Nothing Then m_dbBackBuffer.Dispose()
+        m_dbBackBuffer = Nothing
+    End Sub
+
 End Class

@@ -176,7 +176,8 @@ Public Class ucRotationsPlayer
     ''' DefaultValue on FontPlayer must match this initializer, or the designer serializes or drops
     ''' the value incorrectly.
     ''' </summary>
-    Private m_fPropFontPlayer As New System.Drawing.Font("Microsoft Sans Serif", 12, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Private m_fDefaultFontPlayer As New System.Drawing.Font("Microsoft Sans Serif", 12, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+    Private m_fPropFontPlayer As Font = m_fDefaultFontPlayer
 
     ''' <summary>
     ''' The font is stored in the base control so ambient font inheritance and AutoScaleMode.Font
@@ -646,5 +647,12 @@ Public Class ucRotationsPlayer
         End With
     End Sub
     '-------------------------------------------------------------------------------
+
+    Private Sub ucRotationsPlayer_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        'Release the font this control created and the back buffer
+        m_fDefaultFontPlayer.Dispose()
+        If m_dbBackBuffer IsNot Nothing Then m_dbBackBuffer.Dispose()
+        m_dbBackBuffer = Nothing
+    End Sub
 
 End Class
