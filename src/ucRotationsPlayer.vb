@@ -522,7 +522,9 @@ Public Class ucRotationsPlayer
             If m_blnPropHasNote Then
                 ' Only the first image in ilNoteImage is used. Its width is reserved at the right
                 ' edge for both the name and the current time.
-                decPlayerImageWidth = ilNoteImage.Images(0).Width
+                Using imgNoteSize As Image = ilNoteImage.Images(0)
+                    decPlayerImageWidth = imgNoteSize.Width
+                End Using
             Else
                 decPlayerImageWidth = 0
             End If
@@ -583,7 +585,9 @@ Public Class ucRotationsPlayer
             'draw the player image if the player has a note
             If m_blnPropHasNote Then
                 'doing it this way avoids resizing icon because it's too big
-                gCanvas.DrawImageUnscaled(ilNoteImage.Images(0), rTot.X + rTot.Width - decPlayerImageWidth, rTot.Y)
+                Using imgNote As Image = ilNoteImage.Images(0)
+                    gCanvas.DrawImageUnscaled(imgNote, rTot.X + rTot.Width - decPlayerImageWidth, rTot.Y)
+                End Using
             End If
 
             'on ground time
