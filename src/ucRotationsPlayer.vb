@@ -307,7 +307,7 @@ Public Class ucRotationsPlayer
      Description("Percentage of time on ground for entire game."), _
      Browsable(True), _
      EditorBrowsableAttribute(EditorBrowsableState.Always), _
-     DefaultValue(0.0), _
+     DefaultValue(0.0F), _
      DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)> _
     Property GamePercentageOnGround() As Single
         Get
