@@ -91,7 +91,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
 		Try	' Read data from database, acquiring from supplied open transaction.
 
 			' Reject sort clauses that are not plain column lists.
-			If Not Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]+$") Then
+			If Not Regex.IsMatch(strOrderBy & "", "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
 				' This throw is inside the Try, so callers see it wrapped by the Catch below as
 				' the InnerException of a second ApplicationException.
 				Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
@@ -202,7 +202,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
 		Try	' Read data from database, acquiring from supplied open transaction.
 
 			' Reject sort clauses that are not plain column lists.
-			If Not Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]+$") Then
+			If Not Regex.IsMatch(strOrderBy & "", "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
 				Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
 			End If
 
@@ -354,7 +354,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
 			End If
 
 			' Reject sort clauses that are not plain column lists.
-			If Not Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]+$") Then
+			If Not Regex.IsMatch(strOrderBy & "", "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
 				Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
 			End If
 			strSQL &= " ORDER BY " & strOrderBy
@@ -501,7 +501,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
 			End If
 
 			' Reject sort clauses that are not plain column lists.
-			If Not Regex.IsMatch(strOrderBy & "", "^[\w\[\]\s,.]+$") Then
+			If Not Regex.IsMatch(strOrderBy & "", "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
 				Throw New ApplicationException("Invalid sort clause: " & strOrderBy)
 			End If
 			strSQL &= " ORDER BY " & strOrderBy
