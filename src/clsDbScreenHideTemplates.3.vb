@@ -46,12 +46,12 @@ Partial Friend NotInheritable Class clsDbScreenHideTemplates
                 strSQL &= " WHERE " & Join(alsWhere.ToArray, " AND ")
             End If
             ' The sort text is spliced into the SQL rather than passed as a parameter, so it may
-            ' hold only letters, digits, underscores, whitespace, square brackets, commas and
-            ' dots. For example "[TemplateSortOrder] DESC, [TemplateName]" passes, while text with
-            ' a quote, semicolon, dash or parenthesis throws before a connection is opened.
+            ' hold only column names, each optionally followed by ASC or DESC, separated by commas.
+            ' For example "[TemplateSortOrder] DESC, [TemplateName]" passes, while text with
+            ' a quote, semicolon, dash, parenthesis or other word throws before a connection is opened.
             ' Appending "" lets a Nothing sort string reach the match as an empty string.
-            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
             scConnection = New SqlConnection(g_strConnectionString)
             Try
@@ -225,8 +225,8 @@ Partial Friend NotInheritable Class clsDbScreenHideTemplates
             If alsWhere.Count > 0 Then
                 strSQL &= " WHERE " & Join(alsWhere.ToArray, " AND ")
             End If
-            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
             scConnection = New SqlConnection(g_strConnectionString)
             Try
@@ -346,16 +346,16 @@ Partial Friend NotInheritable Class clsDbScreenHideTemplates
         Dim dsDataSet As DataSet
 
         Try
-            ' Same sort-text rule as in GetDataSetSort: only word characters, whitespace, square
-            ' brackets, commas and dots are allowed.
-            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+            ' Same sort-text rule as in GetDataSetSort: only column names, each optionally followed
+            ' by ASC or DESC, separated by commas.
+            If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
             strSQL = "SELECT" & _
                 " [TemplateID]" & _
                 ", [TemplateName]" & _
                 ", [TemplateSortOrder]" & _
                 " FROM [ScreenHideTemplates]" & _
                 " WHERE [TemplateID] = @TemplateID" & _
-                " ORDER BY " & strOrderBy
+                If(Trim(strOrderBy) = "", "", " ORDER BY " & strOrderBy)
 
             scConnection = New SqlConnection(g_strConnectionString)
             Try
