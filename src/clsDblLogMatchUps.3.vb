@@ -336,12 +336,12 @@ Partial Friend NotInheritable Class clsDblLogMatchUps
 	''' </summary>
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDtlLogMatchUps
 		Try
-			' Only word characters, square brackets, whitespace, commas and dots are allowed.
+			' Only column names, each optionally followed by ASC or DESC, separated by commas.
 			' For example, "[LogTimestamp] DESC, [LogRow]" passes, while text with quotes,
-			' semicolons, dashes or parentheses is rejected. Nothing and "" also fail, because
-			' the pattern needs at least one character. The exception is raised inside Try, so
+			' semicolons, dashes, parentheses or other words is rejected. Nothing and "" also fail, because
+			' the pattern needs at least one column name. The exception is raised inside Try, so
 			' it arrives wrapped.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,.]+$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+			If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
 			Dim strSql As String = "SELECT " & _
 				"[LogID], " & _
 				"[LogTimestamp], " & _
@@ -437,7 +437,7 @@ Partial Friend NotInheritable Class clsDblLogMatchUps
 				alFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
 			Next
 			If alFields.Count > 0 Then strSql &= " WHERE " & Join(alFields.ToArray, " AND ")
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,.]+$") Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
+			If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
 			' ORDER BY has to follow WHERE, so it is appended only after the filters.
 			strSql &= " ORDER BY " & strOrderBy
 			Using cmADO As New SqlCommand(strSql, scConnection)
