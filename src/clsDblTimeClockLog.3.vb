@@ -9,10 +9,10 @@ Imports GameDay.modGlobals
 Partial Friend NotInheritable Class clsDblTimeClockLog
 
 	Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
-		' Only word characters, square brackets, whitespace, commas and dots pass, so
-		' "[Quarter1Total] DESC, GameDayID" is accepted while quotes, semicolons, parentheses
-		' and dashes throw. Nothing and an empty string are returned unchanged.
-		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then
+		' Only column names, each optionally followed by ASC or DESC, pass, so
+		' "[Quarter1Total] DESC, GameDayID" is accepted while quotes, semicolons, parentheses,
+		' dashes and other words throw. Nothing and an empty string are returned unchanged.
+		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
 			Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
 		End If
 		Return strOrderBy
@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class clsDblTimeClockLog
 			Dim strSQL As String
 
 			strSQL = "SELECT [GameDayClockID], [GameDayID], [Quarter1Total], [Quarter1Timeout], [Quarter2Total], [Quarter2Timeout], " & _
-					"[Quarter3Total], [Quarter3Timeout], [Quarter4Total], [Quarter4Timeout] FROM [lTimeClockLog] ORDER BY " & ValidateOrderBy(strOrderBy)
+					"[Quarter3Total], [Quarter3Timeout], [Quarter4Total], [Quarter4Timeout] FROM [lTimeClockLog]" & If(Trim(strOrderBy) = "", "", " ORDER BY " & ValidateOrderBy(strOrderBy))
 
 			Using sqlConnection As New SqlConnection(g_strConnectionString)
 				sqlConnection.Open()
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class clsDblTimeClockLog
 			End If
 
 			' ORDER BY has to come after the WHERE clause, so this is appended last.
-			strSQLWhere &= " ORDER BY " & ValidateOrderBy(strOrderBy)
+			If Trim(strOrderBy) <> "" Then strSQLWhere &= " ORDER BY " & ValidateOrderBy(strOrderBy)
 
 			Using sqlConnection As New SqlConnection(g_strConnectionString)
 				sqlConnection.Open()
@@ -449,7 +449,7 @@ Partial Friend NotInheritable Class clsDblTimeClockLog
 			End If
 
 			' Appended after WHERE because ORDER BY must end the statement.
-			strSQLWhere &= " ORDER BY " & ValidateOrderBy(strOrderBy)
+			If Trim(strOrderBy) <> "" Then strSQLWhere &= " ORDER BY " & ValidateOrderBy(strOrderBy)
 
 			Using sqlConnection As New SqlConnection(g_strConnectionString)
 				sqlConnection.Open()
@@ -533,7 +533,7 @@ Partial Friend NotInheritable Class clsDblTimeClockLog
 			Dim strSQL As String
 
 			strSQL = "SELECT [GameDayClockID], [GameDayID], [Quarter1Total], [Quarter1Timeout], [Quarter2Total], [Quarter2Timeout], " & _
-			"[Quarter3Total], [Quarter3Timeout], [Quarter4Total], [Quarter4Timeout] FROM [lTimeClockLog] WHERE [GameDayClockID] = @GameDayClockID ORDER BY " & ValidateOrderBy(strOrderBy)
+			"[Quarter3Total], [Quarter3Timeout], [Quarter4Total], [Quarter4Timeout] FROM [lTimeClockLog] WHERE [GameDayClockID] = @GameDayClockID" & If(Trim(strOrderBy) = "", "", " ORDER BY " & ValidateOrderBy(strOrderBy))
 
 			Using sqlConnection As New SqlConnection(g_strConnectionString)
 				sqlConnection.Open()
