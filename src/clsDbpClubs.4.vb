@@ -29,11 +29,11 @@ Partial Friend NotInheritable Class clsDbpClubs
 			' with the same name declare the same variable twice, so the command fails.
 			If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 			'Only allow column names, commas and sort directions in the ORDER BY clause
-			If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
-				' The pattern allows only word characters, square brackets, whitespace, commas and
-				' dots. For example, "[ClubName] DESC, ClubLocation" passes, but a semicolon,
-				' quote or dash fails. An empty clause fails because the pattern needs at least
-				' one character. A null clause makes IsMatch throw, and that is wrapped below.
+			If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+				' The pattern allows only column names, each optionally followed by ASC or DESC,
+				' separated by commas. For example, "[ClubName] DESC, ClubLocation" passes, but a semicolon,
+				' quote, dash or other word fails. An empty clause fails because the pattern needs at least
+				' one column name. A null clause makes IsMatch throw, and that is wrapped below.
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 			strSQL &= " ORDER BY " & strOrderBy
@@ -144,7 +144,7 @@ Partial Friend NotInheritable Class clsDbpClubs
 			Next
 			If aList.Count > 0 Then strSQL &= " WHERE " & Join(aList.ToArray, " AND ")
 			'Only allow column names, commas and sort directions in the ORDER BY clause
-			If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+			If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 			' The clause was checked against the pattern above before being appended.
@@ -215,9 +215,9 @@ Partial Friend NotInheritable Class clsDbpClubs
 		Dim dsDataSet As DataSet = Nothing
 		Try
 			'Only allow column names, commas and sort directions in the ORDER BY clause
-			If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+			If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
 				' In this overload the clause is checked before the statement is built. The same
-				' characters are allowed as in the parameter overloads.
+				' clauses are allowed as in the parameter overloads.
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 			'Build the SQL SELECT statement
