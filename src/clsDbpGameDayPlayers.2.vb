@@ -203,7 +203,7 @@ Partial Friend NotInheritable Class clsDbpGameDayPlayers
             Dim strSql As String
             strSql = "SELECT [GameDayPlayerID], [GameDayID], [ClubID], [PlayerID], [PlayerFullName], [PlayerGuernseyNum] " & _
                     "FROM [pGameDayPlayers] " & _
-                    "ORDER BY " & CheckOrderBy(strOrderBy)
+                    If(Trim(strOrderBy) = "", "", "ORDER BY " & CheckOrderBy(strOrderBy))
             ' Create a connection object and a data adapter.
             Using cnkRex As New SqlConnection(g_strConnectionString)
                 cnkRex.Open()
@@ -286,7 +286,7 @@ Partial Friend NotInheritable Class clsDbpGameDayPlayers
             If strWhereClauses.Count > 0 Then strSql += " WHERE " & Join(strWhereClauses.ToArray, " AND ")
             ' ORDER BY must follow the WHERE clause. With no parameters the whole table is
             ' sorted.
-            strSql += " ORDER BY " & CheckOrderBy(strOrderBy)
+            If Trim(strOrderBy) <> "" Then strSql += " ORDER BY " & CheckOrderBy(strOrderBy)
             ' Create a connection object and a data adapter.
             Using cnkRex As New SqlConnection(g_strConnectionString)
                 cnkRex.Open()
@@ -376,9 +376,8 @@ Partial Friend NotInheritable Class clsDbpGameDayPlayers
                 End If
             Next
             If strWhereClauses.Count > 0 Then strSql += " WHERE " & Join(strWhereClauses.ToArray, " AND ")
-            ' The sort is appended after the mixed LIKE and "=" filter, and it needs a
-            ' non-empty column list like every sorted overload.
-            strSql += " ORDER BY " & CheckOrderBy(strOrderBy)
+            ' The sort is appended after the mixed LIKE and "=" filter.
+            If Trim(strOrderBy) <> "" Then strSql += " ORDER BY " & CheckOrderBy(strOrderBy)
             ' Create a connection object and a data adapter.
             Using cnkRex As New SqlConnection(g_strConnectionString)
                 cnkRex.Open()
@@ -441,7 +440,7 @@ Partial Friend NotInheritable Class clsDbpGameDayPlayers
             strSql = "SELECT [GameDayPlayerID], [GameDayID], [ClubID], [PlayerID], [PlayerFullName], [PlayerGuernseyNum] " & _
                     "FROM [pGameDayPlayers] " & _
                     "WHERE [GameDayPlayerID] = @GameDayPlayerID " & _
-                    "ORDER BY " & CheckOrderBy(strOrderBy)
+                    If(Trim(strOrderBy) = "", "", "ORDER BY " & CheckOrderBy(strOrderBy))
             ' Create a connection object and a data adapter.
             Using cnkRex As New SqlConnection(g_strConnectionString)
                 cnkRex.Open()
@@ -464,14 +463,14 @@ Partial Friend NotInheritable Class clsDbpGameDayPlayers
     End Function
 
     ''' <summary>
-    ''' Rejects an ORDER BY clause holding anything but column names, brackets, dots, commas and spaces.
+    ''' Rejects an ORDER BY clause holding anything but column names with ASC or DESC, separated by commas.
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
         ' Nothing is passed through unchecked, and the empty string also matches the pattern.
-        ' Both leave a bare "ORDER BY " that the server rejects, so callers must pass at least
-        ' one column. "[PlayerFullName] ASC, PlayerGuernseyNum DESC" passes, while any clause
-        ' holding a quote, semicolon, dash or parenthesis is refused.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        ' With either, or a blank clause, the callers leave the ORDER BY out.
+        ' "[PlayerFullName] ASC, PlayerGuernseyNum DESC" passes, while any clause
+        ' holding a quote, semicolon, dash, parenthesis or other word is refused.
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", RegexOptions.IgnoreCase) Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         Return strOrderBy
