@@ -124,7 +124,7 @@ Partial Friend NotInheritable Class clsDbpInjury
             strSql += " WHERE " + Join(astrWhereList.ToArray, " AND ")
 
       'Only allow column names and sort directions in the sort clause.
-      If Not Regex.IsMatch(strOrderBy, "^[\w\.\[\]\s,]+$") Then
+      If Not Regex.IsMatch(strOrderBy, "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
         ' The generic catch below wraps this, so callers receive an ApplicationException, not an
         ' ArgumentException. An empty string fails because the pattern needs at least one
         ' character. A Nothing value makes Regex.IsMatch throw ArgumentNullException, which is
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbpInjury
       End If
 
       ' Input such as "InjuryDateStart DESC, [PlayerID]" passes the check, but quotes, semicolons,
-      ' hyphens and parentheses do not. Column names are not checked against the table, so an
+      ' hyphens, parentheses and other words do not. Column names are not checked against the table, so an
       ' unknown name fails only on the server.
       strSql += " ORDER BY " & strOrderBy
 
@@ -283,7 +283,7 @@ Partial Friend NotInheritable Class clsDbpInjury
             strSql += " WHERE " + Join(astrWhereList.ToArray, " AND ")
 
       'Only allow column names and sort directions in the sort clause.
-      If Not Regex.IsMatch(strOrderBy, "^[\w\.\[\]\s,]+$") Then
+      If Not Regex.IsMatch(strOrderBy, "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
         Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
       End If
 
