@@ -243,7 +243,7 @@ Partial Friend NotInheritable Class clsDbpPlayCall
             ' after SafeOrderBy has checked its characters.
             Dim sbSQL As String = _
                 "SELECT [PlayCallID], [PlayCallDescription], [PlayCallIsActive], [PlayCallIsCurrent] " & _
-                "FROM [pPlayCall] ORDER BY " & SafeOrderBy(strOrderBy)
+                "FROM [pPlayCall]" & If(Trim(strOrderBy) = "", "", " ORDER BY " & SafeOrderBy(strOrderBy))
 
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
 
@@ -395,7 +395,7 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 
             ' ORDER BY must follow WHERE in the statement, so it is appended only after the
             ' conditions.
-            sbSelect &= " ORDER BY " & SafeOrderBy(strOrderBy)
+            If Trim(strOrderBy) <> "" Then sbSelect &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
 
@@ -562,7 +562,7 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 
             End If
 
-            sbSelect &= " ORDER BY " & SafeOrderBy(strOrderBy)
+            If Trim(strOrderBy) <> "" Then sbSelect &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
 
@@ -669,7 +669,7 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 
             Dim sbSQL As String = _
                 "SELECT [PlayCallID], [PlayCallDescription], [PlayCallIsActive], [PlayCallIsCurrent] " & _
-                "FROM [pPlayCall] WHERE [PlayCallID] = @PlayCallID ORDER BY " & SafeOrderBy(strOrderBy)
+                "FROM [pPlayCall] WHERE [PlayCallID] = @PlayCallID" & If(Trim(strOrderBy) = "", "", " ORDER BY " & SafeOrderBy(strOrderBy))
 
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
 
@@ -772,7 +772,7 @@ Partial Friend NotInheritable Class clsDbpPlayCall
 
             Dim sbSQL As String = _
                 "SELECT [PlayCallID], [PlayCallDescription], [PlayCallIsActive], [PlayCallIsCurrent] " & _
-                "FROM [pPlayCall] ORDER BY " & SafeOrderBy(strOrderBy)
+                "FROM [pPlayCall]" & If(Trim(strOrderBy) = "", "", " ORDER BY " & SafeOrderBy(strOrderBy))
 
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
 
@@ -815,19 +815,18 @@ Partial Friend NotInheritable Class clsDbpPlayCall
     ''' </summary>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
 
-        ' Nothing becomes an empty string, which leaves a bare "ORDER BY" that SQL Server rejects;
-        ' callers then get the wrapped ApplicationException.
+        ' Nothing becomes an empty string, and the callers then leave the ORDER BY out.
         If (strOrderBy Is Nothing) Then
 
             Return String.Empty
 
         End If
 
-        ' Only word characters (letters, digits, underscore), whitespace, commas, square brackets
-        ' and dots pass. "[PlayCallDescription] DESC, PlayCallID" passes;
+        ' Only comma-separated column names, each optionally followed by ASC or DESC,
+        ' pass. "[PlayCallDescription] DESC, PlayCallID" passes;
         ' "LEN(PlayCallDescription)" fails because of the parentheses. The empty string also
         ' passes, since the pattern allows zero characters.
-        If (Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s,\[\]\.]*$")) Then
+        If (Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase)) Then
 
             Throw New System.ApplicationException("Invalid sort expression: " & strOrderBy)
 
