@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 		Try
 
 			'Create the SQL command.
-			Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions]" & " ORDER BY " & CheckOrderBy(strOrderBy)
+			Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions]" & If(Trim(strOrderBy) = "", "", " ORDER BY " & CheckOrderBy(strOrderBy))
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 
@@ -301,7 +301,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
 			' ORDER BY has to come after the WHERE clause, so it is appended only once the
 			' conditions are in place.
-			strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+			If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -461,7 +461,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
 
 			' Appended after the WHERE clause for the same reason as in GetDataTableSort.
-			strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+			If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -568,7 +568,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 		Try
 
 			'Create the SQL command.
-			Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions] WHERE [PlayerPositionID] = @PlayerPositionID ORDER BY " & CheckOrderBy(strOrderBy)
+			Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions] WHERE [PlayerPositionID] = @PlayerPositionID" & If(Trim(strOrderBy) = "", "", " ORDER BY " & CheckOrderBy(strOrderBy))
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 
@@ -668,7 +668,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 		Try
 
 			'Create the SQL command.
-			Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions]" & " ORDER BY " & CheckOrderBy(strOrderBy)
+			Dim strSQL As String = "SELECT [PlayerPositionID], [PlayerPositionTitle] FROM [pPlayerPositions]" & If(Trim(strOrderBy) = "", "", " ORDER BY " & CheckOrderBy(strOrderBy))
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 
@@ -812,7 +812,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 
 
 			' Appended after the WHERE clause, as in the other sorted variants.
-			strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
+			If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & CheckOrderBy(strOrderBy)
 
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -853,17 +853,18 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
 #Region "Private Methods"
 
 	''' <summary>
-	''' Allows only column names, brackets, commas, dots and spaces (with ASC/DESC) in an Order By clause.
+	''' Allows only comma-separated column names, each with an optional ASC or DESC, in an Order By clause.
 	''' </summary>
 	''' <param name="strOrderBy">Value for the Order By clause.</param>
 	''' <returns>The unchanged Order By clause.</returns>
 	Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
 
-		' Only word characters, whitespace, square brackets, commas and dots pass, because this
+		' Only column names, each optionally followed by ASC or DESC, pass, because this
 		' text is joined into the SQL rather than sent as a parameter. "[PlayerPositionTitle]
-		' DESC, PlayerPositionID" passes; anything with a quote, semicolon, dash or parenthesis
-		' throws. Nothing and an empty string both pass and are returned unchanged.
-		If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+		' DESC, PlayerPositionID" passes; anything with a quote, semicolon, dash, parenthesis
+		' or other word throws. Nothing and an empty string both pass and are returned
+		' unchanged, and the callers then leave the ORDER BY out.
+		If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
 			Throw New System.ApplicationException("Invalid Order By clause: " & strOrderBy)
 		End If
 
