@@ -123,7 +123,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
             ' must pass the check before it is appended. A failing check throws before the command
             ' is created. ORDER BY has to follow WHERE, so this step comes after the filter.
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 With scmCommand
@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
             ' The sort is checked only after the WHERE clause is built, so a bad parameter name is
             ' reported before a bad sort.
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 With scmCommand
@@ -339,7 +339,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
                 "SELECT [PlayerPositionID], [PlayerPositionTitle] " & _
                 "FROM [pPlayerPositions] " & _
                 "WHERE [PlayerPositionID] = @PlayerPositionID " & _
-                "ORDER BY " & strOrderBy
+                If(Trim(strOrderBy) = "", "", "ORDER BY " & strOrderBy)
 
             Dim dtbTable As clsDtpPlayerPositions
 
@@ -424,7 +424,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
             Dim strSQL As String = _
                 "SELECT [PlayerPositionID], [PlayerPositionTitle] " & _
                 "FROM [pPlayerPositions] " & _
-                "ORDER BY " & strOrderBy
+                If(Trim(strOrderBy) = "", "", "ORDER BY " & strOrderBy)
 
             Dim dtsSet As DataSet
 
@@ -536,7 +536,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
             End If
 
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 With scmCommand
@@ -659,7 +659,7 @@ Partial Friend NotInheritable Class clsDbpPlayerPositions
             End If
 
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
             Using scmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 With scmCommand
