@@ -276,12 +276,12 @@ Partial Friend NotInheritable Class clsDbpRotationSetup
 	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDtpRotationSetup
 		Try
 			
-			' Only word characters, brackets, dots, commas and whitespace pass, e.g.
-			' "[RotationSetupQuarter], [RotationSetupRow] DESC". Quotes, semicolons, parentheses
-			' and hyphens are rejected, and so are Nothing and an empty string. The clause goes
+			' Only column names, each optionally followed by ASC or DESC, pass, e.g.
+			' "[RotationSetupQuarter], [RotationSetupRow] DESC". Quotes, semicolons, parentheses,
+			' hyphens and other words are rejected, and so are Nothing and an empty string. The clause goes
 			' into the SQL as text, not as a parameter, so this check is the only thing standing
 			' between the caller's string and the query.
-			If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+			If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			Dim strSearch As String = "SELECT [RotationSetupID], [GameDayID], [RotationSetupQuarter], [PlayerID], [RotationSetupRow], [RotationSetupColumn], [RotationNote], [RotationPlayerBench] FROM [pRotationSetup] ORDER BY " & strOrderBy
 			Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSearch, scConnection)
 				scCommand.CommandTimeout = 5
@@ -347,7 +347,7 @@ Partial Friend NotInheritable Class clsDbpRotationSetup
 			If slKeys.Count > 0 Then strSearch &= " WHERE " & String.Join(" AND ", slKeys.ToArray)
 			' The ORDER BY check and clause come after the WHERE clause, because SQL requires
 			' ORDER BY last. A rejected clause throws before the command runs.
-			If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]+$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+			If strOrderBy Is Nothing OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			strSearch &= " ORDER BY " & strOrderBy
 			Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSearch, scConnection)
 				scCommand.CommandTimeout = 5
