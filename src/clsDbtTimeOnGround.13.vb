@@ -280,11 +280,11 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 
 		Try
 
-			' ORDER BY text cannot be sent as a parameter, so it is concatenated. Only letters,
-			' digits, underscore, whitespace, brackets, commas and dots are let through.
+			' ORDER BY text cannot be sent as a parameter, so it is concatenated. Only column
+			' names, each optionally followed by ASC or DESC, are let through.
 			' "[GameDayID] DESC, [PlayerID]" passes. Nothing or "" fails, so a sort must always be
 			' given.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],\.]+$") Then
+			If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 
@@ -411,9 +411,9 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 				strSQL &= " WHERE " & Join(aryWhereConditions.ToArray, " AND ")
 			End If
 
-			' This is the same character check as the unfiltered sort, and Nothing or empty text
+			' This is the same check as the unfiltered sort, and Nothing or empty text
 			' is rejected here too.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],\.]+$") Then
+			If Not Regex.IsMatch(If(strOrderBy, ""), "^\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*\s*$", RegexOptions.IgnoreCase) Then
 				Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 			End If
 
