@@ -164,14 +164,14 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
       Next
 
       If lstrFilters.Count > 0 Then strSQL &= " WHERE " & Join(lstrFilters.ToArray, " AND ")
-      ' Only letters, digits, underscore, whitespace, brackets, commas and dots pass. "[PlayerID]
-      ' DESC, [GameDayID]" is accepted, while anything with a quote, semicolon, dash or
-      ' parenthesis is rejected. An empty string also passes and leaves a bare ORDER BY, which
-      ' fails at execution. Nothing makes IsMatch throw.
-      If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+      ' Only column names, each optionally followed by ASC or DESC, pass. "[PlayerID]
+      ' DESC, [GameDayID]" is accepted, while anything with a quote, semicolon, dash,
+      ' parenthesis or other word is rejected. An empty string also passes and leaves the ORDER BY
+      ' out. Nothing makes IsMatch throw.
+      If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
       ' An ORDER BY clause cannot be passed as a SqlParameter, so strOrderBy goes into the SQL
       ' text as is, limited only by the check above.
-      strSQL &= " ORDER BY " & strOrderBy
+      If Trim(strOrderBy) <> "" Then strSQL &= " ORDER BY " & strOrderBy
 
       Using scmCommand As New SqlCommand(strSQL, scConnection)
         scmCommand.CommandTimeout = 5
@@ -278,7 +278,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
 
       ' Checked before the SQL is built; the same pattern and limits as in GetDataSetLikeSort
       ' apply.
-      If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+      If Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*((\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?(\s*,\s*(\[[\w\s]+\]|\w+)(\.(\[[\w\s]+\]|\w+))*(\s+(ASC|DESC))?)*)?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
 
       strSQL = _
           "SELECT [TimeOnGroundID], " & _
@@ -317,7 +317,7 @@ Partial Friend NotInheritable Class clsDbtTimeOnGround
             "[TimeOnGroundCurrentlyOnBenchLast] " & _
         "FROM [tTimeOnGround] " & _
         "WHERE [TimeOnGroundID] = @TimeOnGroundID" & _
-        " ORDER BY " & strOrderBy
+        If(Trim(strOrderBy) = "", "", " ORDER BY " & strOrderBy)
 
       Using scmCommand As New SqlCommand(strSQL, scConnection)
         scmCommand.CommandTimeout = 5
