@@ -81,7 +81,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
             ' Create the SQL statement
             Dim strSQL As String = _
             "SELECT [ItemID], [TemplateID], [EndPoint], [Hidden] " & _
-             "FROM [ScreenHideItems] ORDER BY " & SafeOrderBy(strOrderBy)
+             "FROM [ScreenHideItems]" & If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & SafeOrderBy(strOrderBy))
 
             ' Create the command object
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
             End If
 
             ' Add the ORDER BY clause without the term Order By
-            strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
             ' Create the command object
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -447,7 +447,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
             End If
 
             ' Add the ORDER BY clause without the term Order By
-            strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
             ' Create the command object
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -561,7 +561,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
                 "SELECT [ItemID], [TemplateID], [EndPoint], [Hidden] " & _
                 "FROM [ScreenHideItems] " & _
                 "WHERE [ItemID] = @ItemID " & _
-                "ORDER BY " & SafeOrderBy(strOrderBy)
+                If(String.IsNullOrEmpty(strOrderBy), "", "ORDER BY " & SafeOrderBy(strOrderBy))
 
             ' Create the command object
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -675,7 +675,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
             Dim strSQL As String = _
                 "SELECT [ItemID], [TemplateID], [EndPoint], [Hidden] " & _
                 "FROM [ScreenHideItems] " & _
-                "ORDER BY " & SafeOrderBy(strOrderBy)
+                If(String.IsNullOrEmpty(strOrderBy), "", "ORDER BY " & SafeOrderBy(strOrderBy))
 
             ' Create the command object
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -844,7 +844,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
             End If
 
             ' Add the ORDER BY clause without the term Order By
-            strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
             ' Create the command object
             Using cmd As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -980,7 +980,7 @@ Partial Friend NotInheritable Class clsDbScreenHideItems
     ''' <returns>The clause, unchanged.</returns>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
 
-        ' Leave an empty clause as it is
+        ' Leave an empty clause as it is; the callers then leave the ORDER BY out
         If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
 
         ' The columns that may be sorted on
