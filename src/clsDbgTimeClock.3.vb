@@ -121,7 +121,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
         Try
             ' The caller's sort text becomes part of the SQL, so it goes through CheckOrderBy
             ' first.
-            Dim strSelect As System.String = "SELECT [TimeClockUpdateTimestamp], [TimeClockTotal], [TimeClockTimeout], [TimeClockQuarter], [TimeClockState], [TimeClockConnected], [TimeClockSource] FROM [gTimeClock] ORDER BY " & CheckOrderBy(strOrderBy)
+            Dim strSelect As System.String = "SELECT [TimeClockUpdateTimestamp], [TimeClockTotal], [TimeClockTimeout], [TimeClockQuarter], [TimeClockState], [TimeClockConnected], [TimeClockSource] FROM [gTimeClock]" & If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & CheckOrderBy(strOrderBy))
             Using scCommand As New System.Data.SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 Using daAdapter As New System.Data.SqlClient.SqlDataAdapter(scCommand)
@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
             If aryColumns.Count > 0 Then strSelect = strSelect & " WHERE " & System.String.Join(" AND ", aryColumns.ToArray)
             ' ORDER BY must follow the WHERE clause in SQL, so it is appended only after the
             ' filter has been built.
-            strSelect = strSelect & " ORDER BY " & CheckOrderBy(strOrderBy)
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSelect = strSelect & " ORDER BY " & CheckOrderBy(strOrderBy)
             Using scCommand As New System.Data.SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 scCommand.Parameters.AddRange(aspParams)
@@ -260,7 +260,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
             Next
             If aryColumns.Count > 0 Then strSelect = strSelect & " WHERE " & System.String.Join(" AND ", aryColumns.ToArray)
             ' The sort string is appended after the LIKE and equality conditions, as SQL requires.
-            strSelect = strSelect & " ORDER BY " & CheckOrderBy(strOrderBy)
+            If Not String.IsNullOrEmpty(strOrderBy) Then strSelect = strSelect & " ORDER BY " & CheckOrderBy(strOrderBy)
             Using scCommand As New System.Data.SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 scCommand.Parameters.AddRange(aspParams)
@@ -304,7 +304,7 @@ Partial Friend NotInheritable Class clsDbgTimeClock
     ''' </summary>
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As System.String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As System.Data.SqlClient.SqlTransaction) As System.Data.DataSet
         Try
-            Dim strSelect As System.String = "SELECT [TimeClockUpdateTimestamp], [TimeClockTotal], [TimeClockTimeout], [TimeClockQuarter], [TimeClockState], [TimeClockConnected], [TimeClockSource] FROM [gTimeClock] ORDER BY " & CheckOrderBy(strOrderBy)
+            Dim strSelect As System.String = "SELECT [TimeClockUpdateTimestamp], [TimeClockTotal], [TimeClockTimeout], [TimeClockQuarter], [TimeClockState], [TimeClockConnected], [TimeClockSource] FROM [gTimeClock]" & If(String.IsNullOrEmpty(strOrderBy), "", " ORDER BY " & CheckOrderBy(strOrderBy))
             Using scCommand As New System.Data.SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
                 scCommand.CommandTimeout = 5
                 Using daAdapter As New System.Data.SqlClient.SqlDataAdapter(scCommand)
