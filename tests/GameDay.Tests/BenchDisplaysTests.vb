@@ -2,7 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The bench displays on the SQL Server stand-in: frmFullscreenParent hosting frmTimeOnGround,
-''' frmRotationsBench and frmMatchUpsBench for a seeded game day in quarter 1. Needs DISPLAY.
+''' frmRotationsBench and frmMatchUpsBench for a seeded game day in quarter 1, and the matchup
+''' board's client reading the tags they show. Needs DISPLAY.
 ''' </summary>
 Public Class BenchDisplaysTests
 	Implements IClassFixture(Of SqlServerFixture), IDisposable
@@ -49,6 +50,7 @@ Public Class BenchDisplaysTests
 			Raise(ctlTile, "OnClick", EventArgs.Empty)
 			Assert.Equal("1", frmTimeOnGround.togOffField1.PlayerNumber)
 			Assert.True(CBool(clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, m_aguidHomePlayers(0)).Item("TimeOnGroundCurrentlyOnBench")))
+			Assert.True(CBool(clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 1).Rows.Cast(Of DataRow)().Single()("RotationPlayerBench")))
 			Assert.Equal(1, clsDblLogTimeOnGround.GetDataSet(New SqlParameter("@GameDayID", m_guidGameDayID)).Tables(0).Rows.Count)
 		End Using
 	End Sub
@@ -127,6 +129,24 @@ Public Class BenchDisplaysTests
 
 			clsDbmMatchup.SetData(7, Nothing)
 			Assert.True(WaitFor(Function() frmMatchUps.mufField(mlCell.LocationX, mlCell.LocationY) Is Nothing))
+		End Using
+	End Sub
+
+	<Fact>
+	Public Sub MatchupBoard_ATagMovedToAnotherSlotIsRemovedFromItsOldSlotOnly()
+		clsDbmMatchup.Clear()
+		clsDbmMatchup.SetData(5, "X000000000")
+		clsDbmMatchup.SetData(7, "T000000001")
+		Dim cqRemoved As New Concurrent.ConcurrentQueue(Of UInteger)
+		Using mbcBoard As New clsMatchupBoardClient
+			AddHandler mbcBoard.TagRemoved, Sub(uintPosition, strTag) cqRemoved.Enqueue(uintPosition)
+			Assert.True(WaitFor(Function() mbcBoard(5) = "X000000000" AndAlso mbcBoard(7) = "T000000001"))
+
+			clsDbmMatchup.SetData(5, "T000000001")
+			clsDbmMatchup.SetData(7, Nothing)
+			Threading.Thread.Sleep(2500)
+			Assert.Equal({7UI}, cqRemoved.ToArray())
+			Assert.Equal({"T000000001", Nothing}, {mbcBoard(5), mbcBoard(7)})
 		End Using
 	End Sub
 

@@ -125,6 +125,33 @@ Public Class ClientTests
     End Sub
 
     ''' <summary>
+    ''' Remove All deletes the home players' rotations of the day, and choosing another club on
+    ''' either side deletes the time on ground its selected players had under the old club.
+    ''' </summary>
+    <Fact>
+    Public Sub GameDaySetup_RemoveAllAndAClubChangeDeleteThePlayersRows()
+        Dim guidOppositionID As Guid = CType(clsDbpGameDay.GetDataRow(m_guidGameDayID)("GameDayOppositionClub"), Guid)
+        Dim guidThirdClubID As Guid = clsDbpClubs.Insert("Third " & Guid.NewGuid.ToString("N"), "Third", "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+        Dim guidHomePlayerID As Guid = AddPlayer(m_guidGameDayID, m_guidHomeClubID, 5, "Forward")
+        Dim guidOppositionPlayerID As Guid = AddPlayer(m_guidGameDayID, guidOppositionID, 6, "Forward")
+        clsDbpRotationSetup.Insert(m_guidGameDayID, 1, guidHomePlayerID, 0, 0, Nothing, False)
+        Using frm As New frmParent
+            frm.Show()
+            frm.mnuGameDaySetup.PerformClick()
+            Dim frmSetup As frmGameDaySetup = frm.pnlParent.Controls.OfType(Of frmGameDaySetup)().Single()
+            frmSetup.butHomeTeamRemoveAll.PerformClick()
+            Assert.Equal(0, clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID).Rows.Count)
+
+            frmSetup.cbOppositionTeam.SelectedValue = guidThirdClubID
+            Assert.Null(clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, guidOppositionPlayerID))
+            frmSetup.butHomeTeamAddAll.PerformClick()
+            Assert.NotNull(clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, guidHomePlayerID))
+            frmSetup.cbHomeTeam.SelectedValue = guidOppositionID
+            Assert.Null(clsDbtTimeOnGround.GetEntryByPlayer(m_guidGameDayID, guidHomePlayerID))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' New in Game Day Setup: the dialog (answered by a timer while it is open) creates tomorrow's
     ''' game day copying the current one's home players; it stays inactive beside the current one
     ''' and the screen shows it with the copied player selected.
@@ -175,7 +202,8 @@ Public Class ClientTests
 
     ''' <summary>
     ''' A player dragged from the list onto column 1's bench is stored there as a bench entry, and a
-    ''' right-click on it notes it (the note dialog is answered by a timer while it is open).
+    ''' right-click on it notes it (the note dialog is answered by a timer while it is open);
+    ''' dragged on into the queue, he loses the note.
     ''' </summary>
     <Fact>
     Public Sub Rotations_PlayerDroppedOnTheBenchIsStoredAndNoted()
@@ -197,6 +225,12 @@ Public Class ClientTests
             Dim drRotation As DataRow = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
             Assert.Equal({"0", "0", "True", "Swap at 5"}, {CStr(drRotation("RotationSetupRow")), CStr(drRotation("RotationSetupColumn")), CStr(drRotation("RotationPlayerBench")), CStr(drRotation("RotationNote"))})
             Assert.True(frmScreen.rpBench1.HasNote)
+
+            Raise(frmScreen.rpBench1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+            Dim pntQueue As Point = frmScreen.pnlCol1.PointToScreen(New Point(5, 5))
+            Raise(frmScreen.pnlCol1, "OnDragDrop", New DragEventArgs(New DataObject(""), 0, pntQueue.X, pntQueue.Y, DragDropEffects.All, DragDropEffects.Move))
+            drRotation = clsDbpRotationSetup.GetActivePlayers(m_guidGameDayID, 3).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal({"2", "0", ""}, {CStr(drRotation("RotationSetupRow")), CStr(drRotation("RotationSetupColumn")), CStr(drRotation("RotationNote"))})
         End Using
     End Sub
 

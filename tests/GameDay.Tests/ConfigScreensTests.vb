@@ -42,7 +42,9 @@ Public Class ConfigScreensTests
 
     ''' <summary>
     ''' A new club and player saved with the Save button; opening the club lists the player, and
-    ''' choosing it loads its fields (the 2:30 threshold comes back as 2:30).
+    ''' choosing it loads its fields (the 2:30 threshold comes back as 2:30). The club's logo, in
+    ''' indexed colours, replaces the player list's default image, and a threshold typed in more
+    ''' minutes than an Integer holds in seconds is still read.
     ''' </summary>
     <Fact>
     Public Sub ClubPlayer_SavesANewClubAndPlayerAndLoadsThePlayerWhenChosen()
@@ -52,18 +54,24 @@ Public Class ConfigScreensTests
             frm.tsmiNewClub.PerformClick()
             frm.txtClubName.Text = "Kites " & m_strSuffix
             frm.txtClubNickname.Text = "Kites"
+            frm.pbClubLogo.Image = New Bitmap(20, 10, Imaging.PixelFormat.Format8bppIndexed)
             frm.tsmiNewPlayer.PerformClick()
             Box(frm, "txtPlayerName").Text = "John Smith"
             Box(frm, "txtPlayerAbbr").Text = "J. Smith"
             Box(frm, "txtPlayerNumber").Text = "7"
+            frm.tsePlayerOnGroundYellow.Controls("txtSeconds").Text = "5"
+            frm.tsePlayerOnGroundYellow.Controls("txtMinutes").Text = "40000000"
+            Assert.Equal(TimeSpan.FromSeconds(40000000L * 60 + 5), frm.tsePlayerOnGroundYellow.Value)
             frm.tsePlayerOnGroundYellow.Value = TimeSpan.FromSeconds(150)
             frm.tsddbSave.PerformButtonClick()
             guidClubID = clsDbpClubs.GetDataRow(New SqlParameter("@ClubName", "Kites " & m_strSuffix)).ClubID
         End Using
 
         Using frm As New frmConfigClubPlayer(guidClubID)
+            Dim imgDefault As Image = frm.ebPlayerMenu.ItemSettings.AppearancesLarge.Appearance.Image
             frm.Show()
             Assert.Equal("Kites", frm.txtClubNickname.Text)
+            Assert.NotSame(imgDefault, frm.ebPlayerMenu.ItemSettings.AppearancesLarge.Appearance.Image)
             Dim itmPlayer As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = frm.ebPlayerMenu.Groups(0).Items.Single()
             Assert.Equal("7. John Smith", itmPlayer.Text)
             frm.ebPlayerMenu.ActiveItem = itmPlayer
@@ -159,7 +167,8 @@ Public Class ConfigScreensTests
     ''' <summary>
     ''' The file the Open button's dialog would give is read and mapped (Begin ends in a message
     ''' box, so the test stops there): headings skipped, " Rookies" joins the senior club, shared
-    ''' last names get an initial, a known club is mapped and an unknown one left as new.
+    ''' last names get an initial, a known club is mapped and an unknown one left as new. A player
+    ''' row without a first name stops the reading with an error naming the row.
     ''' </summary>
     <Fact>
     Public Sub PlayersImport_ReadsTheSheetAndMapsItsClubs()
@@ -179,6 +188,10 @@ Public Class ConfigScreensTests
             Assert.Equal(2, dictMapped.Count)
             Assert.Equal(guidClubID, dictMapped("Kestrels " & m_strSuffix))
             Assert.Equal(Guid.Empty, dictMapped("Ravens " & m_strSuffix))
+
+            WriteWorkbook(strFile, {"Club", "No", "First", "Last"}, {"Kites", 7, "", "Brown"})
+            Dim exRead As Exception = Assert.ThrowsAny(Of Exception)(Sub() GetType(frmPlayersImport).GetMethod("ImportFile", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {strFile}))
+            Assert.StartsWith("Row 2 ", exRead.InnerException.Message)
         End Using
         File.Delete(strFile)
     End Sub

@@ -48,6 +48,16 @@ Public Class DataClassesTests
 		Assert.InRange(CDate(clsDbtTimeOnGround.GetEntry(guidID)("TimeOnGroundCurrentTimestamp")), Now.AddMinutes(-1), Now.AddMinutes(1))
 	End Sub
 
+	''' <summary>An empty sort text, which the sort check lets through, leaves the rows unsorted.</summary>
+	<Fact>
+	Public Sub TimeOnGround_SortWithoutSortTextReturnsTheRows()
+		Dim guidID As Guid = InsertTimeOnGround(Guid.NewGuid, Guid.NewGuid, Guid.NewGuid, Now)
+
+		Using dtRows As DataTable = clsDbtTimeOnGround.GetDataTableSort("")
+			Assert.Contains(dtRows.Rows.Cast(Of DataRow)(), Function(drRow) CType(drRow("TimeOnGroundID"), Guid) = guidID)
+		End Using
+	End Sub
+
 	''' <summary>The server splits the second of a bench switch at the bench stamp.</summary>
 	<Fact>
 	Public Sub TimeOnGround_UpdateWithTimestampStampsOnlyTheNamedColumn()

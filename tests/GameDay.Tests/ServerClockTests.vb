@@ -120,8 +120,8 @@ End Class
 
 ''' <summary>
 ''' Server mode on the SQL Server stand-in: the clock written to gTimeClock and read back by a
-''' client, and frmServerForm's per-second time on ground, game day select, Refresh, Reset Game and
-''' End Quarter, and its statistics report.
+''' client, a player's time on ground across a bench switch, and frmServerForm's per-second time
+''' on ground, game day select, Refresh, Reset Game and End Quarter, and its statistics report.
 ''' </summary>
 Public Class ServerClockDatabaseTests
     Implements IClassFixture(Of SqlServerFixture)
@@ -160,6 +160,36 @@ Public Class ServerClockDatabaseTests
             If tcClient IsNot Nothing Then tcClient.Dispose()
             tsServer.Dispose()
             tsSwitch.Dispose()
+            etClock.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A player sent to the bench while the clock runs stops his field time, starts his bench
+    ''' time and keeps his stored interchange count.
+    ''' </summary>
+    <Fact>
+    Public Sub TimeOnGround_BenchStopsTheFieldTimeAndKeepsTheInterchangeCount()
+        modGlobals.Settings = New clsSettings With {.QuarterTime = TimeSpan.FromMinutes(20)}
+        Dim guidClub As Guid
+        Dim guidGameDay As Guid = AddGameDay(1, guidClub)
+        Dim guidEntry As Guid = CType(clsDbtTimeOnGround.GetEntryByPlayer(guidGameDay, AddPlayer(guidGameDay, guidClub, 8, ""))("TimeOnGroundID"), Guid)
+        clsDbtTimeOnGround.Update(guidEntry, New SqlParameter("@TimeOnGroundInterchange", 3))
+        Dim etClock As New clsEmulatedTimeclock
+        g_tiTimeclock = etClock
+        Try
+            etClock.CommandRun()
+            Assert.True(WaitFor(Function() etClock.State = GameState.Running))
+            Dim ptgPlayer As New clsPlayerTimeOnGround(guidEntry)
+            Thread.Sleep(300)
+            ptgPlayer.OnBench = True
+            Dim tsOnField As TimeSpan = ptgPlayer.GameTimeOnField
+            Thread.Sleep(500)
+            Assert.Equal(tsOnField, ptgPlayer.GameTimeOnField)
+            Assert.True(ptgPlayer.GameTimeOnBench > TimeSpan.FromMilliseconds(300))
+            Assert.Equal(3, CInt(clsDbtTimeOnGround.GetEntry(guidEntry)("TimeOnGroundInterchange")))
+        Finally
+            g_tiTimeclock = Nothing
             etClock.Dispose()
         End Try
     End Sub
