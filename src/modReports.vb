@@ -1,8 +1,8 @@
 Module modReports
     Private Function BuildDataSet() As DataSet
         Dim _GameDay As DataRow, _DT As DataSet, _GDID As Guid, _Quarter As Integer, _PlayerPositions As New List(Of String)
-        Dim Chimney As Boolean, TimeOn As DateTime, TimeOff As DateTime, TimeOut As TimeSpan, TimeOnBench As TimeSpan, _Interchanges As TimeSpan
-        Dim _State As GameState, _TimeClockState As Boolean, DurationString As String
+        Dim _Connected As Boolean, _UpdateTimestamp As DateTime, _CurrentTimestamp As DateTime, _TotalTime As TimeSpan, _TimeoutTime As TimeSpan, _QuarterTime As TimeSpan
+        Dim _State As GameState, _TimeClockState As Boolean, _Source As String
         Dim _SQL As String
         _DT = New DataSet
         'Get all game day player time on ground stats
@@ -11,7 +11,7 @@ Module modReports
             _GDID = _GameDay("GameDayID")
             _Quarter = _GameDay("GameDayCurrentQuarter")
             ' Of these outputs, only _State is read below.
-            clsDbgTimeClock.GetTimeclockData(TimeOn, TimeOff, TimeOut, TimeOnBench, _Interchanges, _State, Chimney, DurationString)
+            clsDbgTimeClock.GetTimeclockData(_UpdateTimestamp, _CurrentTimestamp, _TotalTime, _TimeoutTime, _QuarterTime, _State, _Connected, _Source)
             'if the game's NOT active, reports will look at the cumulative field, if it IS active, reports will update the current quarters fields also
             _TimeClockState = _State = GameState.EndQuarter Or _State = GameState.Idle
             ' Joining pClubs on both the player's club and the home club keeps only home-club
@@ -44,9 +44,8 @@ Module modReports
                 End If
                 _PlayerRow("PlayerSortOrder") = _PlayerPositions.IndexOf(CStr(_PlayerRow("PlayerPosition")).ToLower)
                 '//////////////////////////////////////////////////////////////////////////////////////
-                'Task 780 - Add Current Quarter Time on Ground to Reports
+                'Add Current Quarter Time on Ground to Reports
                 'dataset needs more fields for current quarter on bench/on field
-                'Task 806 updated
                 If _Quarter >= 1 And _Quarter <= 4 And Not _TimeClockState Then
                     ' Only quarters 1 to 4 have columns. A null column means nothing is stored for
                     ' this quarter yet, so the running figures are copied in. Otherwise they are
@@ -58,7 +57,6 @@ Module modReports
                         _PlayerRow("TimeOnGroundQuarter" & _Quarter & "BenchCount") = _PlayerRow("TimeOnGroundBenchCount")
                         _PlayerRow("TimeOnGroundQuarter" & _Quarter & "Interchange") = _PlayerRow("TimeOnGroundInterchange")
                     Else
-                        'task 806
                         _PlayerRow("TimeOnGroundQuarter" & _Quarter & "TimeOnField") += _PlayerRow("TimeOnGroundQuarterTimeOnField")
                         _PlayerRow("TimeOnGroundQuarter" & _Quarter & "TimeOnBench") += _PlayerRow("TimeOnGroundQuarterTimeOnBench")
                         _PlayerRow("TimeOnGroundQuarter" & _Quarter & "BenchCount") += _PlayerRow("TimeOnGroundBenchCount")
