@@ -26,12 +26,12 @@ Public Class clsDoubleBuffer
         End Get
     End Property
 
-    Public Sub New(ByVal intHeight As Integer, ByVal intWidth As Integer)
+    Public Sub New(ByVal intWidth As Integer, ByVal intHeight As Integer)
         ' Any exception is discarded, so a failed allocation leaves Canvas as Nothing instead of
         ' throwing.
         Try
-            If intHeight > 0 AndAlso intWidth > 0 Then
-                m_bmpBackBuffer = New Bitmap(intHeight, intWidth)
+            If intWidth > 0 AndAlso intHeight > 0 Then
+                m_bmpBackBuffer = New Bitmap(intWidth, intHeight)
                 m_gCanvas = Graphics.FromImage(m_bmpBackBuffer)
                 ' A new buffer starts black, not transparent.
                 m_gCanvas.Clear(Color.Black)
@@ -39,7 +39,7 @@ Public Class clsDoubleBuffer
         Catch
         End Try
     End Sub
-    Public Sub Resize(ByVal intHeight As Integer, ByVal intWidth As Integer)
+    Public Sub Resize(ByVal intWidth As Integer, ByVal intHeight As Integer)
         Try
             ' Old resources are released before the new ones are made. If the new size is not
             ' positive, or creation fails, the buffer stays invalid rather than keeping the old
@@ -48,8 +48,8 @@ Public Class clsDoubleBuffer
             If Not m_bmpBackBuffer Is Nothing Then m_bmpBackBuffer.Dispose()
             m_gCanvas = Nothing
             m_bmpBackBuffer = Nothing
-            If intHeight > 0 AndAlso intWidth > 0 Then
-                m_bmpBackBuffer = New Bitmap(intHeight, intWidth)
+            If intWidth > 0 AndAlso intHeight > 0 Then
+                m_bmpBackBuffer = New Bitmap(intWidth, intHeight)
                 m_gCanvas = Graphics.FromImage(m_bmpBackBuffer)
                 m_gCanvas.Clear(Color.Black)
             End If
