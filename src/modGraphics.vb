@@ -8,35 +8,33 @@ Friend Module modGraphics
     Friend Function MakeOpaque(ByVal cColor As Color) As Color
         Dim intCurrentColor As Integer
 
-        ' ToArgb packs AARRGGBB, so the low byte is blue and bits 16-23 are red, whatever the
-        ' variable names say.
+        ' ToArgb packs AARRGGBB, so the low byte is blue and bits 16-23 are red.
         intCurrentColor = cColor.ToArgb()
-        Dim intRed As Integer = intCurrentColor And 255
+        Dim intBlue As Integer = intCurrentColor And 255
         Dim intGreen As Integer = (intCurrentColor >> 8) And 255
-        Dim intBlue As Integer = (intCurrentColor >> 16) And 255
+        Dim intRed As Integer = (intCurrentColor >> 16) And 255
 
-        ' Passing the bytes back in reverse order restores the original channels with full alpha.
+        ' Passing the channels back restores the original colour with full alpha.
         ' For example, ARGB 80 FF 80 00 becomes FF FF 80 00.
-        Return Color.FromArgb(255, intBlue, intGreen, intRed)
+        Return Color.FromArgb(255, intRed, intGreen, intBlue)
     End Function
 
     Friend Function AdjustColorBrightness(ByVal cColor As Color, ByVal intBrightnessModifier As Integer) As Color
         Dim intCurrentColor As Integer
 
         intCurrentColor = cColor.ToArgb()
-        Dim intRed As Integer = intCurrentColor And 255
+        Dim intBlue As Integer = intCurrentColor And 255
         Dim intGreen As Integer = (intCurrentColor >> 8) And 255
-        Dim intBlue As Integer = (intCurrentColor >> 16) And 255
+        Dim intRed As Integer = (intCurrentColor >> 16) And 255
         Dim intAlpha As Integer = (intCurrentColor >> 24) And 255
 
         ' Each channel is clamped to 0..255 and alpha is kept. For example, RGB (200,100,10) with
         ' +80 becomes (255,180,90), and with -20 becomes (180,80,0).
-        intRed = Math.Max(Math.Min(intRed + intBrightnessModifier, 255), 0)
-        intGreen = Math.Max(Math.Min(intGreen + intBrightnessModifier, 255), 0)
         intBlue = Math.Max(Math.Min(intBlue + intBrightnessModifier, 255), 0)
+        intGreen = Math.Max(Math.Min(intGreen + intBrightnessModifier, 255), 0)
+        intRed = Math.Max(Math.Min(intRed + intBrightnessModifier, 255), 0)
 
-        ' Reverse order for the same reason as in MakeOpaque, because the low byte is blue.
-        Return Color.FromArgb(intAlpha, intBlue, intGreen, intRed)
+        Return Color.FromArgb(intAlpha, intRed, intGreen, intBlue)
     End Function
 
     ''' <summary>
