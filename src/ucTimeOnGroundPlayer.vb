@@ -16,7 +16,7 @@ Public Class ucTimeOnGroundPlayer
     ''' <summary>
     ''' Despite its prefix, this field holds one of the codes 0, 1 or 2, not a Boolean.
     ''' </summary>
-    Private BlnPropPlayerFlashingState As Int32 = 0
+    Private IntPropPlayerFlashingState As Int32 = 0
 
     <Description("The percentage of time a player has been on-field this game."), _
     Category("Data"), _
@@ -137,10 +137,10 @@ Public Class ucTimeOnGroundPlayer
    Browsable(True), EditorBrowsable(EditorBrowsableState.Always)> _
     Public Property PlayerFlashingState() As Int32
         Get
-            Return BlnPropPlayerFlashingState
+            Return IntPropPlayerFlashingState
         End Get
         Set(ByVal value As Int32)
-            BlnPropPlayerFlashingState = value
+            IntPropPlayerFlashingState = value
             UpdateLightStatus()
         End Set
     End Property
@@ -200,8 +200,8 @@ Public Class ucTimeOnGroundPlayer
         ' Each prompt light is lit only when it agrees with the state, green flash with state 0
         ' and red flash with state 2. Any other pairing leaves both prompts off, while the tile
         ' itself still flashes.
-        lFlashGreen.Value = (IntPropPlayerState = 0 And BlnPropPlayerFlashingState = 1)
-        lFlashRed.Value = (IntPropPlayerState = 2 And BlnPropPlayerFlashingState = 2)
+        lFlashGreen.Value = (IntPropPlayerState = 0 And IntPropPlayerFlashingState = 1)
+        lFlashRed.Value = (IntPropPlayerState = 2 And IntPropPlayerFlashingState = 2)
 
         Dim DefaultStateColour As Drawing.Color
         Select Case IntPropPlayerState
@@ -216,9 +216,9 @@ Public Class ucTimeOnGroundPlayer
                 Diagnostics.Debugger.Break()
         End Select
 
-        If BlnPropPlayerFlashingState = 0 Then
+        If IntPropPlayerFlashingState = 0 Then
             Me.ptPlayerTile.BackColor = DefaultStateColour
-        ElseIf BlnPropPlayerFlashingState = 1 Then
+        ElseIf IntPropPlayerFlashingState = 1 Then
             If m_fpdFlash.FlashPhase = True Then
                 Me.ptPlayerTile.BackColor = Drawing.Color.Lime
             Else
@@ -226,7 +226,7 @@ Public Class ucTimeOnGroundPlayer
                 ' vanish rather than dim.
                 Me.ptPlayerTile.BackColor = Me.BackColor
             End If
-        ElseIf BlnPropPlayerFlashingState = 2 Then
+        ElseIf IntPropPlayerFlashingState = 2 Then
             If m_fpdFlash.FlashPhase = True Then
                 Me.ptPlayerTile.BackColor = Drawing.Color.Red
             Else
