@@ -161,8 +161,8 @@ Public Class frmServerForm
     End Sub
     Private Sub ShowButton_Click(sender As Object, e As EventArgs)
         'Show data for template
-        Dim butHide As Button = DirectCast(sender, Button)
-        Using dtHideItems As clsDbScreenHideItems.clsDtScreenHideItems = clsDbScreenHideItems.GetDataTable(New SqlParameter("@TemplateID", CType(butHide.Tag, Guid)), New SqlParameter("@Hidden", False))
+        Dim butShow As Button = DirectCast(sender, Button)
+        Using dtHideItems As clsDbScreenHideItems.clsDtScreenHideItems = clsDbScreenHideItems.GetDataTable(New SqlParameter("@TemplateID", CType(butShow.Tag, Guid)), New SqlParameter("@Hidden", False))
             For Each drHideItem As clsDbScreenHideItems.clsDrScreenHideItems In dtHideItems.Rows
                 clsDbScreenHide.Update(drHideItem.EndPoint, False)
             Next

@@ -114,15 +114,15 @@ Public Class frmWebUserManager
     End Sub
 
     Private Function GetMD5(ByVal strData As String) As String
-        Dim bytHash() As Byte = Encoding.ASCII.GetBytes(strData)
+        Dim bytData() As Byte = Encoding.ASCII.GetBytes(strData)
 
-        Dim bytHashed() As Byte
+        Dim bytHash() As Byte
         Using md5 As New MD5CryptoServiceProvider
-            bytHashed = md5.ComputeHash(bytHash)
+            bytHash = md5.ComputeHash(bytData)
         End Using
 
         Dim sbuldResult As New StringBuilder(32)
-        For Each b As Byte In bytHashed
+        For Each b As Byte In bytHash
             sbuldResult.Append(b.ToString("X02"))
         Next
         Return sbuldResult.ToString()
