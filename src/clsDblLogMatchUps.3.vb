@@ -152,9 +152,9 @@ Partial Friend NotInheritable Class clsDblLogMatchUps
 			Using cmADO As New SqlCommand(strSql, scConnection)
 				cmADO.CommandTimeout = 5
 				Using daADO As New SqlDataAdapter(cmADO)
-					Using dtTadble As New clsDtlLogMatchUps
-						daADO.Fill(dtTadble)
-						If dtTadble.Rows.Count > 0 Then GetDataRow = dtTadble.Rows(0)
+					Using dtTable As New clsDtlLogMatchUps
+						daADO.Fill(dtTable)
+						If dtTable.Rows.Count > 0 Then GetDataRow = dtTable.Rows(0)
 					End Using
 				End Using
 			End Using
@@ -196,9 +196,9 @@ Partial Friend NotInheritable Class clsDblLogMatchUps
 				cmADO.CommandTimeout = 5
 				cmADO.Parameters.AddRange(aspParams)
 				Using daADO As New SqlDataAdapter(cmADO)
-					Using dtTadble As New clsDtlLogMatchUps
-						daADO.Fill(dtTadble)
-						If dtTadble.Rows.Count > 0 Then GetDataRow = dtTadble.Rows(0)
+					Using dtTable As New clsDtlLogMatchUps
+						daADO.Fill(dtTable)
+						If dtTable.Rows.Count > 0 Then GetDataRow = dtTable.Rows(0)
 					End Using
 				End Using
 			End Using
@@ -244,9 +244,9 @@ Partial Friend NotInheritable Class clsDblLogMatchUps
 				cmADO.CommandTimeout = 5
 				cmADO.Parameters.AddRange(aspParams)
 				Using daADO As New SqlDataAdapter(cmADO)
-					Using dtTadble As New clsDtlLogMatchUps
-						daADO.Fill(dtTadble)
-						If dtTadble.Rows.Count > 0 Then GetDataRowLike = dtTadble.Rows(0)
+					Using dtTable As New clsDtlLogMatchUps
+						daADO.Fill(dtTable)
+						If dtTable.Rows.Count > 0 Then GetDataRowLike = dtTable.Rows(0)
 					End Using
 				End Using
 			End Using
@@ -284,9 +284,9 @@ Partial Friend NotInheritable Class clsDblLogMatchUps
 				' comparison.
 				cmADO.Parameters.AddWithValue("@LogID", guidLogID)
 				Using daADO As New SqlDataAdapter(cmADO)
-					Using dtTadble As New clsDtlLogMatchUps
-						daADO.Fill(dtTadble)
-						If dtTadble.Rows.Count > 0 Then GetDataRow = dtTadble.Rows(0)
+					Using dtTable As New clsDtlLogMatchUps
+						daADO.Fill(dtTable)
+						If dtTable.Rows.Count > 0 Then GetDataRow = dtTable.Rows(0)
 					End Using
 				End Using
 			End Using

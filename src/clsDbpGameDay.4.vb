@@ -515,10 +515,10 @@ Partial Friend NotInheritable Class clsDbpGameDay
                 sqlCmd.CommandTimeout = 5
                 sqlCmd.Parameters.AddWithValue("@GameDayID", guidGameDayID)
 
-                Using sdaDataAapt As New SqlDataAdapter(sqlCmd)
+                Using sdaDataAdapt As New SqlDataAdapter(sqlCmd)
                     ' Instantiate our collection class
                     dsData = New clsDtpGameDay
-                    sdaDataAapt.Fill(dsData)
+                    sdaDataAdapt.Fill(dsData)
                 End Using
             End Using
 
@@ -597,12 +597,12 @@ Partial Friend NotInheritable Class clsDbpGameDay
 
             Using sqlCmd As New SqlCommand(strSQLCmd, scConnection)
                 sqlCmd.CommandTimeout = 5
-                Using sdaDataAapt As New SqlDataAdapter(sqlCmd)
+                Using sdaDataAdapt As New SqlDataAdapter(sqlCmd)
                     ' Instantiate our collection class
                     dsData = New DataSet
                     ' The rows go into a table named "pGameDay" inside the new DataSet, read back
                     ' with dsData.Tables("pGameDay").
-                    sdaDataAapt.Fill(dsData, "pGameDay")
+                    sdaDataAdapt.Fill(dsData, "pGameDay")
                 End Using
             End Using
 

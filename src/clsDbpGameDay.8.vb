@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
     ''' <summary>
     ''' This method reads the [pGameDay] database table into a DataTable object.
     ''' </summary>
-    Friend Shared Function GetGameDaysByHomeCLub(ByVal dGameDayDateLimit As DateTime, ByVal guidGameDayHomeClub As Guid) As DataTable
+    Friend Shared Function GetGameDaysByHomeClub(ByVal dGameDayDateLimit As DateTime, ByVal guidGameDayHomeClub As Guid) As DataTable
         'Purpose
         '   To read the [pGameDay] database table into a DataTable object.
         Dim strSqlCommand As String

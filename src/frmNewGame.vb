@@ -100,7 +100,7 @@ Public Class frmNewGame
                 Next
             End Using
             ' Get the game days.
-            Dim dtpGameDays As DataTable = clsDbpGameDay.GetGameDaysByHomeCLub(Now.Date - _
+            Dim dtpGameDays As DataTable = clsDbpGameDay.GetGameDaysByHomeClub(Now.Date - _
                                                                         New TimeSpan(90, 0, 0, 0), _
                                                                         Me.cmbHomeTeam.SelectedValue)
             dtpGameDays.Columns.Add("GameDayTitle", GetType(String))

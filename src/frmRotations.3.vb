@@ -12,7 +12,7 @@ Partial Public Class frmRotations
     Private Sub cmbCopyTo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCopyTo.SelectedIndexChanged
 
         Dim intCopyTo As Integer
-        Dim lstMvoePlayers As New List(Of clsPlayerRotations)
+        Dim lstMovePlayers As New List(Of clsPlayerRotations)
         Dim lstSourcePlayers As New List(Of clsPlayerRotations)
         Dim rotation As clsPlayerRotations
         Dim dtbData As DataTable
@@ -52,12 +52,12 @@ Partial Public Class frmRotations
                     ' Target rows are collected here and removed in the next loop, because
                     ' removing from m_lstPlayers inside its own For Each would throw.
                     If rotation.Quarter = intCopyTo Then
-                        lstMvoePlayers.Add(rotation)
+                        lstMovePlayers.Add(rotation)
                     End If
                 Next
 
                 ' remove target players from memory
-                For Each rotation In lstMvoePlayers
+                For Each rotation In lstMovePlayers
                     m_lstPlayers.Remove(rotation)
                 Next
 
@@ -109,11 +109,11 @@ Partial Public Class frmRotations
                 ' The same collect-then-remove pattern is used here, so m_lstPlayers is not
                 ' changed while it is being iterated.
                 If rotation.Quarter = m_intCurrQuarter Then
-                    lstMvoePlayers.Add(rotation)
+                    lstMovePlayers.Add(rotation)
                 End If
             Next
 
-            For Each rotation In lstMvoePlayers
+            For Each rotation In lstMovePlayers
                 m_lstPlayers.Remove(rotation)
             Next
 

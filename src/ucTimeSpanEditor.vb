@@ -11,7 +11,7 @@ Public Class ucTimeSpanEditor
     ''' Value can raise it twice, first with the new seconds and the old minutes.
     ''' </summary>
     Event ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
-    Const SERPARATOR_WIDTH = 16
+    Const SEPARATOR_WIDTH = 16
     Const BORDER_SIZE = 3
 
     Private m_tsPropValue As TimeSpan = TimeSpan.Zero
@@ -99,9 +99,9 @@ Public Class ucTimeSpanEditor
         Dim intSubControlsWidth As Integer
 
         'adjust sub-control bounds
-        intSubControlsWidth = (Me.Width - SERPARATOR_WIDTH) / 2
+        intSubControlsWidth = (Me.Width - SEPARATOR_WIDTH) / 2
         txtMinutes.Width = intSubControlsWidth
-        txtSeconds.Left = intSubControlsWidth + SERPARATOR_WIDTH
+        txtSeconds.Left = intSubControlsWidth + SEPARATOR_WIDTH
         txtSeconds.Width = Me.Width - txtSeconds.Left
 
         MyBase.OnResize(e)
@@ -144,7 +144,7 @@ Public Class ucTimeSpanEditor
                 ' Leaves a height of Height - 6 for the colon's layout box.
                 rcClient.Inflate(-2, -2)
                 fmtText.Alignment = StringAlignment.Center
-                gCanvas.DrawString(":", Me.Font, bshForeground, New Rectangle((Me.Width - BORDER_SIZE - SERPARATOR_WIDTH) / 2, BORDER_SIZE, SERPARATOR_WIDTH, rcClient.Height), fmtText)
+                gCanvas.DrawString(":", Me.Font, bshForeground, New Rectangle((Me.Width - BORDER_SIZE - SEPARATOR_WIDTH) / 2, BORDER_SIZE, SEPARATOR_WIDTH, rcClient.Height), fmtText)
             End Using
         End Using
     End Sub
