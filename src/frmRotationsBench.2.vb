@@ -161,8 +161,8 @@ Partial Public Class frmRotationsBench
                     ' Only rows for the current quarter become players, even though the quarter is
                     ' also passed to the query.
                     If CInt(dr("RotationSetupQuarter")) = m_intPropQuarter Then
-                        Dim m_cPlayer As clsPlayerRotationsBench = New clsPlayerRotationsBench(dr("RotationSetupID"))
-                        m_lstPlayers.Add(m_cPlayer)
+                        Dim cPlayer As clsPlayerRotationsBench = New clsPlayerRotationsBench(dr("RotationSetupID"))
+                        m_lstPlayers.Add(cPlayer)
                     End If
 
                 Next
@@ -175,19 +175,19 @@ Partial Public Class frmRotationsBench
 
     Private Sub UpdateControlAssignment()
 
-        Dim m_lstFilledGuids As New List(Of Guid)
+        Dim lstFilledGuids As New List(Of Guid)
 
         For intColumn As Integer = 0 To m_arcColumns.Length - 1
-            Dim lstByColumn = From m_Player In m_lstPlayers Where m_Player.Column = intColumn
+            Dim lstByColumn = From cPlayer In m_lstPlayers Where cPlayer.Column = intColumn
             For intPos As Integer = 0 To m_arcColumns(intColumn).arpPlayers.Length - 1
-                Dim lstByPos = From m_Player In lstByColumn Where m_Player.Row = intPos
+                Dim lstByPos = From cPlayer In lstByColumn Where cPlayer.Row = intPos
                 ' The query is deferred, so Count and First each re-scan m_lstPlayers; callers
                 ' hold the list lock. When several players share a slot only the first gets the
                 ' panel.
                 If lstByPos.Count >= 1 Then
                     lstByPos.First.DisplayPanel = m_arcColumns(intColumn).arpPlayers(intPos)
                     m_arcColumns(intColumn).arpPlayers(intPos).Visible = True
-                    m_lstFilledGuids.Add(lstByPos.First.RotationSetupID)
+                    lstFilledGuids.Add(lstByPos.First.RotationSetupID)
                     ' The note label follows only the player at position 1 and is blanked when
                     ' that slot is empty.
                     If intPos = 1 Then m_arcColumns(intColumn).lblNote.Text = lstByPos.First.Note
@@ -199,11 +199,11 @@ Partial Public Class frmRotationsBench
         Next
 
         'Clears players that aren't on the roster
-        For Each m_Player As clsPlayerRotationsBench In m_lstPlayers
+        For Each cPlayer As clsPlayerRotationsBench In m_lstPlayers
             ' Players who got no panel, because of a shared slot or an out-of-range column or
             ' position, are detached so they stop writing to a control now owned by someone else.
-            If m_lstFilledGuids.Contains(m_Player.RotationSetupID) = False Then
-                m_Player.DisplayPanel = Nothing
+            If lstFilledGuids.Contains(cPlayer.RotationSetupID) = False Then
+                cPlayer.DisplayPanel = Nothing
             End If
 
         Next
