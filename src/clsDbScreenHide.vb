@@ -17,8 +17,8 @@ Partial Friend NotInheritable Class clsDbScreenHide
                     cmdCommand.CommandTimeout = 5
                     ' A Nothing endpoint leaves the value unset rather than DBNull, which
                     ' SqlClient reports as a parameter that was not supplied.
-                    cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
-                    cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = CType(blnHidden, Boolean)
+                    cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
+                    cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = blnHidden
 
                     cmdCommand.ExecuteNonQuery()
                 End Using
@@ -45,8 +45,8 @@ Partial Friend NotInheritable Class clsDbScreenHide
             Dim strSql As String = "INSERT INTO [ScreenHide] ([EndPoint], [Hidden]) VALUES (@EndPoint, @Hidden)"
             Using cmdCommand As New SqlClient.SqlCommand(strSql, scConnection)
                 cmdCommand.CommandTimeout = 5
-                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
-                cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = CType(blnHidden, Boolean)
+                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
+                cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = blnHidden
 
                 cmdCommand.ExecuteNonQuery()
             End Using
@@ -71,8 +71,8 @@ Partial Friend NotInheritable Class clsDbScreenHide
             Dim strSql As String = "INSERT INTO [ScreenHide] ([EndPoint], [Hidden]) VALUES (@EndPoint, @Hidden)"
             Using cmdCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
                 cmdCommand.CommandTimeout = 5
-                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
-                cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = CType(blnHidden, Boolean)
+                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
+                cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = blnHidden
 
                 cmdCommand.ExecuteNonQuery()
             End Using
@@ -98,8 +98,8 @@ Partial Friend NotInheritable Class clsDbScreenHide
                 scConnection.Open()
                 Using cmdCommand As New SqlClient.SqlCommand(strSql, scConnection)
                     cmdCommand.CommandTimeout = 5
-                    cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
-                    cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = CType(blnHidden, Boolean)
+                    cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
+                    cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = blnHidden
 
                     cmdCommand.ExecuteNonQuery()
                 End Using
@@ -135,7 +135,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
                     cmdCommand.CommandTimeout = 5
                     ' @EndPoint is added here for the WHERE clause, so the caller's list must not
                     ' contain a parameter with that name.
-                    cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
+                    cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
                     ' The caller's SqlParameter objects join this command's collection. A
                     ' parameter can belong to only one collection at a time.
                     cmdCommand.Parameters.AddRange(aspParams)
@@ -160,8 +160,8 @@ Partial Friend NotInheritable Class clsDbScreenHide
                     & " WHERE [EndPoint] = @EndPoint"
             Using cmdCommand As New SqlClient.SqlCommand(strSql, scConnection)
                 cmdCommand.CommandTimeout = 5
-                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
-                cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = CType(blnHidden, Boolean)
+                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
+                cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = blnHidden
 
                 cmdCommand.ExecuteNonQuery()
             End Using
@@ -192,7 +192,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
                 & " WHERE [EndPoint] = @EndPoint"
             Using cmdCommand As New SqlClient.SqlCommand(strSql, scConnection)
                 cmdCommand.CommandTimeout = 5
-                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
+                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
                 cmdCommand.Parameters.AddRange(aspParams)
 
                 cmdCommand.ExecuteNonQuery()
@@ -214,8 +214,8 @@ Partial Friend NotInheritable Class clsDbScreenHide
                     & " WHERE [EndPoint] = @EndPoint"
             Using cmdCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
                 cmdCommand.CommandTimeout = 5
-                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
-                cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = CType(blnHidden, Boolean)
+                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
+                cmdCommand.Parameters.Add("@Hidden", SqlDbType.Bit).Value = blnHidden
 
                 cmdCommand.ExecuteNonQuery()
             End Using
@@ -247,7 +247,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
                 & " WHERE [EndPoint] = @EndPoint"
             Using cmdCommand As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
                 cmdCommand.CommandTimeout = 5
-                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = CType(strEndPoint, String)
+                cmdCommand.Parameters.Add("@EndPoint", SqlDbType.VarChar).Value = strEndPoint
                 cmdCommand.Parameters.AddRange(aspParams)
 
                 cmdCommand.ExecuteNonQuery()
@@ -394,7 +394,7 @@ Partial Friend NotInheritable Class clsDbScreenHide
                     cmdCommand.CommandTimeout = 5
                     ' AddWithValue infers the type from the String, giving NVarChar rather than
                     ' the VarChar used by the writes.
-                    cmdCommand.Parameters.AddWithValue("@EndPoint", CType(strEndPoint, String))
+                    cmdCommand.Parameters.AddWithValue("@EndPoint", strEndPoint)
                     Using daAdapter As New SqlClient.SqlDataAdapter(cmdCommand)
                         Using dtTable As New clsDtScreenHide
                             daAdapter.Fill(dtTable)

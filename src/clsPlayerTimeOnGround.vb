@@ -256,8 +256,8 @@ Public Class clsPlayerTimeOnGround
                                  New SqlClient.SqlParameter("@TimeOnGroundCurrentlyOnBench", m_blnCurrentlyOnBench), _
                                  New SqlClient.SqlParameter("@TimeOnGroundHealthState", CObj(m_phsHealthState)), _
                                  New SqlClient.SqlParameter("@TimeOnGroundFlashingState", m_intFlashingState), _
-                                 New SqlClient.SqlParameter("@TimeOnGroundBenchCount", CInt(m_intBenchCount)), _
-                                 New SqlClient.SqlParameter("@TimeOnGroundInterchange", CInt(m_intInterchangeCount)), _
+                                 New SqlClient.SqlParameter("@TimeOnGroundBenchCount", m_intBenchCount), _
+                                 New SqlClient.SqlParameter("@TimeOnGroundInterchange", m_intInterchangeCount), _
                                  New SqlClient.SqlParameter("@TimeOnGroundLastTimeOnBench", CLng(m_tsLastTimeOnBench.TotalMilliseconds)))
           UpdateControl()
         End If

@@ -232,8 +232,8 @@ Public Class ucMatchupStatus
                     ' Width of 10 give 20 px per cell, so LocationX 3 starts at x=60.
                     gCanvas.FillRectangle(sbBrush, New Rectangle(CSng(mlLocation.LocationX * fWidthScale), _
                                                                  CSng(mlLocation.LocationY * fHeightScale), _
-                                                                 CSng(fWidthScale), _
-                                                                 CSng(fHeightScale)))
+                                                                 fWidthScale, _
+                                                                 fHeightScale))
 
                 Finally
                     If Not (sbBrush Is Nothing) Then
@@ -248,8 +248,8 @@ Public Class ucMatchupStatus
                     ' pixel past the fill's right and bottom edges.
                     gCanvas.DrawRectangle(pPen, New Rectangle(CSng(mlLocation.LocationX * fWidthScale), _
                                                                 CSng(mlLocation.LocationY * fHeightScale), _
-                                                                CSng(fWidthScale), _
-                                                                CSng(fHeightScale)))
+                                                                fWidthScale, _
+                                                                fHeightScale))
 
                 Finally
                     If Not (pPen Is Nothing) Then
