@@ -46,8 +46,7 @@ Partial Friend NotInheritable Class clsDbpClubs
             Get
                 ' There is no null guard here, so a DBNull identifier gives a bare
                 ' InvalidCastException rather than StrongTypingException.
-                Dim value = Me(m_dtpClubs.ClubIDColumn)
-                Return CType(value, System.Guid)
+                Return CType(Me(m_dtpClubs.ClubIDColumn), System.Guid)
             End Get
             Set(ByVal value As System.Guid)
                 Me(m_dtpClubs.ClubIDColumn) = value
