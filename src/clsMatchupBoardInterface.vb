@@ -30,7 +30,7 @@ Public MustInherit Class clsMatchupBoardInterface
 
         For intPosition = 0 To 207
             ' A slot times out after 22 heartbeats without a report for it.
-            m_intModuleReportTimers(intPosition) = 22
+            m_intModuleReportTimers(intPosition) = MATCHUP_MODULE_TIMEOUT_COUNT
         Next intPosition
     End Sub
 
@@ -41,7 +41,7 @@ Public MustInherit Class clsMatchupBoardInterface
 
     Public ReadOnly Property PositionCount As Integer
         Get
-            Return 208
+            Return NUM_MATCHUP_POSITIONS
         End Get
     End Property
 
@@ -53,13 +53,13 @@ Public MustInherit Class clsMatchupBoardInterface
 
     Public ReadOnly Property Width As Integer
         Get
-            Return 12
+            Return MATCHUP_WIDTH
         End Get
     End Property
 
     Public ReadOnly Property Height As Integer
         Get
-            Return 18
+            Return MATCHUP_HEIGHT
         End Get
     End Property
 
@@ -138,7 +138,7 @@ Public MustInherit Class clsMatchupBoardInterface
 
             ' Columns are mirrored, so slot 60 returns X 5 and slot 0 returns X 11. A position
             ' above 207 keeps -1 for both values and returns X 12, Y -1.
-            Return New ModuleLocation(intPosition, (12 - intLocationX) - 1, intLocationY)
+            Return New ModuleLocation(intPosition, (MATCHUP_WIDTH - intLocationX) - 1, intLocationY)
         End Get
     End Property
 
@@ -151,7 +151,7 @@ Public MustInherit Class clsMatchupBoardInterface
     Protected Sub OnPositionReport(ByVal uintPosition As UInteger, ByVal strTagID As String)
         ' The index must be below 208 here. Unlike the On* tag methods, this one has no range
         ' check.
-        m_intModuleReportTimers(CInt(uintPosition)) = 22
+        m_intModuleReportTimers(CInt(uintPosition)) = MATCHUP_MODULE_TIMEOUT_COUNT
 
         RaiseEvent PositionReported(uintPosition, strTagID)
     End Sub
@@ -159,7 +159,7 @@ Public MustInherit Class clsMatchupBoardInterface
     Protected Sub OnTagPlaced(ByVal uintPosition As UInteger, ByVal strTagID As String)
         Try
             ' An out-of-range slot is not stored, but the event is still raised.
-            If (uintPosition < 208) Then
+            If (uintPosition < NUM_MATCHUP_POSITIONS) Then
                 m_astrCurrentTagPositions(CInt(uintPosition)) = strTagID
             End If
 
@@ -173,7 +173,7 @@ Public MustInherit Class clsMatchupBoardInterface
 
     Protected Sub OnTagRemoved(ByVal uintPosition As UInteger, ByVal strTagID As String)
         Try
-            If (uintPosition < 208) Then
+            If (uintPosition < NUM_MATCHUP_POSITIONS) Then
                 m_astrCurrentTagPositions(CInt(uintPosition)) = Nothing
             End If
 

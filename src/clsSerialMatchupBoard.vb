@@ -74,7 +74,7 @@ Public Class clsSerialMatchupBoard
         End If
 
         ' A trimmed tag must be 10 characters, or empty to mean the slot is empty.
-        If (uintAddress >= 208) OrElse ((strTagID.Length <> TAG_SERIAL_LENGTH) And (strTagID.Length <> 0)) Then
+        If (uintAddress >= NUM_MATCHUP_POSITIONS) OrElse ((strTagID.Length <> TAG_SERIAL_LENGTH) And (strTagID.Length <> 0)) Then
             Exit Sub
         End If
 

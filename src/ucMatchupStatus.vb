@@ -26,7 +26,7 @@ Public Class ucMatchupStatus
     Private m_blnInvalidated As Boolean = False
     Private m_dbBackBuffer As clsDoubleBuffer
 
-    Private WithEvents m_htTimeout As New clsHeartbeatTimeout(5000)
+    Private WithEvents m_htTimeout As New clsHeartbeatTimeout(MATCHUP_REPORTING_TIMEOUT)
 
 #End Region
 
