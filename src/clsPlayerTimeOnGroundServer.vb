@@ -103,16 +103,16 @@ Public Class clsPlayerTimeOnGroundServer
         healthState = CInt(drRow("TimeOnGroundHealthState"))
         If CBool(drRow.Item("TimeOnGroundCurrentlyOnBench")) Then
             'healthstate update (bench)
-            If (((tsTimeOnBench.TotalMilliseconds / 1000) < m_intPropPlayerBenchThresholdYellow) And ((lngCurrentTime / 1000) >= m_intPropPlayerBenchThresholdYellow) And (healthState > 1)) Then
+            If (((tsTimeOnBench.TotalMilliseconds / 1000) < m_intPropPlayerBenchThresholdYellow) And ((lngCurrentTime / 1000) >= m_intPropPlayerBenchThresholdYellow) And (healthState > PlayerHealthState.Yellow)) Then
                 healthState = modGlobals.PlayerHealthState.Yellow
-            ElseIf (((tsTimeOnBench.TotalMilliseconds / 1000) < m_intPropPlayerBenchThresholdGreen) And ((lngCurrentTime / 1000) >= m_intPropPlayerBenchThresholdGreen) And (healthState > 0)) Then
+            ElseIf (((tsTimeOnBench.TotalMilliseconds / 1000) < m_intPropPlayerBenchThresholdGreen) And ((lngCurrentTime / 1000) >= m_intPropPlayerBenchThresholdGreen) And (healthState > PlayerHealthState.Green)) Then
                 healthState = modGlobals.PlayerHealthState.Green
             End If
         Else
             'healthstate update (field)
-            If (((tsTimeOnBench.TotalMilliseconds / 1000) < m_intPropPlayerGroundThresholdYellow) And ((lngCurrentTime / 1000) >= m_intPropPlayerGroundThresholdYellow) And (healthState < 1)) Then
+            If (((tsTimeOnBench.TotalMilliseconds / 1000) < m_intPropPlayerGroundThresholdYellow) And ((lngCurrentTime / 1000) >= m_intPropPlayerGroundThresholdYellow) And (healthState < PlayerHealthState.Yellow)) Then
                 healthState = modGlobals.PlayerHealthState.Yellow
-            ElseIf (((tsTimeOnBench.TotalMilliseconds / 1000) < m_intPropPlayerGroundThresholdRed) And ((lngCurrentTime / 1000) >= m_intPropPlayerGroundThresholdRed) And (healthState < 2)) Then
+            ElseIf (((tsTimeOnBench.TotalMilliseconds / 1000) < m_intPropPlayerGroundThresholdRed) And ((lngCurrentTime / 1000) >= m_intPropPlayerGroundThresholdRed) And (healthState < PlayerHealthState.Red)) Then
                 healthState = modGlobals.PlayerHealthState.Red
             End If
         End If

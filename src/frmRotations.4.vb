@@ -363,7 +363,7 @@ Partial Public Class frmRotations
 
         ' The Boolean becomes -1 or 0 in the bitwise And. The result is nonzero only when the left
         ' button is down and a drag source greater than zero is set.
-        If e.Button And Windows.Forms.MouseButtons.Left And (m_intDragDropSource > 0) Then
+        If e.Button And Windows.Forms.MouseButtons.Left And (m_intDragDropSource > DragSource.None) Then
             intDX = Math.Abs(e.X - m_intDragDropStartX)
             intDy = Math.Abs(e.Y - m_intDragDropStartY)
             If intDX + intDy > 0 Then
@@ -416,7 +416,7 @@ Partial Public Class frmRotations
         Dim intDX, intDy As Integer
         Dim sngHyp As Single
 
-        If e.Button And MouseButtons.Left And (m_intDragDropSource > 0) Then
+        If e.Button And MouseButtons.Left And (m_intDragDropSource > DragSource.None) Then
             intDX = Math.Abs(e.X - m_intDragDropStartX)
             intDy = Math.Abs(e.Y - m_intDragDropStartY)
             If intDX + intDy > 0 Then
