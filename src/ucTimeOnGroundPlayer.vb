@@ -194,22 +194,22 @@ Public Class ucTimeOnGroundPlayer
     ''' each property change, so it must stay cheap and depend only on the current fields.
     ''' </summary>
     Private Sub UpdateLightStatus()
-        tlTrafficLights.ValueRed = (IntPropPlayerState = 2)
-        tlTrafficLights.ValueYellow = (IntPropPlayerState = 1)
-        tlTrafficLights.ValueGreen = (IntPropPlayerState = 0)
+        tlTrafficLights.ValueRed = (IntPropPlayerState = PlayerHealthState.Red)
+        tlTrafficLights.ValueYellow = (IntPropPlayerState = PlayerHealthState.Yellow)
+        tlTrafficLights.ValueGreen = (IntPropPlayerState = PlayerHealthState.Green)
         ' Each prompt light is lit only when it agrees with the state, green flash with state 0
         ' and red flash with state 2. Any other pairing leaves both prompts off, while the tile
         ' itself still flashes.
-        lFlashGreen.Value = (IntPropPlayerState = 0 And IntPropPlayerFlashingState = 1)
-        lFlashRed.Value = (IntPropPlayerState = 2 And IntPropPlayerFlashingState = 2)
+        lFlashGreen.Value = (IntPropPlayerState = PlayerHealthState.Green And IntPropPlayerFlashingState = 1)
+        lFlashRed.Value = (IntPropPlayerState = PlayerHealthState.Red And IntPropPlayerFlashingState = 2)
 
         Dim DefaultStateColour As Drawing.Color
         Select Case IntPropPlayerState
-            Case 0
+            Case PlayerHealthState.Green
                 DefaultStateColour = Drawing.Color.Lime
-            Case 1
+            Case PlayerHealthState.Yellow
                 DefaultStateColour = Drawing.Color.Yellow
-            Case 2
+            Case PlayerHealthState.Red
                 DefaultStateColour = Drawing.Color.Red
             Case Else
                 ' Failsafe, should not happen
@@ -261,15 +261,15 @@ Public Class ucTimeOnGroundPlayer
         ' OldState is the state when the light was clicked, and NewState is the light that was
         ' clicked. The tile does not change its own state, so the host has to set PlayerState to
         ' apply it.
-        RaiseEvent PlayerStoplightClicked(Me, New PlayerStoplightEventArgs(IntPropPlayerState, 0))
+        RaiseEvent PlayerStoplightClicked(Me, New PlayerStoplightEventArgs(IntPropPlayerState, PlayerHealthState.Green))
     End Sub
 
     Private Sub tlTrafficLights_ClickRed(sender As System.Object, e As System.EventArgs) Handles tlTrafficLights.ClickRed
-        RaiseEvent PlayerStoplightClicked(Me, New PlayerStoplightEventArgs(IntPropPlayerState, 2))
+        RaiseEvent PlayerStoplightClicked(Me, New PlayerStoplightEventArgs(IntPropPlayerState, PlayerHealthState.Red))
     End Sub
 
     Private Sub tlTrafficLights_ClickYellow(sender As System.Object, e As System.EventArgs) Handles tlTrafficLights.ClickYellow
-        RaiseEvent PlayerStoplightClicked(Me, New PlayerStoplightEventArgs(IntPropPlayerState, 1))
+        RaiseEvent PlayerStoplightClicked(Me, New PlayerStoplightEventArgs(IntPropPlayerState, PlayerHealthState.Yellow))
     End Sub
 
     Private Sub lFlashGreen_Click(sender As System.Object, e As System.EventArgs) Handles lFlashGreen.Click
