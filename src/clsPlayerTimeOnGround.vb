@@ -244,10 +244,10 @@ Public Class clsPlayerTimeOnGround
           ' The new stint starts at zero and only ticks if the game clock is running or in a
           ' timeout.
           m_tsCurrentTime.Reset(blnGameState, TimeSpan.Zero)
-          m_tsGameTimeOnField.Reset(blnGameState And Not m_blnCurrentlyOnBench, m_tsGameTimeOnField.Time)
-          m_tsGameTimeOnBench.Reset(blnGameState And m_blnCurrentlyOnBench, m_tsGameTimeOnBench.Time)
-          m_tsQuarterTimeOnField.Reset(blnGameState And Not m_blnCurrentlyOnBench, m_tsQuarterTimeOnField.Time)
-          m_tsQuarterTimeOnBench.Reset(blnGameState And m_blnCurrentlyOnBench, m_tsQuarterTimeOnBench.Time)
+          m_tsGameTimeOnField.Running = blnGameState And Not m_blnCurrentlyOnBench
+          m_tsGameTimeOnBench.Running = blnGameState And m_blnCurrentlyOnBench
+          m_tsQuarterTimeOnField.Running = blnGameState And Not m_blnCurrentlyOnBench
+          m_tsQuarterTimeOnBench.Running = blnGameState And m_blnCurrentlyOnBench
           m_tsLastTime = TimeSpan.Zero
 
           ' The bench timestamp column is stamped with this write, and the last bench time is
