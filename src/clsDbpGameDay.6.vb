@@ -260,6 +260,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 				 & " FROM [pGameDay]"
 
 			' build filter
+			If aspParams Is Nothing Then aspParams = New SqlClient.SqlParameter() {}
 			For Each spTemp As SqlClient.SqlParameter In aspParams
 				If spTemp.ParameterName.StartsWith("@") = False Then _
 					Throw New ApplicationException( _
@@ -352,6 +353,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 				 & " FROM [pGameDay]"
 
 			' build filter
+			If aspParams Is Nothing Then aspParams = New SqlClient.SqlParameter() {}
 			For Each spTemp As SqlClient.SqlParameter In aspParams
 				If spTemp.ParameterName.StartsWith("@") = False Then _
 					Throw New ApplicationException( _
@@ -444,6 +446,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 				 & " FROM [pGameDay]"
 
 			' build filter
+			If aspParams Is Nothing Then aspParams = New SqlClient.SqlParameter() {}
 			For Each spTemp As SqlClient.SqlParameter In aspParams
 				If spTemp.ParameterName.StartsWith("@") = False Then _
 					Throw New ApplicationException( _
@@ -543,6 +546,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 				 & " FROM [pGameDay]"
 
 			' build filter
+			If aspParams Is Nothing Then aspParams = New SqlClient.SqlParameter() {}
 			For Each spTemp As SqlClient.SqlParameter In aspParams
 				If spTemp.ParameterName.StartsWith("@") = False Then _
 					Throw New ApplicationException( _
@@ -939,6 +943,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 				 & " FROM [pGameDay]"
 
 			' build filter
+			If aspParams Is Nothing Then aspParams = New SqlClient.SqlParameter() {}
 			For Each spTemp As SqlClient.SqlParameter In aspParams
 				If spTemp.ParameterName.StartsWith("@") = False Then _
 					Throw New ApplicationException( _
@@ -1031,6 +1036,7 @@ Partial Friend NotInheritable Class clsDbpGameDay
 				 & " FROM [pGameDay]"
 
 			' build filter
+			If aspParams Is Nothing Then aspParams = New SqlClient.SqlParameter() {}
 			For Each spTemp As SqlClient.SqlParameter In aspParams
 				If spTemp.ParameterName.StartsWith("@") = False Then _
 					Throw New ApplicationException( _

@@ -40,6 +40,18 @@ Public Class DataClassesTests
 		End Using
 	End Sub
 
+	''' <summary>A filter of Nothing, which the game day reads on a connection allow, reads every row.</summary>
+	<Fact>
+	Public Sub GameDay_ReadsOnAConnectionWithANothingFilterReturnEveryRow()
+		Dim guidID As Guid = clsDbpGameDay.Insert(Guid.NewGuid, Guid.NewGuid, Date.Today, 1, False)
+
+		Using scConnection As New SqlConnection(g_strConnectionString)
+			scConnection.Open()
+			Assert.Contains(clsDbpGameDay.GetDataTable(scConnection, Nothing, DirectCast(Nothing, SqlParameter())).Rows.Cast(Of DataRow)(), Function(drRow) CType(drRow("GameDayID"), Guid) = guidID)
+			Assert.Contains(clsDbpGameDay.GetDataTableLike(scConnection, Nothing, DirectCast(Nothing, SqlParameter())).Rows.Cast(Of DataRow)(), Function(drRow) CType(drRow("GameDayID"), Guid) = guidID)
+		End Using
+	End Sub
+
 	''' <summary>The bench tile runs the stored times forward from the update stamp to this time.</summary>
 	<Fact>
 	Public Sub TimeOnGround_GetEntryCarriesTheDatabaseTime()
