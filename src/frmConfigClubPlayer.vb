@@ -126,9 +126,14 @@ Public Class frmConfigClubPlayer
 
                 ' The club is saved before the player so that a new club gets its ID before a new
                 ' player is inserted against m_guidClubID. Answering No closes the form without
-                ' saving.
-                SaveClub()
-                SavePlayer()
+                ' saving. A failed save is reported before the form closes.
+                Try
+                    SaveClub()
+                    SavePlayer()
+                Catch ex As Exception
+                    MsgBox("Failed to save data!" & vbCrLf & vbCrLf & _
+                            ex.Message, MsgBoxStyle.Critical, "Error")
+                End Try
 
             End If
 
@@ -239,8 +244,8 @@ Public Class frmConfigClubPlayer
 #Region "Methods - Club"
 
     ''' <summary>
-    ''' The ID becomes Guid.Empty until SaveClub inserts the club. The player list is not refreshed,
-    ''' so it still shows the previous club's players.
+    ''' The ID becomes Guid.Empty until SaveClub inserts the club. The player list is emptied and the
+    ''' loaded player unloaded, because both belong to the previous club.
     ''' </summary>
     Private Sub NewClub()
 
@@ -263,6 +268,8 @@ Public Class frmConfigClubPlayer
         ' form prompt even if nothing is typed.
         m_blnClubLoaded = True
         m_blnClubDataChanged = True
+        m_blnPlayerLoaded = False
+        ebPlayerMenu.Groups(0).Items.Clear()
 
     End Sub
 
@@ -505,6 +512,7 @@ Public Class frmConfigClubPlayer
         dtpPlayerInjuryActual.Value = Date.Now
         txtPlayerInjuryNote.Text = ""
         cbPlayerInjured.Checked = False
+        cbPlayerInjuryRecovered.Checked = False
 
         'Enable player related controls
         gbPlayerInfo.Enabled = True
@@ -546,6 +554,7 @@ Public Class frmConfigClubPlayer
             If objRow.IsNull("PlayerNote") Then txtPlayerNote.Text = "" Else txtPlayerNote.Text = CStr(objRow.Item("PlayerNote"))
             If objRow.IsNull("PlayerColour") Then cpPlayerColour.Value = Nothing Else cpPlayerColour.Value = Color.FromArgb(objRow.Item("PlayerColour"))
             cbPlayerInjured.Checked = CBool(objRow.Item("PlayerIsInjured"))
+            cbPlayerInjuryRecovered.Checked = False
             ' Thresholds are stored as whole seconds; a stored 90 shows as 00:01:30.
             tsePlayerOnGroundYellow.Value = TimeSpan.FromSeconds(CInt(objRow.Item("PlayerGroundThresholdYellow")))
             tsePlayerOnGroundRed.Value = TimeSpan.FromSeconds(CInt(objRow.Item("PlayerGroundThresholdRed")))

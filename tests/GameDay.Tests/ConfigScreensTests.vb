@@ -77,6 +77,12 @@ Public Class ConfigScreensTests
             frm.ebPlayerMenu.ActiveItem = itmPlayer
             Assert.Equal("J. Smith", Box(frm, "txtPlayerAbbr").Text)
             Assert.Equal(TimeSpan.FromSeconds(150), frm.tsePlayerOnGroundYellow.Value)
+
+            ' A new club saved while the player is loaded leaves the player in its own club.
+            frm.tsmiNewClub.PerformClick()
+            frm.txtClubName.Text = "Hawks " & m_strSuffix
+            frm.tsddbSave.PerformButtonClick()
+            Assert.Equal(guidClubID, clsDbpPlayers.GetDataRow(New SqlParameter("@PlayerID", New Guid(itmPlayer.Key))).Item("ClubID"))
         End Using
     End Sub
 
@@ -155,10 +161,22 @@ Public Class ConfigScreensTests
             frm.cbPlayerInjured.Checked = True
             Box(frm, "txtPlayerInjuryNote").Text = "Knee"
             frm.tsddbSave.PerformButtonClick()
+            ' Recovered ticked on the first player does not carry over to the next one loaded.
+            frm.ebPlayerMenu.ActiveItem = frm.ebPlayerMenu.Groups(0).Items.First()
+            frm.cbPlayerInjuryRecovered.Checked = True
             frm.ebPlayerMenu.ActiveItem = frm.ebPlayerMenu.Groups(0).Items.Last()
+            frm.tsddbSave.PerformButtonClick()
             Assert.True(frm.cbPlayerInjured.Checked)
             Assert.Equal("Knee", Box(frm, "txtPlayerInjuryNote").Text)
             ShowHistory()
+
+            ' A save that fails while closing is reported instead of escaping the close.
+            Box(frm, "txtPlayerNumber").Text = "nine"
+            Dim lstTitles As New List(Of String)
+            Using tmrAnswer As Windows.Forms.Timer = AnswerDialogs(lstTitles, Nothing, DialogResult.Yes)
+                frm.Close()
+            End Using
+            Assert.Equal({"GameDay", "Error"}, lstTitles)
         End Using
         Assert.Equal({"Hamstring"}, lstNotes(0))
         Assert.Equal({"Knee"}, lstNotes(1))
